@@ -1,0 +1,56 @@
+Partial Class AdmissionForm
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents sprBohoja As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprBohoja_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtPrevIlsu As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblPrevIlsu As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents WjItLabel As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX8 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmdEtc As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelX9 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents EtcGroupPanel As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents WYoyangkihoTextBox As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents dtpWFirstYmd As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents LabelX39 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX38 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX10 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtCha As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX11 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtDrg As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX12 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmdDrg As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelX13 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmdSik1 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelX14 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmdSik As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelX15 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmdCha As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelX16 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chkDuty As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents LabelX17 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtPrevKumak As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX18 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbSangGubun As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX19 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbGroup As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX20 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbGongsang As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX21 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtSik1 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX22 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtSik As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX23 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbAfterPlace As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX24 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents TeYuhyungComboBox As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX25 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents IbYuhyungComboBox As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX26 As DevComponents.DotNetBar.LabelX
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmByungsil
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmChungit
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents ItemSheet As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprIt_청구명단 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprIt_재원명단 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprIt_퇴원명단 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprIt_협진명단 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprTotal As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprTotal_입원 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprTotal_협진 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprTotal_장기 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sTab As DevComponents.DotNetBar.SuperTabControl
+    Friend WithEvents SuperTabControlPanel1 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents LtcDrgCheck As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbEtc As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbIndex As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents SuperTabItem1 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel3 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents sprIb As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprIb_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents SuperTabItem3 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents SuperTabControlPanel2 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents txtSunap As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX3 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents sprSunap As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprSunap_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents SuperTabItem2 As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents lblInfo As DevComponents.DotNetBar.LabelX
+    Friend WithEvents GroupPanel1 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents txtCha As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtDrg As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents cmdDrg As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmdSik1 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmdSik As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmdCha As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents txtPrevKumak As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents cmbSangGubun As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbGroup As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbGongsang As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents txtSik1 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtSik As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents cmbAfterPlace As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTeYuhyung As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbIbYuhyung As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbIB As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbDo As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbChojae As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents btnBs As DevComponents.DotNetBar.ButtonX
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmChungit
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents txtSBs As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtMBs As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtLBs As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents lblPrevBonKumak As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX31 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX30 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX29 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX28 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX27 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX26 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX25 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX24 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX23 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX22 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX21 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX20 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX19 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents btnEtc As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents grpEtc As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents txtWYoyangkiho As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents dtpWFirstYmd As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents LabelX39 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX38 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtGuardianTel2 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX36 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtGuardianTel As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX35 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX34 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chkDuty As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkHighRisk As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents btnBsh As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmbTermIndex As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbDayIndex As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbTeIndex As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbIbIndex As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkSanjae As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEnd As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtJungIlsu As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtIlsu As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents cmbSjGubun As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents txtItChamgo As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtChamgo As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtJuso As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtTel As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtPiboname As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents mskJumin As DevComponents.DotNetBar.Controls.MaskedTextBoxAdv
+    Friend WithEvents txtName As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtTime2 As DevComponents.DotNetBar.Controls.TextBoxX
+End Class

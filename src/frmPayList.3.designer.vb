@@ -1,0 +1,6 @@
+Partial Class frmPayList
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Public WithEvents txtJuso As TextBox
+    Public WithEvents txtChart As TextBox
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmPaySubmit
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Friend WithEvents gbDetail As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents PanelEx14 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents cmbDCancel As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmbDInsert As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents lblDChart As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtDSuname As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX38 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX39 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents sprDetail As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprDetail_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents PanelEx13 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents LabelX36 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents BtnCancel As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BtnDelete As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BtnDataCount As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents PanelEx12 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents BtnSmCreate As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BtnSmSetup As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BtnSmExcel As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BtnSubmit As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents sprPaySubmit2 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprPaySubmit2_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents cmbSmChasu As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX28 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents BtnSmPrint As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents BtnSmGoHtex As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents YearSelector As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents chkBoHeom As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents txtChasuIlyun As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents cmbAddChasu As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX35 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX17 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX37 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Bar1 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents SaveFileDialog1 As SaveFileDialog
+    Friend WithEvents Bar2 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents lblPsNo As Label
+    Friend WithEvents lblPslNo As Label
+    Friend WithEvents lblRow As Label
+    Friend WithEvents PapBar As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents AddData0 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents AddData1 As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents optPrint1 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents optPrint0 As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents nextTest As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents nextNext As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents PanelEx11 As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents TabDataMove As DevComponents.DotNetBar.TabItem
+End Class

@@ -1,0 +1,55 @@
+Partial Class FrmRenraTia
+    Inherits DevComponents.DotNetBar.OfficeForm
+
+    Friend WithEvents cmdStart1 As cspControls.ButtonXP
+    Friend WithEvents cmdPrint As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmdPrinter As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents cmdExit As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents chkBlack As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents GroupPanel3 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents optSaup As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents optJinchal As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents cmbGubun As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX4 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbYuhyung As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents cmbSex As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX5 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents cmbGongsang As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelX6 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents dtpEymd As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents StartDateInput As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents LabelX7 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX8 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents txtSi1 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtBun1 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtBun2 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents txtSi2 As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelX9 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX10 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX11 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents lblNum As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX13 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX14 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX15 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX16 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX17 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelX18 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents chkSkCode As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents AdmissionDateCheck As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkNotDuplicate As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents chkEr As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents TabList As DevComponents.DotNetBar.TabControl
+    Friend WithEvents TabControlPanel4 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem4 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel3 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem3 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel2 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem2 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel1 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem1 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel5 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItem5 As DevComponents.DotNetBar.TabItem
+    Friend WithEvents sprList4 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprList4_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprList3 As FarPoint.Win.Spread.FpSpread
+End Class
