@@ -1,6 +1,6 @@
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModels.Cs2002
-Imports cspModCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModels.Cs2002
+Imports pelnodexModCommon
 Imports DevComponents.DotNetBar
 
 Partial Public Class AdmissionForm

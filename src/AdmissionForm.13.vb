@@ -7,10 +7,10 @@ Imports FarPoint.Win.Spread.CellType
 Imports System.Drawing.Printing
 Imports VB = Microsoft.VisualBasic
 
-Imports cspModCommon.modCommon
-Imports cspModCommon.modFunction
-Imports cspModels
-Imports cspRefInterface.Reference
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModCommon.modFunction
+Imports pelnodexModels
+Imports pelnodexRefInterface.Reference
 Partial Public Class AdmissionForm
     Inherits DevExpress.XtraEditors.XtraForm
 

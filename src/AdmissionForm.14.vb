@@ -1,5 +1,5 @@
 Imports VB = Microsoft.VisualBasic
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 Imports DevExpress.XtraEditors
 Imports DevComponents.DotNetBar.Controls
 Imports FarPoint.Win.Spread

@@ -1,9 +1,9 @@
 Imports System.Data.OleDb
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon
-Imports cspModCommon.JsonFunction
-Imports cspModCommon.modCommon
-Imports cspModels.Cs2002
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon
+Imports pelnodexModCommon.JsonFunction
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModels.Cs2002
 
 Partial Public Class AdmissionForm
     Inherits DevExpress.XtraEditors.XtraForm

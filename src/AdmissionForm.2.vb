@@ -6,13 +6,13 @@ Imports DevComponents.DotNetBar
 
 Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraEditors
-Imports cspCalculateStructure.clsCal
+Imports pelnodexCalculateStructure.clsCal
 
-Imports cspCalculateStructure.cspClass
-Imports cspControls
-Imports cspModCommon.modCommon
-Imports cspModCommon.clsCalcModule
-Imports cspModComSpread.modComSpread
+Imports pelnodexCalculateStructure.pelnodexClass
+Imports pelnodexControls
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModCommon.clsCalcModule
+Imports pelnodexModComSpread.modComSpread
 Imports MySql.Data.MySqlClient
 
 Partial Public Class AdmissionForm

@@ -1,11 +1,11 @@
 Imports FarPoint.Win.Spread
 
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexCalculateStructure.clsCalculateStructure
 
 Imports DevExpress.XtraEditors
-Imports cspControls
+Imports pelnodexControls
 Imports DevExpress.XtraEditors.Repository
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 Imports MySql.Data.MySqlClient
 
 

@@ -1,11 +1,11 @@
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexCalculateStructure.clsCalculateStructure
 Imports FarPoint.Win.Spread.CellType
-Imports cspVarSetup.clsVarSetup
-Imports cspModels
+Imports pelnodexVarSetup.clsVarSetup
+Imports pelnodexModels
 Imports System.Data.DataTable
 Imports System.Windows.Forms
 Imports System.ComponentModel
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 Imports MySql.Data.MySqlClient
 
 Partial Public Class AdmissionForm

@@ -2,10 +2,10 @@ Imports FarPoint.Excel
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
 Imports MySql.Data.MySqlClient
-Imports cspCalculateStructure
-Imports cspDrawPrint
-Imports cspRefInterface
-Imports cspModCommon
+Imports pelnodexCalculateStructure
+Imports pelnodexDrawPrint
+Imports pelnodexRefInterface
+Imports pelnodexModCommon
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.SuperGrid
 Imports System.Data.SqlClient
@@ -13,8 +13,8 @@ Imports DevComponents.Editors
 Imports DevComponents.DotNetBar.Controls
 Imports FarPoint.Win.Chart
 Imports FarPoint.Win.Spread.Model
-Imports cspControls
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexControls
+Imports pelnodexCalculateStructure.clsCalculateStructure
 
 Partial Public Class AdmissionForm
     Inherits DevExpress.XtraEditors.XtraForm

@@ -1,5 +1,5 @@
 Imports System.Windows.Forms
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 
 Partial Public Class AdmissionForm
     Inherits DevExpress.XtraEditors.XtraForm

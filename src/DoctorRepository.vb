@@ -1,5 +1,5 @@
-Imports cspModels
-Imports cspModels.Cs2002
+Imports pelnodexModels
+Imports pelnodexModels.Cs2002
 
 ''' <summary>
 ''' Maps each doctor code to the name valid on a given date. Ymd is compared as text, so it must use
@@ -18,8 +18,8 @@ Public Class DoctorRepository
               & "    OR (doctor_jungji <> '' AND doctor_ymd <= @Ymd AND doctor_jungji >= @Ymd )) " & vbCrLf _
               & "    ORDER BY doctor_code ASC, doctor_ymd DESC "
 
-        Dim doctors = cspModCommon.modCommon.DpQuery(Of Doctor) _
-        (cspModCommon.modCommon.myCon, strSql, New With {.Ymd = Ymd}, "cs2002").ToList
+        Dim doctors = pelnodexModCommon.modCommon.DpQuery(Of Doctor) _
+        (pelnodexModCommon.modCommon.myCon, strSql, New With {.Ymd = Ymd}, "cs2002").ToList
 
         results = New Dictionary(Of String, String)
         ' Rows come newest first within each code, so the indexer overwrites and keeps the

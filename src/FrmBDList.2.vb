@@ -3,8 +3,8 @@ Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.DrawingSpace
 Imports FarPoint.Win
 Imports DevComponents.DotNetBar
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modComSpread
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modComSpread
 Imports DevExpress.XtraEditors.TextEdit
 Imports System.Windows.Forms
 Imports welvaVik.FrmBDList

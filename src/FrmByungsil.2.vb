@@ -1,5 +1,5 @@
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modComSpread
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modComSpread
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
 Imports welvaVik.modWonmu
@@ -76,7 +76,7 @@ Partial Public Class FrmByungsil
             isTe = TodayDischargeCheck.Checked
         End If
 
-        Dim sCode As String = CStr(cspModCommon.csCombo.SelectedValue(cmbDong, 0))
+        Dim sCode As String = CStr(pelnodexModCommon.csCombo.SelectedValue(cmbDong, 0))
         spreadClear()
 
         ' An empty ward selection falls back to the station's wards when Station is positive,

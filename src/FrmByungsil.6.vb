@@ -5,8 +5,8 @@ Imports FarPoint.Win
 
 Imports FarPoint.Win.Spread.Model
 Imports ConvenientLib
-Imports cspModCommon
-Imports cspModComSpread
+Imports pelnodexModCommon
+Imports pelnodexModComSpread
 
 Partial Public Class FrmByungsil
     Inherits DevComponents.DotNetBar.OfficeForm

@@ -66,5 +66,5 @@ Partial Public Class frmChartExchange
     Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
     Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
 
-    Friend musrR As cspVarSetup.clsVarSetup.userRecord
+    Friend musrR As pelnodexVarSetup.clsVarSetup.userRecord
 End Class

@@ -1,4 +1,4 @@
-Imports cspControls
+Imports pelnodexControls
 
 Imports DevExpress.Data
 Imports DevExpress.XtraBars
@@ -6,16 +6,16 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraEditors.Repository
 
-Imports cspRefInterface
-Imports cspModels
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexRefInterface
+Imports pelnodexModels
+Imports pelnodexVarSetup.clsVarSetup
 Imports FarPoint.Excel
 
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modComSpread
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modComSpread
 
-Imports cspDrawPrint.clsPrintTitle
-Imports cspDrawPrint.clsPageSetInfo
+Imports pelnodexDrawPrint.clsPrintTitle
+Imports pelnodexDrawPrint.clsPageSetInfo
 Imports DevExpress.Utils
 Imports FarPoint.Win.Spread.CellType
 

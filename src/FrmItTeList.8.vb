@@ -4,9 +4,9 @@ Option Explicit On
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.Model
 Imports FarPoint.Win.Spread.CellType
-Imports cspCalculateStructure.cspItTeBohum
+Imports pelnodexCalculateStructure.pelnodexItTeBohum
 Imports FarPoint.Win
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 
 Partial Public Class FrmItTeList
   Inherits DevComponents.DotNetBar.OfficeForm

@@ -1,6 +1,6 @@
 Imports System.Data
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modComSpread
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modComSpread
 
 Public Class FrmMonBDList
     Private FormLoadChk As Boolean = False

@@ -1,6 +1,6 @@
-Imports cspModCommon.CommonConst
-Imports cspModCommon
-Imports cspModels
+Imports pelnodexModCommon.CommonConst
+Imports pelnodexModCommon
+Imports pelnodexModels
 Imports MySql.Data.MySqlClient
 
 
@@ -64,7 +64,7 @@ Public Class FrmPatStatus
             Case Else
                 esGrade = ""
         End Select
-        patStatus = cspModCommon.modCommon.GetStr(Trim(txtPatStatus.Text), 0)
+        patStatus = pelnodexModCommon.modCommon.GetStr(Trim(txtPatStatus.Text), 0)
 
         ' Each value is written by its own statement, so if the second write fails the grade is
         ' already saved.

@@ -1,10 +1,10 @@
 Option Explicit On
 
 
-Imports cspCalculateStructure
-Imports cspRefInterface
-Imports cspVarSetup.VarSetup
-Imports cspModCommon.modCommon
+Imports pelnodexCalculateStructure
+Imports pelnodexRefInterface
+Imports pelnodexVarSetup.VarSetup
+Imports pelnodexModCommon.modCommon
 Imports DevComponents.DotNetBar
 Imports ConvenientLib.Conv
 Imports ConvenientLib.StrTool

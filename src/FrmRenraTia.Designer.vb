@@ -10,7 +10,7 @@ Partial Class FrmRenraTia
         Dim EnhancedFocusIndicatorRenderer1 As FarPoint.Win.Spread.EnhancedFocusIndicatorRenderer = New FarPoint.Win.Spread.EnhancedFocusIndicatorRenderer()
         Dim EnhancedScrollBarRenderer1 As FarPoint.Win.Spread.EnhancedScrollBarRenderer = New FarPoint.Win.Spread.EnhancedScrollBarRenderer()
         Dim EnhancedScrollBarRenderer2 As FarPoint.Win.Spread.EnhancedScrollBarRenderer = New FarPoint.Win.Spread.EnhancedScrollBarRenderer()
-        Me.cmdStart1 = New cspControls.ButtonXP()
+        Me.cmdStart1 = New pelnodexControls.ButtonXP()
         Me.cmdPrint = New DevComponents.DotNetBar.ButtonX()
         Me.cmdPrinter = New DevComponents.DotNetBar.ButtonX()
         Me.cmdExit = New DevComponents.DotNetBar.ButtonX()

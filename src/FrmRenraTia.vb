@@ -1,4 +1,4 @@
-Imports cspModels
+Imports pelnodexModels
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class FrmRenraTia
@@ -91,8 +91,8 @@ Partial Public Class FrmRenraTia
     ''' Both records start as Nothing. Anything that reads them must cope with that until they are
     ''' assigned.
     ''' </summary>
-    Friend ResidentUser As cspVarSetup.clsVarSetup.userRecord = Nothing
-    Friend DischargeUser As cspVarSetup.clsVarSetup.userRecord = Nothing
+    Friend ResidentUser As pelnodexVarSetup.clsVarSetup.userRecord = Nothing
+    Friend DischargeUser As pelnodexVarSetup.clsVarSetup.userRecord = Nothing
 
     ''' <summary>
     ''' The control fields above stay Nothing until InitializeComponent has run, so no code in the

@@ -8,7 +8,7 @@ Public Interface IJdView
     Sub SetController(Controller As JdWaitController)
     Sub AddJinchalComboItems(dict As Dictionary(Of String, String))
 
-    Sub DisplayToSpreadByJdos(spr As FarPoint.Win.Spread.SheetView, jdes As List(Of cspModCommon.JdModel))
+    Sub DisplayToSpreadByJdos(spr As FarPoint.Win.Spread.SheetView, jdes As List(Of pelnodexModCommon.JdModel))
     Function DisplayToLableText(value As String) As Object
 
 End Interface

@@ -1,6 +1,6 @@
-Imports cspModels
-Imports cspModels.Cs2002
-Imports cspModCommon
+Imports pelnodexModels
+Imports pelnodexModels.Cs2002
+Imports pelnodexModCommon
 
 Public Class JdRepository
 

@@ -1,8 +1,8 @@
-Imports cspCalculateStructure.cspCalculateClass
-Imports cspModCommon.DBNull2
-Imports cspModCommon.modCommon
-Imports cspModels
-Imports cspRefInterface
+Imports pelnodexCalculateStructure.pelnodexCalculateClass
+Imports pelnodexModCommon.DBNull2
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModels
+Imports pelnodexRefInterface
 
 Partial Public Class PaymentForm
     Inherits DevComponents.DotNetBar.OfficeForm

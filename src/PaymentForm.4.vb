@@ -1,10 +1,10 @@
 Imports FarPoint.Win.Spread
-Imports cspModCommon
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
 Imports DevComponents.DotNetBar
-Imports cspControls
-Imports cspVarSetup
-Imports cspModComSpread
+Imports pelnodexControls
+Imports pelnodexVarSetup
+Imports pelnodexModComSpread
 Imports MySql.Data.MySqlClient
 
 Partial Public Class PaymentForm

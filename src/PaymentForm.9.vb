@@ -1,9 +1,9 @@
 Option Explicit On
 Imports System.Drawing.Printing
-Imports cspDrawPrint.clsDrawPrint
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modComSpread
-Imports cspModCommon.clsCalcModule
+Imports pelnodexDrawPrint.clsDrawPrint
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modComSpread
+Imports pelnodexModCommon.clsCalcModule
 Imports FarPoint.Win.Spread
 Imports DevComponents.AdvTree
 Imports MySql.Data.MySqlClient

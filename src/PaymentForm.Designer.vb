@@ -36,7 +36,7 @@ Partial Class PaymentForm
         Me.SubCategoryCombo = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.cmbIbWesnGu = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.cmbGubun = New DevComponents.DotNetBar.Controls.ComboBoxEx()
-        Me.cmbJinchal = New cspControls.ComboCheckList()
+        Me.cmbJinchal = New pelnodexControls.ComboCheckList()
         Me.txtSuname = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.txtChart = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.cmdSearch = New DevComponents.DotNetBar.ButtonX()
@@ -567,7 +567,7 @@ Partial Class PaymentForm
         Me.cmbJinchal.Location = New System.Drawing.Point(203, 6)
         Me.cmbJinchal.Name = "cmbJinchal"
         Me.cmbJinchal.ReadOnly = True
-        Me.cmbJinchal.Set_AutoText = cspControls.ComboCheckList.Set_AutoTextValues.[Nothing]
+        Me.cmbJinchal.Set_AutoText = pelnodexControls.ComboCheckList.Set_AutoTextValues.[Nothing]
         Me.cmbJinchal.Size = New System.Drawing.Size(117, 20)
         Me.cmbJinchal.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.cmbJinchal.TabIndex = 34

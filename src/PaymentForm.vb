@@ -2,8 +2,8 @@ Option Strict On
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.SuperGrid
 Imports FarPoint.Win.Spread
-Imports cspControls
-Imports cspControls.modCommon
+Imports pelnodexControls
+Imports pelnodexControls.modCommon
 Imports ConvenientLib
 
 Imports ConvenientLib.JsonFile
@@ -26,7 +26,7 @@ Partial Public Class PaymentForm
     Friend WithEvents SprSn_사유별 As FarPoint.Win.Spread.SheetView
     Friend WithEvents SprSn_통장수납대장 As FarPoint.Win.Spread.SheetView
     Friend WithEvents btnBigup As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents cmbJinchal As cspControls.ComboCheckList
+    Friend WithEvents cmbJinchal As pelnodexControls.ComboCheckList
     Friend WithEvents lnkChk3 As LinkLabel
     Friend WithEvents lnkChk2 As LinkLabel
     Friend WithEvents lnkChk1 As LinkLabel
@@ -57,7 +57,7 @@ Partial Public Class PaymentForm
     ''' <summary>
     ''' This is Friend, so other code in the assembly can set it before the form is shown.
     ''' </summary>
-    Friend _currentUser As cspVarSetup.clsVarSetup.userRecord
+    Friend _currentUser As pelnodexVarSetup.clsVarSetup.userRecord
 
     ''' <summary>
     ''' This is Friend, so other code in the same assembly can read and change it, not just this

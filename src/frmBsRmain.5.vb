@@ -3,18 +3,18 @@ Option Explicit On
 Imports FarPoint.Win
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
-Imports cspControls.UTIL01
-Imports cspControls.ControlScreen
-Imports cspModels.DbRecords
-Imports cspCalculateStructure.StructCalculate
-Imports cspVarSetup.Variables
-Imports cspModCommon.modCommon.ComFunc
-Imports cspModCommon.modPrint.PrtFunc
-Imports cspModComSpread
-Imports cspModCommon
+Imports pelnodexControls.UTIL01
+Imports pelnodexControls.ControlScreen
+Imports pelnodexModels.DbRecords
+Imports pelnodexCalculateStructure.StructCalculate
+Imports pelnodexVarSetup.Variables
+Imports pelnodexModCommon.modCommon.ComFunc
+Imports pelnodexModCommon.modPrint.PrtFunc
+Imports pelnodexModComSpread
+Imports pelnodexModCommon
 Imports DevComponents.DotNetBar
 Imports ConvenientLib
-Imports cspRefInterface.API
+Imports pelnodexRefInterface.API
 Imports welvaVik.frmBsRmain.WonmuVariables
 
 Partial Public Class frmBsRmain

@@ -1,19 +1,19 @@
-Imports cspModels.ObjectModels
-Imports cspModels.DataModels
+Imports pelnodexModels.ObjectModels
+Imports pelnodexModels.DataModels
 Imports System.Data.SqlClient
-Imports cspModCommon
-Imports cspModCommon.DataBaseConn
+Imports pelnodexModCommon
+Imports pelnodexModCommon.DataBaseConn
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.Model
 Imports FarPoint.Win.Spread.DrawingSpace
 Imports DevComponents.DotNetBar
-Imports cspCalculateStructure.clsStructureCal
+Imports pelnodexCalculateStructure.clsStructureCal
 
-Imports cspControls.clsControls.ucStrBs
-Imports cspControls.clsControls.ucRenConfirm
-Imports cspControls.clsControls.ucReNewanConFirm
-Imports cspControls.clsControls.ucRuleConfirm
-Imports cspDrawPrint
+Imports pelnodexControls.clsControls.ucStrBs
+Imports pelnodexControls.clsControls.ucRenConfirm
+Imports pelnodexControls.clsControls.ucReNewanConFirm
+Imports pelnodexControls.clsControls.ucRuleConfirm
+Imports pelnodexDrawPrint
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmBsRmain
@@ -53,7 +53,7 @@ Partial Public Class frmBsRmain
     Friend WithEvents sprBs_Sheet4 As FarPoint.Win.Spread.SheetView
     Friend WithEvents sprBs_Sheet5 As FarPoint.Win.Spread.SheetView
 
-    Public mUsrR As cspVarSetup.clsVarSetup.userRecord  '매 폼마다 사용자 정보 전달해줘야 함.
+    Public mUsrR As pelnodexVarSetup.clsVarSetup.userRecord  '매 폼마다 사용자 정보 전달해줘야 함.
     Dim PrintSetting As System.Drawing.Printing.PrinterSettings
 
     ''' <summary>

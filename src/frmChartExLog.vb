@@ -1,6 +1,6 @@
-Imports cspModCommon.modCommon
-Imports cspModComSpread
-Imports cspModComSpread.modComSpread
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread
+Imports pelnodexModComSpread.modComSpread
 Imports FarPoint.Win.Spread
 
 Public Class frmChartExLog

@@ -1,6 +1,6 @@
-Imports cspCalculateStructure.modCalculate
-Imports cspCalculateStructure.TeethStructure
-Imports cspCalculateStructure.TableClass
+Imports pelnodexCalculateStructure.modCalculate
+Imports pelnodexCalculateStructure.TeethStructure
+Imports pelnodexCalculateStructure.TableClass
 
 Partial Public Class frmChartExchange
     Inherits System.Windows.Forms.Form

@@ -1,14 +1,14 @@
 Imports DevExpress.XtraBars
 
-Imports cspControls.clsCurrStyle
-Imports cspCalculateStructure.clsEncrypt
-Imports cspModComSpread.modComSpread
-Imports cspRefInterface.modInt
-Imports cspModCommon.xModCommon
-Imports cspModCommon.basDateTime
-Imports cspModCommon.modFiles
-Imports cspDrawPrint.modPrint
-Imports cspVarSetup.CspVarSetting
+Imports pelnodexControls.clsCurrStyle
+Imports pelnodexCalculateStructure.clsEncrypt
+Imports pelnodexModComSpread.modComSpread
+Imports pelnodexRefInterface.modInt
+Imports pelnodexModCommon.xModCommon
+Imports pelnodexModCommon.basDateTime
+Imports pelnodexModCommon.modFiles
+Imports pelnodexDrawPrint.modPrint
+Imports pelnodexVarSetup.CspVarSetting
 
 Imports DevExpress.XtraSpreadsheet
 Imports DevExpress.Spreadsheet

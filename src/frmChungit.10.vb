@@ -1,8 +1,8 @@
 Imports System.Windows.Forms
 Imports FarPoint.Win.Spread
 Imports FarPoint.Excel
-Imports cspModCommon
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
 
 Partial Public Class frmChungit
     Inherits DevExpress.XtraEditors.XtraForm

@@ -1,6 +1,6 @@
 Option Explicit On
 Option Strict Off
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 
 Partial Public Class frmChungit
     Inherits DevExpress.XtraEditors.XtraForm

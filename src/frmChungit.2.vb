@@ -3,22 +3,22 @@ Option Explicit On
 
 Imports FarPoint.Win.Spread.CellType
 Imports ClosedXML.Excel
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexCalculateStructure.clsCalculateStructure
 Imports FarPoint.Win.Spread
 Imports ConvenientLib
 Imports DevComponents.DotNetBar
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modComSpread
-Imports cspModels
-Imports cspModels.CommonData.전산망보고작업
-Imports cspModels.withDefault.민원서류작업
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modComSpread
+Imports pelnodexModels
+Imports pelnodexModels.CommonData.전산망보고작업
+Imports pelnodexModels.withDefault.민원서류작업
 Imports CommonLib
 Imports DevExpress.Emf
 Imports DevExpress.CodeParser
 Imports FarPoint.Win.Spread.Model
 Imports FarPoint.Win.Spread.Design
 Imports DevExpress.Utils
-Imports cspModels.appData
+Imports pelnodexModels.appData
 
 Partial Public Class frmChungit
     Inherits DevExpress.XtraEditors.XtraForm

@@ -1,6 +1,6 @@
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModels
-Imports cspModCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModels
+Imports pelnodexModCommon
 Imports FarPoint.Win
 Imports DevExpress.XtraEditors
 

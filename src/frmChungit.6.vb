@@ -5,14 +5,14 @@ Imports FarPoint.Win.Spread.Model
 Imports FarPoint.Win.Spread.CustomMessageBox
 Imports System.Data.SqlClient
 Imports System.Runtime.InteropServices
-Imports cspCalculateStructure.clsCalculate
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modSpdCommon
-Imports cspRefInterface.clsInput
-Imports cspRefInterface.clsInterface
+Imports pelnodexCalculateStructure.clsCalculate
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modSpdCommon
+Imports pelnodexRefInterface.clsInput
+Imports pelnodexRefInterface.clsInterface
 Imports System.Data.OleDb
-Imports cspDrawPrint.clsRemote
-Imports cspDrawPrint.clsDbInfo
+Imports pelnodexDrawPrint.clsRemote
+Imports pelnodexDrawPrint.clsDbInfo
 
 
 Partial Public Class frmChungit

@@ -2,7 +2,7 @@ Imports FarPoint.Win.Spread.CellType
 Imports FarPoint.Win.Spread
 Imports DevComponents.DotNetBar
 Imports ConvenientLib
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 
 Partial Public Class frmChungit
     Inherits DevExpress.XtraEditors.XtraForm

@@ -4,7 +4,7 @@ Option Explicit On
 Imports FarPoint.Win
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
-Imports cspModCommon
+Imports pelnodexModCommon
 
 Partial Public Class frmChungit
     Inherits DevExpress.XtraEditors.XtraForm

@@ -5,8 +5,8 @@ Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
 Imports FarPoint.Win
 
-Imports cspCalculateStructure
-Imports cspModCommon
+Imports pelnodexCalculateStructure
+Imports pelnodexModCommon
 Imports MySql.Data.MySqlClient
 
 Partial Public Class frmChungit
@@ -282,7 +282,7 @@ Partial Public Class frmChungit
     ''' </summary>
     ''' <param name="itR"></param>
     ''' <param name="nowStatus"></param>
-    Private Sub patientStatusSave(itR As cspCalculateStructure.clsCalculateStructure.itRecord, Optional nowStatus As Boolean = False)
+    Private Sub patientStatusSave(itR As pelnodexCalculateStructure.clsCalculateStructure.itRecord, Optional nowStatus As Boolean = False)
         Dim SQL As String
         Dim OK As Boolean
         Dim psR As New patientStatusRecord()

@@ -1,5 +1,5 @@
-Imports cspModCommon
-Imports cspCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
 Imports MySql.Data.MySqlClient
 Partial Public Class frmCodeConv
     Inherits DevComponents.DotNetBar.OfficeForm

@@ -1,9 +1,9 @@
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
-Imports cspModels
-Imports cspModCommon
-Imports cspModComSpread
-Imports cspRefInterface
+Imports pelnodexModels
+Imports pelnodexModCommon
+Imports pelnodexModComSpread
+Imports pelnodexRefInterface
 Imports ConvenientLib.Extensions
 
 Partial Public Class frmCodeConv
@@ -121,7 +121,7 @@ Partial Public Class frmCodeConv
                     jy_Mcode = Trim(Dr("jy_mcode") & "")
 
                     '<< 이력에 관한 분류 >>
-                    tTbl = cspModCommon.modCommon.HistoryTableNameSeek(tChart, tHanbang)
+                    tTbl = pelnodexModCommon.modCommon.HistoryTableNameSeek(tChart, tHanbang)
 
                     ' The name is the latest jk_kormyung with jk_ymd on or before this row's date.
                     ' Once set it stays in uRec, so later rows reuse the name found for the first
@@ -159,7 +159,7 @@ Partial Public Class frmCodeConv
                                 ' mcode "30" to "32" keeps uRec.nMCode; for example "29" or "33"
                                 ' triggers the br_code lookup ("14" plus jy_yongbup).
                                 If Trim(jy_Hcode) <> "04" OrElse Trim(jy_Mcode) < "30" OrElse Trim(jy_Mcode) > "32" Then
-                                    tMCode = cspModCommon.BrData.GetModel("br_mcode", $"AND br_code = '14{SqlText(ChoBooTbl)}'", tHanbang).mcode
+                                    tMCode = pelnodexModCommon.BrData.GetModel("br_mcode", $"AND br_code = '14{SqlText(ChoBooTbl)}'", tHanbang).mcode
                                 End If
                                 ' A blank lookup result falls back to the new record's mcode.
                                 If Trim(tMCode) = "" Then tMCode = uRec.nMCode
@@ -230,7 +230,7 @@ Partial Public Class frmCodeConv
                                 cSql = cSql & " WHERE ch_jyauto = " & tAuto & " "
                                 cSql = cSql & " AND ch_ymd = '" & SqlText(tYmd) & "' "
 
-                                modCommon.My_EXECUTE(myCon, cSql, cspModCommon.modCommon.WSREC.DBDir)
+                                modCommon.My_EXECUTE(myCon, cSql, pelnodexModCommon.modCommon.WSREC.DBDir)
 
                                 Select Case Trim(jBcode)
                                     Case "03"
@@ -243,7 +243,7 @@ Partial Public Class frmCodeConv
                                         ' MID is 1-based, so characters 21 to 28 of la_key must
                                         ' hold the same 8-character date as jy_ymd.
                                         cSql = cSql & " AND MID(la_key, 21, 8) = '" & SqlText(tYmd) & "' "
-                                        modCommon.My_EXECUTE(myCon, cSql, cspModCommon.modCommon.WSREC.DBDir)
+                                        modCommon.My_EXECUTE(myCon, cSql, pelnodexModCommon.modCommon.WSREC.DBDir)
                                     Case "04"           '외래진료 구분(2010.02.22 : 명칭 변경 처리)
                                         ptListConv(chTbl, tChart, tYmd, tAuto, uRec.nCode, uRec.nName)  '환자리스트 처리한다.
                                 End Select
@@ -258,7 +258,7 @@ Partial Public Class frmCodeConv
                                     cSql = cSql & " WHERE md_chart = '" & SqlText(tChart) & "' "
                                     cSql = cSql & " AND md_ymd = '" & SqlText(tYmd) & "' "
                                     cSql = cSql & " AND md_jyauto = " & tAuto & " "
-                                    modCommon.My_EXECUTE(myCon, cSql, cspModCommon.modCommon.WSREC.DBDir)
+                                    modCommon.My_EXECUTE(myCon, cSql, pelnodexModCommon.modCommon.WSREC.DBDir)
                                 End If
                         End Select
 
@@ -283,7 +283,7 @@ Partial Public Class frmCodeConv
                         ' finds nothing left to change.
                         cSql = cSql & " AND dd_code = '" & SqlText(uRec.oCode) & "' "
 
-                        modCommon.My_EXECUTE(myCon, cSql, cspModCommon.modCommon.WSREC.DBDir)
+                        modCommon.My_EXECUTE(myCon, cSql, pelnodexModCommon.modCommon.WSREC.DBDir)
                     End If
 
                     lblInfo.Text = Trim(uRec.oCode) & ":" & Trim(tYmd) & " => " & Trim(uRec.nCode) & ":" & Trim(tYmd)
@@ -358,7 +358,7 @@ Partial Public Class frmCodeConv
                                 If Trim(ChoBooTbl) <> "" Then
                                     ' Unlike the first pass, the lookup here has no exception for
                                     ' mcodes "30" to "32".
-                                    tMCode = cspModCommon.BrData.GetModel("br_mcode", $"AND br_code = '14{SqlText(ChoBooTbl)}'", tHanbang).mcode
+                                    tMCode = pelnodexModCommon.BrData.GetModel("br_mcode", $"AND br_code = '14{SqlText(ChoBooTbl)}'", tHanbang).mcode
 
                                     If Trim(tMCode) = "" Then tMCode = uRec.nMCode
                                 End If
@@ -387,7 +387,7 @@ Partial Public Class frmCodeConv
                         cSql = cSql & " jy_mcode = '" & SqlText(tMCode) & "' "
                         cSql = cSql & " WHERE jy_auto = " & tAuto & " "
 
-                        cspModCommon.modCommon.My_EXECUTE(myCon, cSql, dbName)
+                        pelnodexModCommon.modCommon.My_EXECUTE(myCon, cSql, dbName)
 
                         lblInfo.Text = Trim(uRec.oCode) & ":" & Trim(tYmd) & " => " & Trim(uRec.nCode) & ":" & Trim(tYmd)
                         Bar.Value = (Cnt / nCnt) * 100
@@ -424,7 +424,7 @@ Continue01:
                "            AND ch_gubun = '04' " & vbCrLf & _
                "            AND ch_dc <> '1' "
 
-        Dt = modCommon.My_SELECT(myCon, sSql, cspModCommon.modCommon.WSREC.DBDir)
+        Dt = modCommon.My_SELECT(myCon, sSql, pelnodexModCommon.modCommon.WSREC.DBDir)
         If Dt.Rows.Count < 1 Then
             Dt.Dispose()
             Dt = Nothing
@@ -441,7 +441,7 @@ Continue01:
                "            AND pl_chauto = " & sAuto & " " & vbCrLf & _
                "            AND pl_dc <> '1' "
 
-        modCommon.My_EXECUTE(myCon, sSql, cspModCommon.modCommon.WSREC.DBDir)
+        modCommon.My_EXECUTE(myCon, sSql, pelnodexModCommon.modCommon.WSREC.DBDir)
 
         Dt.Dispose()
         Dt = Nothing

@@ -1,5 +1,5 @@
-Imports cspDrawPrint.clsDrawPrint
-Imports cspModCommon.modCommon ' 공통 모듈 가져오기
+Imports pelnodexDrawPrint.clsDrawPrint
+Imports pelnodexModCommon.modCommon ' 공통 모듈 가져오기
 Imports MySql.Data.MySqlClient
 
 Partial Public Class frmPayList
@@ -11,7 +11,7 @@ Partial Public Class frmPayList
     ''' Draws the fixed labels of the confirmation form and fills them from pList. The font set
     ''' before each block applies to every text drawn after it.
     ''' </summary>
-    Private Sub Heading(ByVal dPrt As cspDrawPrint.clsDrawPrint)
+    Private Sub Heading(ByVal dPrt As pelnodexDrawPrint.clsDrawPrint)
         With pList
 
             dPrt.Font("돋움", 10, FontStyle.Bold)

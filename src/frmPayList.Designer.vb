@@ -74,7 +74,7 @@ Partial Class frmPayList
     Friend WithEvents PanelEx1 As DevComponents.DotNetBar.PanelEx
     Friend WithEvents cmdFind As DevComponents.DotNetBar.ButtonX
     Friend WithEvents StyleManager2 As DevComponents.DotNetBar.StyleManager
-    Public jusrR As cspVarSetup.clsVarSetup.userRecord
+    Public jusrR As pelnodexVarSetup.clsVarSetup.userRecord
     Friend WithEvents cmbYear As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents Label16 As Label
     Friend WithEvents chkSaupNum As RadioButton

@@ -5,8 +5,8 @@ Imports VB = Microsoft.VisualBasic
 Imports FarPoint.Win.Spread.CellType
 Imports FarPoint.Win.Spread
 Imports System.Math
-Imports cspModels.TryModel
-Imports cspModCommon
+Imports pelnodexModels.TryModel
+Imports pelnodexModCommon
 
 Partial Public Class frmPaySubmit
     Inherits DevComponents.DotNetBar.OfficeForm

@@ -1,4 +1,4 @@
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 Imports welvaVik.modPaySubmit
 
 Partial Public Class frmPaySubmit

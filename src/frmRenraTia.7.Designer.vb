@@ -1,7 +1,7 @@
 Partial Class FrmRenraTia
     Inherits DevComponents.DotNetBar.OfficeForm
 
-    Friend WithEvents cmdStart1 As cspControls.ButtonXP
+    Friend WithEvents cmdStart1 As pelnodexControls.ButtonXP
     Friend WithEvents cmdPrint As DevComponents.DotNetBar.ButtonX
     Friend WithEvents cmdPrinter As DevComponents.DotNetBar.ButtonX
     Friend WithEvents cmdExit As DevComponents.DotNetBar.ButtonX

@@ -33,7 +33,7 @@ Partial Class frmYeyakInsert
         Me.txtSayu = New DevComponents.DotNetBar.Controls.RichTextBoxEx()
         Me.cmsYkSayu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.fontCtr = New cspControls.userFontController()
+        Me.fontCtr = New pelnodexControls.userFontController()
         Me.cmbTime = New System.Windows.Forms.ComboBox()
         Me.dtiYmd = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
         Me.cmbSayuCode = New DevComponents.DotNetBar.Controls.ComboBoxEx()
@@ -548,7 +548,7 @@ Partial Class frmYeyakInsert
     Friend WithEvents ToolStripMenuItem2 As ToolStripMenuItem
     Friend WithEvents cmbTime As ComboBox
     Friend WithEvents btnChojinyk As DevComponents.DotNetBar.ButtonX
-    Friend WithEvents fontCtr As cspControls.userFontController
+    Friend WithEvents fontCtr As pelnodexControls.userFontController
     Friend WithEvents txtSayu As DevComponents.DotNetBar.Controls.RichTextBoxEx
     Public WithEvents btnSave As DevComponents.DotNetBar.ButtonX
 End Class

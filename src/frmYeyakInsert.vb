@@ -1,8 +1,8 @@
 Option Explicit On
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexVarSetup.clsVarSetup
 Imports MySql.Data.MySqlClient
-Imports cspModCommon
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon
+Imports pelnodexModCommon.modCommon
 Imports DevComponents.DotNetBar
 
 Public Class frmYeyakInsert

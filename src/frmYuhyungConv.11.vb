@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon.modCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon.modCommon
 
 Partial Public Class frmYuhyungConv
     Inherits DevComponents.DotNetBar.OfficeForm

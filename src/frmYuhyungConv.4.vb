@@ -2,8 +2,8 @@ Option Explicit On
 
 Imports MySql.Data.MySqlClient
 
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon.modCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon.modCommon
 Imports ConvenientLib.LibEnum
 
 
@@ -335,7 +335,7 @@ Partial Public Class frmYuhyungConv
 
             Return True
         Catch ex As Exception
-            Ref.CspLogs.LoggingErrorAsync(New Exception($"에러내용 : {ex.Message}{vbCrLf}해당월 : {Format(Val(Ym), "0000년 00월")}"))
+            Ref.PelnodexLogs.LoggingErrorAsync(New Exception($"에러내용 : {ex.Message}{vbCrLf}해당월 : {Format(Val(Ym), "0000년 00월")}"))
             motheConvEnd = False
             Return False
         End Try

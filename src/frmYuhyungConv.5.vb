@@ -1,9 +1,9 @@
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.CellType
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspDrawPrint.clsDrawPrintGrid
-Imports cspDrawPrint.clsDrawPrintGridChar
-Imports cspModCommon
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexDrawPrint.clsDrawPrintGrid
+Imports pelnodexDrawPrint.clsDrawPrintGridChar
+Imports pelnodexModCommon
 Imports System.Drawing.Printing
 Imports System.Math
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 
 Partial Public Class frmYuhyungConv
     Inherits DevComponents.DotNetBar.OfficeForm
@@ -10,13 +10,13 @@ Partial Public Class frmYuhyungConv
     ''' Moves the jc rows of the old visit (oJinchal, ojrAuto) to the visit in jrR. Returns False
     ''' and writes nothing when no source row matches.
     ''' </summary>
-    Private Function jcTableConv(jrR As cspCalculateStructure.clsCalculateStructure.jrRecord, clsCalculate As Object, ojrAuto As Double, oJinchal As String) As Boolean
+    Private Function jcTableConv(jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, clsCalculate As Object, ojrAuto As Double, oJinchal As String) As Boolean
         Dim SqlStr As String
         Dim RtnStr As String
         Dim ioResult As DataTable
         Dim jcDup As Integer
 
-        Dim jcR As cspCalculateStructure.clsCalculateStructure.jcRecord
+        Dim jcR As pelnodexCalculateStructure.clsCalculateStructure.jcRecord
 
         ' Each row gets the next dup after this seed. If jcDupSeek gives 3 and two rows are read,
         ' they get dup 4 and 5.
@@ -106,12 +106,12 @@ Partial Public Class frmYuhyungConv
     ''' Same move as jcTableConv for kb rows, but with no renumbering: each row keeps its gyobu.
     ''' Returns False when no source row matches.
     ''' </summary>
-    Private Function kbTableConv(jrR As cspCalculateStructure.clsCalculateStructure.jrRecord, clsCalculate As Object, ojrAuto As Double, oJinchal As String) As Boolean
+    Private Function kbTableConv(jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, clsCalculate As Object, ojrAuto As Double, oJinchal As String) As Boolean
         Dim SqlStr As String
         Dim RtnStr As String
         Dim ioResult As DataTable
 
-        Dim kbR As cspCalculateStructure.clsCalculateStructure.kbRecord
+        Dim kbR As pelnodexCalculateStructure.clsCalculateStructure.kbRecord
 
         SqlStr = " SELECT * FROM " & _beforeRecord.kbTable & " "
         SqlStr = SqlStr & " WHERE kb_saup = '" & SqlText(_beforeRecord.Saup) & "' "
@@ -234,11 +234,11 @@ Partial Public Class frmYuhyungConv
     End Function
 
 
-    Private Function jiTableConv(jrR As cspCalculateStructure.clsCalculateStructure.jrRecord, clsCalculate As Object, ojrAuto As Double, oJinchal As String) As Boolean
+    Private Function jiTableConv(jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, clsCalculate As Object, ojrAuto As Double, oJinchal As String) As Boolean
         Dim SqlStr As String
         Dim ioResult As DataTable
-        Dim jyR As cspCalculateStructure.clsCalculateStructure.jyRecord
-        jyR = New cspCalculateStructure.clsCalculateStructure.jyRecord
+        Dim jyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord
+        jyR = New pelnodexCalculateStructure.clsCalculateStructure.jyRecord
         Dim UpdateStr As String
         Dim Cont1 As Integer
         Dim Cont2 As Integer
@@ -346,8 +346,8 @@ Partial Public Class frmYuhyungConv
     ''' default). sy_username is the current USERNAME, sy_time comes from the database server's
     ''' clock, and most other sy columns are written as empty, 0 or NULL.
     ''' </summary>
-    Private Sub syTableInsert(dbName As String, jrR As cspCalculateStructure.clsCalculateStructure.jrRecord,
-                                jyR As cspCalculateStructure.clsCalculateStructure.jyRecord,
+    Private Sub syTableInsert(dbName As String, jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord,
+                                jyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord,
                                 syTable As String, jyDup As Integer, Optional Gubun As String = "A")
         Dim SqlStr As String
 

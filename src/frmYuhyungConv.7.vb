@@ -1,10 +1,10 @@
 Imports System.Data
 Imports System.Data.OleDb
-Imports cspCalculateStructure
+Imports pelnodexCalculateStructure
 Imports ConvenientLib
 
-Imports cspModCommon.modCommon
-Imports cspModComSpread.modCommSpd
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModComSpread.modCommSpd
 
 Imports DevComponents.DotNetBar
 Imports DevComponents.DotNetBar.SuperGrid
@@ -18,7 +18,7 @@ Partial Public Class frmYuhyungConv
     ''' so on) come from jrR, item fields come from jiR, and jy_dup comes from jiDup rather than
     ''' from the record.
     ''' </summary>
-    Private Sub jiTableInsert(jiR As cspCalculateStructure.clsCalculateStructure.jyRecord, jrR As cspCalculateStructure.clsCalculateStructure.jrRecord, dbName As String, jiTable As String, jiDup As Integer)
+    Private Sub jiTableInsert(jiR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, dbName As String, jiTable As String, jiDup As Integer)
         ' REPLACE deletes any existing row that has the same primary or unique key and inserts the
         ' new one, so a clash overwrites data instead of failing. The deleted row's auto id is not
         ' kept.
@@ -60,7 +60,7 @@ Partial Public Class frmYuhyungConv
     ''' column order. Etc6 to Etc20, the o* fields and the order fields sit in other positions, so
     ''' the two lists cannot be swapped.
     ''' </summary>
-    Private Sub jyTableInsert(dbName As String, jrR As cspCalculateStructure.clsCalculateStructure.jrRecord, jyR As cspCalculateStructure.clsCalculateStructure.jyRecord, jyTable As String, jyDup As Long)
+    Private Sub jyTableInsert(dbName As String, jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, jyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, jyTable As String, jyDup As Long)
         ' REPLACE here too, so a key clash replaces the existing detail row.
         Dim strSql As String = " REPLACE INTO " + jyTable + " "
         strSql += " ( jy_auto, jy_jrauto, jy_saup, jy_weibgu, jy_chart, jy_yuhyung, jy_jinchal, jy_dd, jy_ymd, jy_dup, jy_mcauto, jy_yscode, jy_myung, jy_gu, jy_wecode, jy_hcode, "

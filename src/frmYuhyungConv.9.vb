@@ -1,7 +1,7 @@
 Imports System.Math
 Imports DevComponents.DotNetBar
 Imports MySql.Data.MySqlClient
-Imports cspModCommon.modCommon
+Imports pelnodexModCommon.modCommon
 
 Partial Public Class frmYuhyungConv
 	Inherits DevComponents.DotNetBar.OfficeForm
@@ -19,7 +19,7 @@ Partial Public Class frmYuhyungConv
     ''' from the old jr/jy autos to the new ones. Returns False only for bCodes outside the allowed
     ''' set, and then the later steps are skipped.
     ''' </summary>
-    Private Function chTalbeConv(ByVal jrR As cspCalculateStructure.clsCalculateStructure.jrRecord, ByVal jyR As cspCalculateStructure.clsCalculateStructure.jyRecord, ByVal jyDup As Integer, oJrAuto As Double, ByVal oJinchal As String) As Boolean
+    Private Function chTalbeConv(ByVal jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, ByVal jyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, ByVal jyDup As Integer, oJrAuto As Double, ByVal oJinchal As String) As Boolean
         Dim jiTable As DataTable
         Dim sQuery As String
         Dim kumWhere1 As String
@@ -211,7 +211,7 @@ Partial Public Class frmYuhyungConv
 	''' For each old gd row of the visit, either moves it to the new visit or merges it into an
 	''' existing new-visit row with the same gubun and sebugubun. Always returns True.
 	''' </summary>
-	Private Function gdTableConv(ByVal ojrR As cspCalculateStructure.clsCalculateStructure.jrRecord, ByVal jrR As cspCalculateStructure.clsCalculateStructure.jrRecord, oJrAuto As Double, ByVal oJinchal As String) As Boolean
+	Private Function gdTableConv(ByVal ojrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, ByVal jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, oJrAuto As Double, ByVal oJinchal As String) As Boolean
 		Dim jgTable As DataTable = Nothing
 		Dim kumWhere As String = ""
 		Dim sQuery As String

@@ -63,7 +63,7 @@ Partial Public Class frmYuhyungConv
 
     Private _beforeRecord As yuhyungConvRecord
     Private _afterRecord As yuhyungConvRecord
-    Public yusrR As cspVarSetup.clsVarSetup.userRecord
+    Public yusrR As pelnodexVarSetup.clsVarSetup.userRecord
 
     ''' <summary>
     ''' InitializeComponent must run before any control field is used. Until it has run, every

@@ -1,6 +1,6 @@
-Imports cspModels
-Imports cspCalculateStructure.clsCalculateStructure
-Imports cspModCommon.modCommon
+Imports pelnodexModels
+Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports pelnodexModCommon.modCommon
 Imports MySql.Data.MySqlClient
 Public Class ichRepository
 
@@ -62,7 +62,7 @@ Public Class ichRepository
             consultTableUpdate = True
         Catch ex As Exception
             Dim sqlEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & strSql)
-            Ref.CspLogs.LoggingErrorAsync(sqlEx)
+            Ref.PelnodexLogs.LoggingErrorAsync(sqlEx)
             consultTableUpdate = False
         End Try
     End Function
@@ -91,7 +91,7 @@ Public Class ichRepository
             ichTableInsert = cnt
         Catch ex As Exception
             Dim sqlEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & strSql)
-            Ref.CspLogs.LoggingErrorAsync(sqlEx)
+            Ref.PelnodexLogs.LoggingErrorAsync(sqlEx)
             ichTableInsert = 0
         End Try
     End Function
@@ -136,7 +136,7 @@ Public Class ichRepository
             My_EXECUTE(myCon, strSql, WSREC.DBDir)
         Catch ex As Exception
             Dim sqlEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & strSql)
-            Ref.CspLogs.LoggingErrorAsync(sqlEx)
+            Ref.PelnodexLogs.LoggingErrorAsync(sqlEx)
         End Try
     End Sub
 
@@ -164,7 +164,7 @@ Public Class ichRepository
         Catch ex As Exception
             ' The full query text is logged with the error, and the caller only sees the result.
             Dim sqlEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & strSql)
-            Ref.CspLogs.LoggingErrorAsync(sqlEx)
+            Ref.PelnodexLogs.LoggingErrorAsync(sqlEx)
         End Try
     End Sub
 

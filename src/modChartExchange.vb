@@ -1,5 +1,5 @@
-Imports cspModCommon.modCommon
-Imports cspCalculateStructure
+Imports pelnodexModCommon.modCommon
+Imports pelnodexCalculateStructure
 
 Module modChartExchange
 

@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Text
 Imports ConvenientLib
 Imports MySql.Data.MySqlClient
-Imports cspModCommon.modCommon
-Imports cspCalculateStructure.modMain
+Imports pelnodexModCommon.modCommon
+Imports pelnodexCalculateStructure.modMain
 Imports Microsoft.VisualBasic.Interaction
 
 Module modPaySubmit

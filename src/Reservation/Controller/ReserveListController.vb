@@ -1,22 +1,22 @@
-Imports cspCalculateStructure.YeyakCalculate
-Imports cspModCommon
-Imports cspModCommon.BhData
-Imports cspModCommon.modCommon
-Imports cspModCommon.DoctorData
-Imports cspModCommon.DoctorData.Find
-Imports cspModCommon.ExamYk
-Imports cspModCommon.ExamYk.FindNaewon
-Imports cspModCommon.SilData
-Imports cspModCommon.YkData
-Imports cspModComSpread.modComSpread
-Imports cspVarSetup
+Imports pelnodexCalculateStructure.YeyakCalculate
+Imports pelnodexModCommon
+Imports pelnodexModCommon.BhData
+Imports pelnodexModCommon.modCommon
+Imports pelnodexModCommon.DoctorData
+Imports pelnodexModCommon.DoctorData.Find
+Imports pelnodexModCommon.ExamYk
+Imports pelnodexModCommon.ExamYk.FindNaewon
+Imports pelnodexModCommon.SilData
+Imports pelnodexModCommon.YkData
+Imports pelnodexModComSpread.modComSpread
+Imports pelnodexVarSetup
 Imports FarPoint.Win
 Imports FarPoint.Win.Spread
 Imports welvaVik.modWonmu
 Imports DevComponents.DotNetBar
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
-Imports cspRefInterface.Interfaces
+Imports pelnodexRefInterface.Interfaces
 
 Namespace Reservation.Controller
 Friend Class ReserveListController

@@ -1,0 +1,1 @@
+' The maker's shared libraries: see the README (lib/).

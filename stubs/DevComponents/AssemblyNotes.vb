@@ -1,0 +1,1 @@
+' Stand-in for DevComponents: see the README (stubs/).

@@ -1,0 +1,1 @@
+' Stand-in for DevExpress: see the README (stubs/).

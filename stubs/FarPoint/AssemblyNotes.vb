@@ -1,0 +1,1 @@
+' Stand-in for FarPoint: see the README (stubs/).

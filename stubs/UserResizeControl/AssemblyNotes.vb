@@ -1,0 +1,1 @@
+' Stand-in for UserResizeControl: see the README (stubs/).
