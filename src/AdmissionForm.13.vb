@@ -71,7 +71,7 @@ Partial Public Class AdmissionForm
                     mKijunymd = VB.Trim(VB.Replace(.GetText(irow, 1), "-", ""))
                     If VB.Trim(mKijunymd) = "" Then
                         If irow = 0 Then
-                            .Cells(irow, 0).Value = _billingRecord.Ibymd
+                            .Cells(irow, 1).Value = _billingRecord.Ibymd
                         Else
                             ' An empty start date on a later row is filled from newStartSeek
                             ' before any restriction lookup.

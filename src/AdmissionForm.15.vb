@@ -483,10 +483,4 @@ Partial Public Class AdmissionForm
         ds_prev = Nothing
     End Sub
 
-    Private Shared Function EscapeSqlValue(value As String) As String
-        ' Nothing becomes "" so callers can quote the result directly.
-        If value Is Nothing Then Return ""
-        Return MySqlHelper.EscapeString(value)
-    End Function
-
 End Class

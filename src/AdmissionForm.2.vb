@@ -23,7 +23,7 @@ Partial Public Class AdmissionForm
   ''' Writes the logout record only when the load step got a positive log id back, so a failed
   ''' login log never gets a matching logout.
   ''' </summary>
-  Private Sub FrmIb_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+  Private Sub FrmIb_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
     If CurrentUser.plogAuto > 0 Then
       LoginLogInsert_Out(CInt(CurrentUser.plogAuto))
     End If
@@ -31,10 +31,10 @@ Partial Public Class AdmissionForm
     Me.Dispose()
   End Sub
 
-  Private Sub FrmIb_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+  Private Sub FrmIb_KeyUp(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
   End Sub
 
-  Private Sub Frm입퇴원등록_Load(sender As Object, e As System.EventArgs)
+  Private Sub Frm입퇴원등록_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
     ' The "-f" tag is set on all three sheets before SpreadSetCursor runs on the form.
     sprChung.Tag = "-f"
     sprIb.Tag = "-f"

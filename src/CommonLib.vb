@@ -2,12 +2,12 @@ Imports DevExpressLib.ComboBoxEditL.Extensions
 
 Public Class CommonLib
     ''' <summary>
-    ''' Kinds other than 입원상태 add nothing to the drop-down.
+    ''' Kinds other than 입퇴원등록_결과 add nothing to the drop-down.
     ''' </summary>
     Public Shared Sub AddComboEdit(kind As EComboEdit, cmb As DevExpress.XtraEditors.ComboBoxEdit)
         Dim funcShell As New AddComboEdits(cmb)
         Select Case kind
-            Case EComboEdit.입원상태
+            Case EComboEdit.입퇴원등록_결과
                 funcShell.result()
         End Select
     End Sub

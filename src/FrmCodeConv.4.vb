@@ -362,12 +362,6 @@ NXT_R:
 
     End Function
 
-    Private Shared Function SqlText(ByVal value As String) As String
-        ' A Nothing value becomes an empty string before escaping. Every caller puts the result
-        ' inside single quotes.
-        Return Global.MySql.Data.MySqlClient.MySqlHelper.EscapeString(If(value, ""))
-    End Function
-
     ''' <summary>
     ''' Columns are found by header name, so renaming a sheet column breaks this lookup.
     ''' </summary>

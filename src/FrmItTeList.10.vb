@@ -189,7 +189,7 @@ Partial Public Class FrmItTeList
     Private Function ibwonCountStart() As Boolean
         Dim Ym As String = Format(dtpYm.Value, "yyyyMMdd")
         ' Holds the selected month itself as yyyyMM.
-        Dim prevYm As String = Left(Ym, 6)
+        Dim prevYm As String = Strings.Left(Ym, 6)
         ' Holds the month before the selected one as yyyyMM. Val and the "0000-00-00" format turn
         ' yyyyMMdd into a parsable date, and January rolls back to December of the year before.
         Dim nextMonthDate As String = Format(DateAdd("m", -1, Format(Val(Ym), "0000-00-00")), "yyyyMM")
@@ -209,7 +209,7 @@ Partial Public Class FrmItTeList
         Dim bshDs As DataSet = bshDataSetSetting()
         ' Only the first three characters of the ward text are used, matching the three-character
         ' ward comparison in bshWardCheck.
-        Dim nowYm As String = Left(cmbWard.Text, 3)
+        Dim nowYm As String = Strings.Left(cmbWard.Text, 3)
 
         Call ibwonCountClear()
 
@@ -288,7 +288,7 @@ Partial Public Class FrmItTeList
         End If
 
         jh.Ym = Ym
-        jh.Days = NalsuGaesan2(CInt(Val(Left(Ym, 4))), CInt(Val(Mid(Ym, 5, 2))))
+        jh.Days = NalsuGaesan2(CInt(Val(Strings.Left(Ym, 4))), CInt(Val(Mid(Ym, 5, 2))))
 
         Dim ii As Integer
         For ii = 1 To jh.Days
@@ -311,12 +311,12 @@ Partial Public Class FrmItTeList
 
             ymdRecord.Symd = ymdRecord.Ibymd
             ' A stay that began before this month is counted from day 1.
-            If Left(ymdRecord.Ibymd, 6) < Trim(Ym) Then
+            If Strings.Left(ymdRecord.Ibymd, 6) < Trim(Ym) Then
                 ymdRecord.Symd = Ym & "01"
             End If
             ymdRecord.Eymd = ymdRecord.Teymd
             ' An open stay, or one discharged after this month, is counted up to the last day.
-            If Trim(ymdRecord.Eymd) = "" Or Left(ymdRecord.Eymd, 6) > Trim(Ym) Then
+            If Trim(ymdRecord.Eymd) = "" Or Strings.Left(ymdRecord.Eymd, 6) > Trim(Ym) Then
                 ymdRecord.Eymd = Ym & jh.Days
             End If
             Call icsRecortSetting(jh, ymdRecord, bshDs, Ward)
@@ -375,7 +375,7 @@ Partial Public Class FrmItTeList
         If bshRows.Count = 0 Then
             bshWardCheck = False
         Else
-            bshWardCheck = (Left(Trim(bshRows(0)("bsh_bscode") & ""), 3) = Left(Ward, 3))
+            bshWardCheck = (Strings.Left(Trim(bshRows(0)("bsh_bscode") & ""), 3) = Strings.Left(Ward, 3))
         End If
         bshDt.Dispose()
         bshDt = Nothing

@@ -88,13 +88,13 @@ Partial Public Class FrmItTeList
         End With
 
         '----------------------------------------------------------
-        If Left(cmbGubun.Text, 2) = "00" Then
+        If Strings.Left(cmbGubun.Text, 2) = "00" Then
             strDocCode = Format(myVal(I), "00")
             JaeQuery(strDocCode)
         Else
             ' The first two characters of the combo text are taken as the code, so JinchalAdd and
             ' SaupAdd entries must start with a two-character code.
-            strDocCode = Left(cmbGubun.Text, 2)
+            strDocCode = Strings.Left(cmbGubun.Text, 2)
             JaeQuery(strDocCode)
         End If
 
@@ -157,7 +157,7 @@ Partial Public Class FrmItTeList
             ' Column 4 is read as a 10-character value such as "YYYY-MM-DD" and becomes
             ' "YYYYMMDD". Characters 5 and 8 are dropped, so any separator works but the length
             ' must be 10.
-            ptDate = Left(sView.GetText(e.Row, 4), 4) & Mid(sView.GetText(e.Row, 4), 6, 2) & Right(sView.GetText(e.Row, 4), 2)
+            ptDate = Strings.Left(sView.GetText(e.Row, 4), 4) & Mid(sView.GetText(e.Row, 4), 6, 2) & Strings.Right(sView.GetText(e.Row, 4), 2)
 
             ItWon.ItLoad(myCon, WSREC, WKSREC, ptID, _userRecord, ptDate, "", "", "", False, False)
 
@@ -194,7 +194,7 @@ Partial Public Class FrmItTeList
             Then
 
             ptID = sView.GetText(e.Row, 0)
-            ptDate = Left(sView.GetText(e.Row, 4), 4) & Mid(sView.GetText(e.Row, 4), 6, 2) & Right(sView.GetText(e.Row, 4), 2)
+            ptDate = Strings.Left(sView.GetText(e.Row, 4), 4) & Mid(sView.GetText(e.Row, 4), 6, 2) & Strings.Right(sView.GetText(e.Row, 4), 2)
 
             ' Unlike the admission and discharge sheets, this call passes the startup path and
             ' True in place of two empty strings.
@@ -231,7 +231,7 @@ Partial Public Class FrmItTeList
             Then
 
             ptID = sView.GetText(e.Row, 0)
-            ptDate = Left(sView.GetText(e.Row, 4), 4) & Mid(sView.GetText(e.Row, 4), 6, 2) & Right(sView.GetText(e.Row, 4), 2)
+            ptDate = Strings.Left(sView.GetText(e.Row, 4), 4) & Mid(sView.GetText(e.Row, 4), 6, 2) & Strings.Right(sView.GetText(e.Row, 4), 2)
 
             ItWon.ItLoad(myCon, WSREC, WKSREC, ptID, _userRecord, ptDate, "", "", "", False, False)
 

@@ -96,7 +96,7 @@ Partial Public Class FrmItTeList
         ' Exactly one filter is active at a time. The unused one is set to "00", which later
         ' checks treat as "no filter".
         If optSaup.Checked = True Then
-            IpSaup = Left(cmbGubun.Text, 2)
+            IpSaup = Strings.Left(cmbGubun.Text, 2)
             IpJinryo = "00"
             If Trim(IpSaup) = "" Then
                 Msg("사업자를 선택해주세요.!!!", MessageBoxButtons.OK, 1, "")
@@ -104,7 +104,7 @@ Partial Public Class FrmItTeList
                 Exit Function
             End If
         Else
-            IpJinryo = Left(cmbGubun.Text, 2)
+            IpJinryo = Strings.Left(cmbGubun.Text, 2)
             IpSaup = "00"
             If Trim(IpJinryo) = "" Then
                 Msg("진료실을 선택해주세요.!!!", MessageBoxButtons.OK, 1, "")
@@ -133,8 +133,8 @@ Partial Public Class FrmItTeList
             Exit Function
         Else
 
-            SBs = Left(cmbSBs.Text, 3)
-            EBs = Left(cmbEBs.Text, 3)
+            SBs = Strings.Left(cmbSBs.Text, 3)
+            EBs = Strings.Left(cmbEBs.Text, 3)
 
             ' A non-numeric start ward turns off the ward filter entirely by setting both bounds
             ' to "000", and the end ward is then ignored.
@@ -248,7 +248,7 @@ Partial Public Class FrmItTeList
                 ' SBs..EBs inclusive. For example, with 101..105, ward "103" passes and "106"
                 ' fails.
                 If Not (Trim(SBs) <> "000" And Trim(EBs) <> "000") OrElse
-                    Not (Left(bshItem.bscode, 3) < Trim(SBs) Or Left(bshItem.bscode, 3) > Trim(EBs)) Then
+                    Not (Strings.Left(bshItem.bscode, 3) < Trim(SBs) Or Strings.Left(bshItem.bscode, 3) > Trim(EBs)) Then
                     ' Clinic filter. In provider mode IpJinryo is "00" and everything passes;
                     ' otherwise the clinic taken from bsh must match exactly.
                     If Not (Trim(IpJinryo) <> "00" And Trim(IpJinryo) <> Trim(strJinchal)) Then
@@ -259,7 +259,7 @@ Partial Public Class FrmItTeList
                         strGubun = tR.Item("it_sex")
                         ' Age is calculated as of today, not as of the chosen range. Only the
                         ' first three characters of the result are converted to a number.
-                        strAge = Val(Left(modCommon.AgeCalculate(Format(DateTime.Now, "yyyyMMdd"), strBirthday), 3))
+                        strAge = Val(Strings.Left(modCommon.AgeCalculate(Format(DateTime.Now, "yyyyMMdd"), strBirthday), 3))
                         strJaizinFirst = tR.Item("wj_post")
                         strJaizinSecond = tR.Item("wj_chamgo")
                         strJaizinThird = tR.Item("wj_tel")
@@ -323,7 +323,7 @@ Partial Public Class FrmItTeList
                                 strBonin = tR.Item("it_ibtime")
                                 strBirthday = tR.Item("it_birthday")
                                 strGubun = tR.Item("it_sex")
-                                strAge = Val(Left(modCommon.AgeCalculate(Format(DateTime.Now, "yyyyMMdd"), strBirthday), 3))
+                                strAge = Val(Strings.Left(modCommon.AgeCalculate(Format(DateTime.Now, "yyyyMMdd"), strBirthday), 3))
 
                                 ChStartYmd = Trim(chR.Item("ch_startymd") & "")
                                 ChEndYmd = Trim(chR.Item("ch_endymd") & "")
@@ -369,7 +369,7 @@ Partial Public Class FrmItTeList
                                     ' earlier. A failure jumps to SkipCharts, which drops all
                                     ' remaining ich rows for the patient.
                                     If Trim(SBs) <> "000" Then
-                                        If Left(strBscode, 3) < SBs Or Left(strBscode, 3) > EBs Then
+                                        If Strings.Left(strBscode, 3) < SBs Or Strings.Left(strBscode, 3) > EBs Then
                                             GoTo SkipCharts
                                         End If
                                     End If
@@ -619,12 +619,12 @@ NextRecord:
             ' The filter code is read again from the selected item. Provider mode sums the three
             ' patient categories separately; clinic mode uses a single call.
             If optSaup.Checked = True Then
-                IpSaup = Left(cmbGubun.SelectedItem, 2)
+                IpSaup = Strings.Left(cmbGubun.SelectedItem, 2)
                 SumQuery("입원환자", IpSaup)
                 SumQuery("재원환자", IpSaup)
                 SumQuery("퇴원환자", IpSaup)
             Else
-                IpJinryo = Left(cmbGubun.SelectedItem, 2)
+                IpJinryo = Strings.Left(cmbGubun.SelectedItem, 2)
                 SumJinryo(IpJinryo)
             End If
 

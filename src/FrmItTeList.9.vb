@@ -89,13 +89,6 @@ Partial Public Class FrmItTeList
         sv = Nothing
     End Sub
 
-    ''' <summary>
-    ''' Doubles backslashes and single quotes so the value stays inside a quoted MySQL literal.
-    ''' </summary>
-    Private Shared Function SqlText(value As String) As String
-        Return Replace(Replace(value, "\", "\\"), "'", "''")
-    End Function
-
     Private Sub SaupKihoSeek(Chart As String, Yuhyung As String, Startymd As String, ByRef SaupKiho As String, ByRef SaupMyung As String)
         Dim SQL As String = ""
         Dim AdoData As DataTable

@@ -228,9 +228,6 @@ G00:
         End With
     End Sub
 
-    Private Function EscapeSqlValue(ByVal Value As Object) As String
-        Return MySql.Data.MySqlClient.MySqlHelper.EscapeString(Convert.ToString(Value))
-    End Function
 
     Private Function JoinEscapedSqlValues(ByVal Values As System.Collections.IEnumerable) As String
         Dim Parts As New System.Collections.Generic.List(Of String)

@@ -11,22 +11,6 @@ Imports pelnodexModComSpread
 Partial Public Class frmBsRmain
     Inherits DevComponents.DotNetBar.OfficeForm
 
-    ''' <summary>
-    ''' One row read by bsorRecordReadFromRs.
-    ''' </summary>
-    Private Structure bsorRecord
-        Dim BORitauto As Double
-        Dim BORitbscode As String
-        Dim BORitsuname As String
-        Dim BORitchart As String
-        Dim BORitibymd As String
-        Dim BORitteymd As String
-        Dim BORitjinchal As String
-        Dim BORitsex As String
-        Dim BORbscode As String
-        Dim BORbsgubun As String
-
-    End Structure
 
     ''' <summary>
     ''' CDbl and CStr throw on DBNull, so every column read here must be non-null. bs_gubun is read

@@ -7,12 +7,6 @@ Imports pelnodexCalculateStructure.clsCalculateStructure
 Partial Public Class frmChungit
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private Shared Function EscapeSqlValue(ByVal Value As String) As String
-        ' Backslashes are doubled because MySQL treats them as escapes inside quoted literals by
-        ' default. Quotes are doubled so that a value cannot close the literal.
-        Return Replace(Replace(Value, "\", "\\"), "'", "''")
-    End Function
-
     Private Sub ingComboAdd(ByVal Row As Integer)
         Dim WChuGb As String
         Dim WIc, Wgam, intIc, windaeSulbun, WyongdoCd As String

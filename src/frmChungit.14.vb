@@ -492,16 +492,6 @@ Partial Public Class frmChungit
         End If
     End Sub
 
-    ''' <summary>
-    ''' MySQL treats a backslash inside a quoted literal as an escape, so backslashes are doubled as
-    ''' well as quotes. Without that, a value ending in a backslash would escape the closing quote.
-    ''' Nothing becomes an empty string.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        If value Is Nothing Then Return ""
-        Return value.Replace("\", "\\").Replace("'", "''")
-    End Function
-
     Private Sub btnBSLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBSLoad.Click
         Dim sBsState As New FrmBsState
 

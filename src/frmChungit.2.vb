@@ -36,7 +36,7 @@ Partial Public Class frmChungit
         SprHeader_Ctrl(ItemSheet, 3, txtSteymd)
     End Sub
 
-    Private Sub frmChungit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmChungit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         SpreadSetCursor(Me)
 
@@ -195,7 +195,7 @@ Partial Public Class frmChungit
             .Add("1 유형변경퇴원")
         End With
 
-        Ibymd()
+        Ibymd("")
 
         ' This is set after all combos are filled. Setting it can raise TextChanged, which reloads
         ' the list for the active sheet.
@@ -335,7 +335,7 @@ Partial Public Class frmChungit
         End With
     End Sub
 
-    Private Sub cmbYuhyung_Click()
+    Private Sub cmbYuhyung_Click() Handles InsuranceTypeCombo.SelectionChangeCommitted
         Dim sheetIdx As Integer = ItemSheet.ActiveSheetIndex
         Listgo("", "", sheetIdx, "")
     End Sub
@@ -364,6 +364,17 @@ Partial Public Class frmChungit
                 yongsuPrint(row)
             Case Else
         End Select
+    End Sub
+
+    Private Sub 영수증_Click(sender As Object, e As EventArgs) Handles 영수증.Click
+        mnuYongsu_Click(1)
+    End Sub
+
+    ''' <summary>
+    ''' Hides the active line as the Delete key does in column 0; itSave deletes hidden lines.
+    ''' </summary>
+    Private Sub 줄삭제_Click(sender As Object, e As EventArgs) Handles 줄삭제.Click
+        sprChung.ActiveSheet.Rows(sprChung.ActiveSheet.ActiveRowIndex).Visible = False
     End Sub
 
     Private Sub dtpYmd_TextChanged(sender As Object, e As EventArgs) Handles YmdPicker.TextChanged

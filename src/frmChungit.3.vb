@@ -37,7 +37,7 @@ Partial Public Class frmChungit
         With sprChung.ActiveSheet
             Auto = 0
             ' A blank or non-numeric key leaves Auto at 0, so nothing is logged or deleted.
-            If IsNumeric(.GetText(Row, 19)) = True Then Auto = CDbl(.GetText(Row, 19))
+            If IsNumeric(.GetText(Row, 20)) = True Then Auto = CDbl(.GetText(Row, 20))
         End With
 
         ' Marks the log row cancelled before deleting the billing row. Each statement has its own

@@ -672,8 +672,4 @@ changingNext:
         End If
 
     End Sub
-
-    Private Function SqlText(ByVal value As String) As String
-        Return MySql.Data.MySqlClient.MySqlHelper.EscapeString("" & value)
-    End Function
 End Class

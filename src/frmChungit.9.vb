@@ -181,6 +181,19 @@ Partial Public Class frmChungit
         txtSBs.Text = Right(strBsItLoad, 2)
     End Sub
 
+    ''' <summary>
+    ''' Shows the bed state list and returns the chosen bed code, or "" when none was chosen.
+    ''' </summary>
+    Private Function bsItLoad() As String
+        Dim bsCode As String = ""
+        Try
+            Call New clsWonmu().BsStateLoad(myCon, WSREC, "", "", 0, True, bsCode, CurrentUser, Application.StartupPath, Format(Now(), "yyyyMMdd"), False)
+        Catch ex As Exception
+            DevComponents.DotNetBar.MessageBoxEx.Show(ex.Message)
+        End Try
+        Return bsCode
+    End Function
+
     Private Sub TxtLbs_GotFocus(sender As Object, e As EventArgs) Handles txtLBs.GotFocus, txtLBs.MouseDown
         txtLBs.SelectionStart = 0
         txtLBs.SelectionLength = Len(txtLBs.Text)
@@ -207,6 +220,17 @@ Partial Public Class frmChungit
     Private Sub TxtMbs_GotFocus(sender As Object, e As EventArgs) Handles txtMBs.GotFocus, txtMBs.MouseDown
         txtMBs.SelectionStart = 0
         txtMBs.SelectionLength = Len(txtMBs.Text)
+    End Sub
+
+    Private Sub TxtMbs_KeyDown(sender As Object, e As KeyEventArgs) Handles txtMBs.KeyDown
+        Select Case e.KeyCode
+            Case System.Windows.Forms.Keys.Return, System.Windows.Forms.Keys.Down, System.Windows.Forms.Keys.Right
+                ' The room number is padded to four digits, the middle part of the 3/4/2 bed code.
+                txtMBs.Text = Format(Val(txtMBs.Text), "0000")
+                txtSBs.Focus()
+            Case System.Windows.Forms.Keys.Up
+                txtChamgo.Focus()
+        End Select
     End Sub
 
     Private Sub TxtName_GotFocus(sender As Object, e As EventArgs) Handles txtName.GotFocus

@@ -219,6 +219,8 @@ Partial Public Class frmChungit
                 .Cells(i, 10).Value = Trim(dr("sn_cashyonggubun") & "")
                 .Cells(i, 11).Value = Trim(dr("sn_sinbunnum") & "")
                 .Cells(i, 12).Value = Trim(dr("sn_cashyongnum") & "")
+                .Cells(i, 15).Value = Auto
+                .Cells(i, 16).Value = sDoc
 
                 ' Receipts with sunapgu "5" are subtracted from the running total. Every other
                 ' type is added.

@@ -569,9 +569,5 @@ Partial Public Class frmPaySubmit
         End If
     End Sub
 
-    Private Function SqlEscape(ByVal value As String) As String
-        ' Concatenating with "" turns Nothing into an empty string before escaping.
-        Return MySql.Data.MySqlClient.MySqlHelper.EscapeString(value & "")
-    End Function
 
 End Class

@@ -70,15 +70,6 @@ Partial Public Class frmYuhyungConv
     End Structure
 
     ''' <summary>
-    ''' The backslash is doubled as well as the quote because MySQL treats it as an escape inside
-    ''' string literals; a value ending in \ would otherwise swallow the closing quote. Example:
-    ''' a'b\ becomes a''b\\.
-    ''' </summary>
-    Private Shared Function SqlText(ByVal value As String) As String
-        Return Replace(Replace(value, "\", "\\"), "'", "''")
-    End Function
-
-    ''' <summary>
     ''' Moves every chunalist row of the old visit ojrR onto jrR's saup, weibgu, yuhyung and
     ''' jinchal, while chart and date stay as they are. Returns False only when no row matched.
     ''' </summary>

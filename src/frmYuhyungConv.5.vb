@@ -13,7 +13,7 @@ Partial Public Class frmYuhyungConv
 
     Private Function jrTableConv(ByVal ojrR As jrRecord,
                                  ByVal dR As DataRow,
-                                 ByVal clsCalculate) As jrRecord
+                                 ByVal clsCalculate As Object) As jrRecord
         Dim tbl As DataTable
         Dim sql, SqlStmt As String
         Dim jrR As jrRecord
@@ -189,7 +189,7 @@ Partial Public Class frmYuhyungConv
         tbl = Nothing
     End Function
 
-    Private Function jsTableConv(ByVal jrR As jrRecord, ByVal clsCalculate, ByRef jsR() As jsRecord, ByVal ojrAuto As Double, ByVal oJinchal As String) As Boolean
+    Private Function jsTableConv(ByVal jrR As jrRecord, ByVal clsCalculate As Object, ByRef jsR() As jsRecord, ByVal ojrAuto As Double, ByVal oJinchal As String) As Boolean
         Dim tbl As DataTable
         Dim sql, SqlStmt As String
         Dim i, Dup As Integer

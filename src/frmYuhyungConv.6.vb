@@ -370,12 +370,4 @@ Partial Public Class frmYuhyungConv
         My_EXECUTE(myCon, SqlStr, dbName)
     End Sub
 
-    ''' <summary>
-    ''' Escapes the value for use inside a quoted MySQL literal, and Nothing becomes an empty
-    ''' string. Callers add the quotes themselves; numbers are joined into the SQL without it.
-    ''' </summary>
-    Private Shared Function SqlText(value As String) As String
-        Return MySql.Data.MySqlClient.MySqlHelper.EscapeString(If(value, ""))
-    End Function
-
 End Class

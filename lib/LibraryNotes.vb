@@ -1,1 +1,0 @@
-' The maker's shared libraries: see the README (lib/).

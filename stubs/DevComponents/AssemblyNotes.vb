@@ -1,1 +1,0 @@
-' Stand-in for DevComponents: see the README (stubs/).

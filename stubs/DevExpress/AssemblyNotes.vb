@@ -1,1 +1,0 @@
-' Stand-in for DevExpress: see the README (stubs/).

@@ -1,1 +1,0 @@
-' Stand-in for FarPoint: see the README (stubs/).

@@ -1,1 +1,0 @@
-' Stand-in for UserResizeControl: see the README (stubs/).

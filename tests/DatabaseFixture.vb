@@ -1,0 +1,34 @@
+' Opens the test database as the host does and hands the screens what the host hands them.
+Public Class DatabaseFixture
+    Public Const ConnectionText As String = "Server=127.0.0.1;Port=3306;Uid=welva;Pwd=welva;Database=welva;CharSet=utf8mb4;SslMode=None;AllowPublicKeyRetrieval=true"
+
+    Public ReadOnly Connection As MySqlConnection
+
+    Public Sub New()
+        Connection = New MySqlConnection(ConnectionText)
+        Connection.Open()
+    End Sub
+
+    Public Function Execute(sql As String, ParamArray values() As Object) As Integer
+        Using command As New MySqlCommand(sql, Connection)
+            For i = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return command.ExecuteNonQuery()
+        End Using
+    End Function
+
+    Public Function Scalar(sql As String, ParamArray values() As Object) As Object
+        Using command As New MySqlCommand(sql, Connection)
+            For i = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return command.ExecuteScalar()
+        End Using
+    End Function
+End Class
+
+<CollectionDefinition("Database", DisableParallelization:=True)>
+Public Class DatabaseCollection
+    Implements ICollectionFixture(Of DatabaseFixture)
+End Class
