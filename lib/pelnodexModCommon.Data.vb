@@ -312,6 +312,12 @@ Namespace pelnodexModCommon
         End Function
     End Class
 
+    Public Class ItData
+        Public Shared Function GetList(columns As String, condition As String) As List(Of ItModel)
+            Return ReadList(Of ItModel)("it", columns, condition)
+        End Function
+    End Class
+
     Public Class YkData
         Public Shared Function GetModel(columns As String, condition As String) As YkModel
             Return ReadModel(Of YkModel)("yk", columns, condition)

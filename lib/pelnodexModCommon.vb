@@ -204,6 +204,39 @@ Namespace pelnodexModCommon
             End Using
         End Function
 
+        ''' <summary>The rows of a query with @ parameters (@p0, @p1 … in the order of values).</summary>
+        Friend Function SeekRows(sql As String, db As String, ParamArray values() As Object) As DataTable
+            Dim dt As New DataTable
+            Using cmd = NewCommand(myCon, sql, db)
+                For i = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
+                Using adapter As New MySqlDataAdapter(cmd)
+                    adapter.Fill(dt)
+                End Using
+            End Using
+            Return dt
+        End Function
+
+        ''' <summary>
+        ''' A value made safe to stand between single quotes in SQL (quotes and backslashes escaped),
+        ''' cut to maxBytes bytes first (0: whole); Nothing and DBNull give "".
+        ''' </summary>
+        Public Function SqlStr(value As Object, Optional maxBytes As Integer = 0) As String
+            Dim text = If(value Is Nothing OrElse IsDBNull(value), "", CStr(value & ""))
+            If maxBytes > 0 Then text = HLeft(text, maxBytes).TrimEnd()
+            Return MySqlHelper.EscapeString(text)
+        End Function
+
+        ''' <summary>The picture that a blob column holds (the bytes of an image file); Nothing when empty.</summary>
+        Public Function ImgLoad(value As Object) As Image
+            Dim bytes = TryCast(value, Byte())
+            If bytes Is Nothing OrElse bytes.Length = 0 Then Return Nothing
+            Using stream As New MemoryStream(bytes), picture = Image.FromStream(stream)
+                Return New Bitmap(picture)
+            End Using
+        End Function
+
         ''' <summary>Byte-for-byte copy of a blob value as an SQL literal (NULL when empty).</summary>
         Public Function Blob_To_Str(value As Object) As String
             If value Is Nothing OrElse IsDBNull(value) Then Return "NULL"

@@ -1,7 +1,7 @@
 ' pelnodexVarSetup: the records that the host hands to every screen: the signed-in user with his
 ' rights for the open program (userRecord), the host's settings (SuRec, held by modCommon.WSREC),
 ' the per-business settings (KwaSuRec) and the groups of the base list (BaseListRecord, held by
-' modCommon.BaseListR). Records are structures: a copy is a copy, and Nothing gives an empty one.
+' modCommon.BaseListR). The records are structures: a copy is a copy, and Nothing gives an empty one.
 
 Namespace pelnodexVarSetup
 
@@ -28,9 +28,10 @@ Namespace pelnodexVarSetup
 
         ''' <summary>
         ''' The host's settings. DBDir is the main database, JinryoDir and MisDir the prefixes of the
-        ''' per-business treatment databases (prefix &amp; saup), DBEtc the database of change logs.
-        ''' SetupNNN are the numbered settings ("Y"/"N", dates as yyyyMMdd, codes); Local "M" marks
-        ''' the local site; Kiosk, HanbangYn, HanLocalYn, Jaboyn and PassYn are switches.
+        ''' per-business treatment databases (prefix &amp; saup), DBEtc the kind of database server
+        ''' ("3", "4"). SetupNNN are the numbered settings ("Y"/"N", dates as yyyyMMdd, codes); Local
+        ''' is the site's region code ("M" …); Kiosk, HanbangYn, HanLocalYn, Jaboyn and PassYn are switches;
+        ''' DdocdocUsePC "Y" chooses how the state of an app reservation is sent to the booking service.
         ''' </summary>
         Public Structure SuRec
             Public DBDir As String
@@ -44,6 +45,7 @@ Namespace pelnodexVarSetup
             Public HanLocalYn As Boolean
             Public Jaboyn As Boolean
             Public PassYn As Boolean
+            Public DdocdocUsePC As String
             Public JungmyungPrt As String
             Public Setup4 As String
             Public Setup14 As String
@@ -110,6 +112,8 @@ Namespace pelnodexVarSetup
                 Public 예약구분 As String = ""
                 ''' <summary>Reservations one room takes per hour; empty for no limit.</summary>
                 Public 예약인원 As String = ""
+                ''' <summary>Minutes between the time slots of the reservation list; empty for 30.</summary>
+                Public 예약현황시간간격 As String = ""
             End Class
 
             Public Class 검진실Group

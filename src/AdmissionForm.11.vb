@@ -76,16 +76,16 @@ Partial Public Class AdmissionForm
         txtSunap.Text = 0
         snTotal = 0
 
-        FromYear = Left(_billingRecord.Ibymd, 4)
+        FromYear = Strings.Left(_billingRecord.Ibymd, 4)
 
-        Do Until Trim(FromYear) > Left(LastYear, 4)
-            If Trim(FromYear) = Left(_billingRecord.Ibymd, 4) Then
+        Do Until Trim(FromYear) > Strings.Left(LastYear, 4)
+            If Trim(FromYear) = Strings.Left(_billingRecord.Ibymd, 4) Then
                 Symd = _billingRecord.Ibymd
-                If Trim(FromYear) <> Left(LastYear, 4) Then
+                If Trim(FromYear) <> Strings.Left(LastYear, 4) Then
                     ToYear = FromYear & "1231"
                 End If
             Else
-                If Trim(FromYear) = Left(LastYear, 4) Then
+                If Trim(FromYear) = Strings.Left(LastYear, 4) Then
                     Symd = FromYear & "0101"
                     ToYear = Trim(LastYear)
                 Else
@@ -358,11 +358,11 @@ Partial Public Class AdmissionForm
 
         With sprChung.ActiveSheet
 
-            habCode = Left(.Cells(Row, .Columns("유형").Index).Value, 2)
+            habCode = Strings.Left(.Cells(Row, .Columns("유형").Index).Value, 2)
 
             Ilja = Trim(.Cells(Row, .Columns("진료시작").Index).Value)
-            jinchal = Left(.Cells(Row, .Columns("과목").Index).Value, 2)
-            Sabun = Left(.Cells(Row, .Columns("사업").Index).Value, 2)
+            jinchal = Strings.Left(.Cells(Row, .Columns("과목").Index).Value, 2)
+            Sabun = Strings.Left(.Cells(Row, .Columns("사업").Index).Value, 2)
 
             ' With no type code the special-code cell keeps its current cell type.
             If Trim(habCode) <> "" Then
@@ -529,7 +529,7 @@ Partial Public Class AdmissionForm
     Private Sub cmbTermIndex_DropDown(sender As Object, e As EventArgs) Handles cmbTermIndex.DropDown
         Dim dayIndex As String
         ' Only the first character of the day-type combo picks the schedule list.
-        dayIndex = Left(cmbDayIndex.Text, 1)
+        dayIndex = Strings.Left(cmbDayIndex.Text, 1)
 
         Select Case Trim(dayIndex)
             Case "1", "2", "3"

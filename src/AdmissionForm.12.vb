@@ -17,7 +17,7 @@ Partial Public Class AdmissionForm
 
         ' sGrpCode holds the chart number in characters 1-8 and the admission date in 11-18.
         ' Characters 9-10 are skipped.
-        Dim sChart As String = Left(sGrpCode, 8)
+        Dim sChart As String = Strings.Left(sGrpCode, 8)
         Dim sIbYmd As String = Mid(sGrpCode, 11, 8)
 
         '차트번호로 입원환자의  등록정보를 로딩
@@ -89,13 +89,13 @@ Partial Public Class AdmissionForm
         Dim ObjSeek As Object = modCommon.DllReflection("cspSeek.dll", "clsSeek")
         ObjSeek.InjukSearch(modCommon.WSREC, modCommon.myCon, "수진자명", strCode, "")
 
-        sChart = Left(strCode, 8)
+        sChart = Strings.Left(strCode, 8)
 
         ' An empty chart means the search was cancelled. The load is then called with no admission
         ' date.
         If Trim(sChart) = "" Then Exit Sub
 
-        ibwonLoad(Left(sChart, 8), "", False)
+        ibwonLoad(Strings.Left(sChart, 8), "", False)
 
     End Sub
 
@@ -201,12 +201,12 @@ Partial Public Class AdmissionForm
         With sprChung.ActiveSheet
             ' Cells hold "code label" text, so the leading characters are the code. For example,
             ' "05 ..." gives "05".
-            Dim myYuhyung As String = Left(.Cells(Row, .Columns("유형").Index).Value, 2)
+            Dim myYuhyung As String = Strings.Left(.Cells(Row, .Columns("유형").Index).Value, 2)
             Dim myIlja As String = Trim(.Cells(Row, .Columns("진료시작").Index).Value)
-            Dim mySaup As String = Left(.Cells(Row, .Columns("사업").Index).Value, 2)
-            Dim myLtc As String = Left(.Cells(Row, .Columns("정액").Index).Value, 1)
-            Dim myKwamok As String = Left(.Cells(Row, .Columns("과목").Index).Value, 2)
-            Dim myVcode As String = Left(.Cells(Row, .Columns("특정기호").Index).Value, 4)
+            Dim mySaup As String = Strings.Left(.Cells(Row, .Columns("사업").Index).Value, 2)
+            Dim myLtc As String = Strings.Left(.Cells(Row, .Columns("정액").Index).Value, 1)
+            Dim myKwamok As String = Strings.Left(.Cells(Row, .Columns("과목").Index).Value, 2)
+            Dim myVcode As String = Strings.Left(.Cells(Row, .Columns("특정기호").Index).Value, 4)
 
             ' Clear the cell type first so that no stale list survives an early exit.
             .Cells(Row, .Columns("특정구분").Index).CellType = Nothing

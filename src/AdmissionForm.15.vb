@@ -163,7 +163,7 @@ Partial Public Class AdmissionForm
         Dim chart As String = txtChart.Text?.Trim()
         ' Lists other charts holding this bed with it_gubun other than '2'. The current chart is
         ' excluded so re-entering the same patient's bed doesn't conflict with itself.
-        Dim itList As List(Of ItModel) = ItData.GetList("it_chart, it_bscode",
+        Dim itList As List(Of ItModel) = pelnodexModCommon.ItData.GetList("it_chart, it_bscode",
             $"
             AND it_bscode = '{newBs}'
             AND it_chart <> '{EscapeSqlValue(chart)}'

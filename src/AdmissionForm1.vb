@@ -68,7 +68,7 @@ Partial Public Class AdmissionForm
         End Try
 
         If myTable.Rows.Count = 0 Then
-            jinchal = Left(cmbJin.Text, 2)
+            jinchal = Strings.Left(cmbJin.Text, 2)
         Else
             jinchal = Trim(myTable.Rows(0)("bsh_jinchal") & "")
         End If

@@ -33,7 +33,7 @@ Partial Public Class FrmByungsil
             Else
                 ' BscodeJinchal is the 9-character bed code followed by the 2-character jinchal
                 ' code. Changing the RPAD width in the query shifts both splits.
-                myData.bsCode = Left(bsCodejinchal, 9)
+                myData.bsCode = Strings.Left(bsCodejinchal, 9)
                 myData.Jinchal = Mid(bsCodejinchal, 10, 2)
             End If
             myData.Guardianname = Trim(myVal("it_guardianname") & "")
@@ -63,7 +63,7 @@ Partial Public Class FrmByungsil
     End Function
 
     Public Sub listLoad()
-        Dim sJinchal As String = Left(cmbJinchal.Text, 2)
+        Dim sJinchal As String = Strings.Left(cmbJinchal.Text, 2)
         ' A selection whose first two characters are not a positive number means no doctor filter.
         If Val(sJinchal) <= 0 Then sJinchal = ""
         Dim nYmd As String = Format(Now, "yyyyMMdd")

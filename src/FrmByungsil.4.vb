@@ -89,8 +89,33 @@ Partial Public Class FrmByungsil
 
   End Sub
 
+  ''' <summary>
+  ''' Prints the patient's name tag on the default printer: bed and chart, the name in large type,
+  ''' sex, age and admission date, doctor, department and type, remark and address, in a framed box.
+  ''' </summary>
   Private Sub NamePrint(nNames As NamesRecord)
-
+    Using doc As New Drawing.Printing.PrintDocument With {.DocumentName = "명찰 " & nNames.Chart}
+      AddHandler doc.PrintPage,
+        Sub(sender As Object, e As Drawing.Printing.PrintPageEventArgs)
+          Dim dp As New pelnodexDrawPrint.clsDrawPrint
+          dp.Set_Position(e, 20, 40, 10, 10)
+          dp.myDrawBox(0, 0, 18, 10)
+          For Each line In {2, 6, 7, 8, 9}
+            dp.myDrawBox(0, line, 18, line)
+          Next
+          dp.Font("돋움", 12)
+          dp.myCelText_ForVB("병실 " & nNames.Byungsil, 0, 2, 0, 9, "L", 10)
+          dp.myCelText_ForVB("등록번호 " & nNames.Chart, 0, 2, 9, 18, "R", 10)
+          dp.Font("돋움", 32, FontStyle.Bold)
+          dp.myCelText_ForVB(nNames.Suname, 2, 6, 0, 18, "C", 10, 0, Nothing, 0)
+          dp.Font("돋움", 11)
+          dp.myCelText_ForVB($"{nNames.Sex} / {nNames.Age}세   입원일자 {Format(myVal(nNames.Ibymd), "0000-00-00")}", 6, 7, 0, 18, "L", 10)
+          dp.myCelText_ForVB($"주치의 {nNames.jinchalMyung}   진료과 {nNames.Kwamyung}   {nNames.Yuhyungmyung}", 7, 8, 0, 18, "L", 10, 0, Nothing, 0)
+          dp.myCelText_ForVB("비고 " & nNames.Remark, 8, 9, 0, 18, "L", 10, 0, Nothing, 0)
+          dp.myCelText_ForVB($"주소 {nNames.Post} {nNames.Juso} {nNames.Bunji}", 9, 10, 0, 18, "L", 10, 0, Nothing, 0)
+        End Sub
+      doc.Print()
+    End Using
   End Sub
 
   Private Function PibonameSeek(Chart As String, Yuhyung As String, Ymd As String, Optional ByRef saupKiho As String = "") As String

@@ -5,7 +5,7 @@ Imports welvaVik.PrintDrawing
 Imports welvaVik.hwpman
 Imports pelnodexModels
 Imports pelnodexModCommon
-Imports pelnodexModCommon.modComSpread
+Imports pelnodexModComSpread.modComSpread
 Imports pelnodexControls
 Imports pelnodexModCommon.BsBaseData
 

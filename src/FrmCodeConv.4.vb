@@ -210,7 +210,7 @@ Partial Public Class frmCodeConv
                             If DbGubun = True Then codeConved = True
                         Case Else
                             lblInfor.Text = Format$(nYear, "0000") & "년 " & Format$(nMonth, "00") & "월 약수가코드 변환... "
-                            Call Transaction(myCon, Sub() ysCodeConv(dataGubun, jsyJsTbl, jsDbName, jsyJyTbl, jsyJiTbl, jsyChTbl, jsyLaTbl, sSaup, sWeibgu, InitJsYMD, InitbkJyYMD, sChart, tHanbang, DbGubun))
+                            Call Transaction(myCon, Sub() ysCodeConv(dataGubun, jsyJsTbl, jsyJyTbl, jsyJiTbl, jsyChTbl, jsyLaTbl, sSaup, sWeibgu, InitJsYMD, InitbkJyYMD, sChart, tHanbang, DbGubun))
                             If DbGubun = True Then codeConved = True
                     End Select
                 End If

@@ -231,7 +231,7 @@ Partial Class FrmItTeList
         For Each pair In {Tuple.Create(AdmissionSheet, sprIb_Sheet1, "입원"), Tuple.Create(StayingSheet, sprJae_Sheet1, "재원"), Tuple.Create(DischargeSheet, sprTe_Sheet1, "퇴원")}
             pair.Item2.SheetName = pair.Item3
             pair.Item1.Sheets.Add(pair.Item2)
-            SetColumns(pair.Item2, 0, listLabels, 75)
+            SetColumns(pair.Item2, 0, listLabels, 65)
         Next
         sprSum_Sheet1.SheetName = "집계"
         sprSum.Sheets.Add(sprSum_Sheet1)
@@ -268,7 +268,7 @@ Partial Class FrmItTeList
         Dim statLabels = {"일자", "병상수", "입원", "일반", "사망", "계", "재원", "가동율(%)", "회전율(%)"}
         For Each pair In {Tuple.Create(sprCust, sprCust_Sheet1), Tuple.Create(sprPrev, sprPrev_Sheet1), Tuple.Create(sprYear, sprYear_Sheet1)}
             pair.Item1.Sheets.Add(pair.Item2)
-            SetColumns(pair.Item2, 0, statLabels, 45)
+            SetColumns(pair.Item2, 0, statLabels, 48)
             SetStatRows(pair.Item2, {})
         Next
         ' Print layout: the approval boxes of row H1 are written under 결재1, 계, 결재3, 결재4 and 가동율(%).

@@ -37,13 +37,13 @@ Partial Public Class frmBsRmain
             ' and yyyy by year. Any other index leaves them unset.
             If cmbSearchWay.SelectedIndex = 0 Then
                 .BedRateRecords.Symd = Format(dtpSYmd.Value, "yyyyMMdd")
-                .BedRateRecords.Eymd = Format(dtpEYmd.Value, "yyyyMMdd")
+                .BedRateRecords.EndDate = Format(dtpEYmd.Value, "yyyyMMdd")
             ElseIf cmbSearchWay.SelectedIndex = 1 Then
                 .BedRateRecords.Symd = Format(dtpSYmd.Value, "yyyyMM")
-                .BedRateRecords.Eymd = Format(dtpEYmd.Value, "yyyyMM")
+                .BedRateRecords.EndDate = Format(dtpEYmd.Value, "yyyyMM")
             ElseIf cmbSearchWay.SelectedIndex = 2 Then
                 .BedRateRecords.Symd = Format(dtpSYmd.Value, "yyyy")
-                .BedRateRecords.Eymd = Format(dtpEYmd.Value, "yyyy")
+                .BedRateRecords.EndDate = Format(dtpEYmd.Value, "yyyy")
             End If
         End With
 
@@ -141,19 +141,19 @@ Partial Public Class frmBsRmain
                     ' clamps it to the month's length, so a start on the 31st falls on the 30th,
                     ' 29th or 28th in shorter months.
                     If cmbSearchWay.SelectedIndex = 0 Then
-                        ReDim .BedRateRecords.BDymd(DateDiff(DateInterval.Day, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
+                        ReDim .BedRateRecords.WardDates(DateDiff(DateInterval.Day, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
                         For d As Long = 0 To DateDiff(DateInterval.Day, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value))
-                            .BedRateRecords.BDymd(d) = Date.Parse(dtpSYmd.Value).AddDays(d)
+                            .BedRateRecords.WardDates(d) = Date.Parse(dtpSYmd.Value).AddDays(d)
                         Next
                     ElseIf cmbSearchWay.SelectedIndex = 1 Then
-                        ReDim .BedRateRecords.BDymd(DateDiff(DateInterval.Month, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
+                        ReDim .BedRateRecords.WardDates(DateDiff(DateInterval.Month, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
                         For d As Long = 0 To DateDiff(DateInterval.Month, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value))
-                            .BedRateRecords.BDymd(d) = Date.Parse(dtpSYmd.Value).AddMonths(d)
+                            .BedRateRecords.WardDates(d) = Date.Parse(dtpSYmd.Value).AddMonths(d)
                         Next
                     Else
-                        ReDim .BedRateRecords.BDymd(DateDiff(DateInterval.Year, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
+                        ReDim .BedRateRecords.WardDates(DateDiff(DateInterval.Year, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
                         For d As Long = 0 To DateDiff(DateInterval.Year, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value))
-                            .BedRateRecords.BDymd(d) = Date.Parse(dtpSYmd.Value).AddYears(d)
+                            .BedRateRecords.WardDates(d) = Date.Parse(dtpSYmd.Value).AddYears(d)
                         Next
                     End If
 
@@ -166,10 +166,10 @@ Partial Public Class frmBsRmain
                     Else
                         .BedRateRecords.BDDongRedim = clbBox.CheckedItems.Count - 1
                     End If
-                    ' Arrays are reference types, so BD and BsDWNum are one array, and the walk
-                    ' below fills the graph's ward names through BD(j). BsDWNum has rs.Rows.Count
+                    ' Arrays are reference types, so WardNames and BsDWNum are one array, and the walk
+                    ' below fills the graph's ward names through WardNames(j). BsDWNum has rs.Rows.Count
                     ' + 1 slots.
-                    .BedRateRecords.BD = BsDWNum '병동
+                    .BedRateRecords.WardNames = BsDWNum '병동
                 End With
 
                 Dim Bs As SheetView = sprBs.Sheets(1)
@@ -199,13 +199,13 @@ Partial Public Class frmBsRmain
                 ' row, with j reset to 0, when the date changes. For example, rows (d1, A), (d1,
                 ' A), (d1, B), (d2, A), (d2, B) put both d1 A rows into (0, 0), B into (0, 1), and
                 ' d2 into (1, 0) and (1, 1). Column j must stand for the same ward in every
-                ' period, because BD(j) holds one name per column and each period overwrites it.
+                ' period, because WardNames(j) holds one name per column and each period overwrites it.
                 For i = 0 To Bs.RowCount - 1
                     ' The last row has no next row to compare with, so it is added to the current
                     ' cell without advancing k or j.
                     If i = Bs.RowCount - 1 Then
                         If Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value IsNot Nothing Then
-                            frmBsGraph.BedRateRecords.BD(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
+                            frmBsGraph.BedRateRecords.WardNames(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
                             CanBs(k, j) += Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value
                             UseBs(k, j) += Val(Bs.Cells(i, Bs.Columns("가동중병상").Index).Value)
                         Else
@@ -218,7 +218,7 @@ Partial Public Class frmBsRmain
                                 ' An empty 가동가능병상 cell sets the current cell to 0 and discards any
                                 ' sum already built for it.
                                 If Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value IsNot Nothing Then
-                                    frmBsGraph.BedRateRecords.BD(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
+                                    frmBsGraph.BedRateRecords.WardNames(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
                                     CanBs(k, j) += Val(Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value)
                                     UseBs(k, j) += Val(Bs.Cells(i, Bs.Columns("가동중병상").Index).Value)
                                 Else
@@ -227,7 +227,7 @@ Partial Public Class frmBsRmain
                                 End If
                             Else
                                 If Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value IsNot Nothing Then
-                                    frmBsGraph.BedRateRecords.BD(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
+                                    frmBsGraph.BedRateRecords.WardNames(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
                                     CanBs(k, j) += Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value
                                     UseBs(k, j) += Val(Bs.Cells(i, Bs.Columns("가동중병상").Index).Value)
                                 Else
@@ -238,7 +238,7 @@ Partial Public Class frmBsRmain
                             End If
                         Else
                             If Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value IsNot Nothing Then
-                                frmBsGraph.BedRateRecords.BD(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
+                                frmBsGraph.BedRateRecords.WardNames(j) = Bs.Cells(i, Bs.Columns("병동").Index).Value
                                 CanBs(k, j) += Bs.Cells(i, Bs.Columns("가동가능병상").Index).Value
                                 UseBs(k, j) += Val(Bs.Cells(i, Bs.Columns("가동중병상").Index).Value)
                             Else
@@ -322,19 +322,19 @@ Partial Public Class frmBsRmain
 
                 With frmBsGraph
                     If cmbSearchWay.SelectedIndex = 0 Then
-                        ReDim .BedRateRecords.sstYmd(DateDiff(DateInterval.Day, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
+                        ReDim .BedRateRecords.StationDates(DateDiff(DateInterval.Day, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
                         For d As Long = 0 To DateDiff(DateInterval.Day, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value))
-                            .BedRateRecords.sstYmd(d) = Date.Parse(dtpSYmd.Value).AddDays(d)
+                            .BedRateRecords.StationDates(d) = Date.Parse(dtpSYmd.Value).AddDays(d)
                         Next
                     ElseIf cmbSearchWay.SelectedIndex = 1 Then
-                        ReDim .BedRateRecords.sstYmd(DateDiff(DateInterval.Month, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
+                        ReDim .BedRateRecords.StationDates(DateDiff(DateInterval.Month, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
                         For d As Long = 0 To DateDiff(DateInterval.Month, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value))
-                            .BedRateRecords.sstYmd(d) = Date.Parse(dtpSYmd.Value).AddMonths(d)
+                            .BedRateRecords.StationDates(d) = Date.Parse(dtpSYmd.Value).AddMonths(d)
                         Next
                     Else
-                        ReDim .BedRateRecords.sstYmd(DateDiff(DateInterval.Year, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
+                        ReDim .BedRateRecords.StationDates(DateDiff(DateInterval.Year, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value)))
                         For d As Long = 0 To DateDiff(DateInterval.Year, Date.Parse(dtpSYmd.Value), Date.Parse(dtpEYmd.Value))
-                            .BedRateRecords.sstYmd(d) = Date.Parse(dtpSYmd.Value).AddYears(d)
+                            .BedRateRecords.StationDates(d) = Date.Parse(dtpSYmd.Value).AddYears(d)
                         Next
                     End If
                     ' As in the ward case, sstRedim follows the checked-item count unless chkAll
@@ -565,7 +565,7 @@ Partial Public Class frmBsRmain
 
                 ' One date slot per block, assuming every block has day1 + 1 rows. For example, 24
                 ' rows in blocks of 8 give slots 0 to 2.
-                ReDim frmBsGraph.BedRateRecords.Opymd(sprBs.Sheets(4).RowCount / (day1 + 1) - 1)
+                ReDim frmBsGraph.BedRateRecords.OperationDates(sprBs.Sheets(4).RowCount / (day1 + 1) - 1)
                 ' The per-type series are sized to the full row count. Only indexes 0 through the
                 ' last block index are written.
                 ReDim frmBsGraph.BedRateRecords.OpCanBS0(sprBs.Sheets(4).RowCount - 1)
@@ -601,9 +601,9 @@ Partial Public Class frmBsRmain
                         ' Row 0 supplies the first block's date. Later blocks get their dates one
                         ' block ahead, in the branch below.
                         If i = 0 Then
-                            frmBsGraph.BedRateRecords.Opymd(k1) = sprBs.Sheets(4).Cells(i, sprBs.Sheets(4).Columns("날짜").Index).Value
+                            frmBsGraph.BedRateRecords.OperationDates(k1) = sprBs.Sheets(4).Cells(i, sprBs.Sheets(4).Columns("날짜").Index).Value
                         ElseIf i < sprBs.Sheets(4).RowCount - 1 And day1 < sprBs.Sheets(4).RowCount - 1 Then
-                            frmBsGraph.BedRateRecords.Opymd(k1 + 1) = sprBs.Sheets(4).Cells(day1 + 1, sprBs.Sheets(4).Columns("날짜").Index).Value
+                            frmBsGraph.BedRateRecords.OperationDates(k1 + 1) = sprBs.Sheets(4).Cells(day1 + 1, sprBs.Sheets(4).Columns("날짜").Index).Value
                         End If
 
                         ' The room type picks the series, so rows inside a block may come in any

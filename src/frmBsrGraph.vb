@@ -524,7 +524,7 @@ Public Class frmBsrGraph
                 ch.Model.LegendAreas.Add(LegendArea)
                 ch.Locked = True
 
-                For Each s In ch.Model.PlotAreas(0).Series
+                For Each s As Object In ch.Model.PlotAreas(0).Series
                     ' The cast is implicit, so every series in this plot must be a BarSeries. Any
                     ' other series type fails here at run time.
                     Dim barSeries1 As BarSeries = s
@@ -876,7 +876,7 @@ Public Class frmBsrGraph
                 ch.Model.LegendAreas.Add(LegendArea)
                 ch.Locked = True
 
-                For Each s In ch.Model.PlotAreas(0).Series
+                For Each s As Object In ch.Model.PlotAreas(0).Series
                     ' Every series added above must be a LineSeries for this implicit cast to
                     ' succeed.
                     Dim line1 As LineSeries = s
@@ -1215,7 +1215,7 @@ Public Class frmBsrGraph
                         ch.Locked = True
 
 
-                        For Each s In ch.Model.PlotAreas(0).Series
+                        For Each s As Object In ch.Model.PlotAreas(0).Series
                             Dim line1 As LineSeries = s
 
                             line1.CategoryNames.DataSource = Nothing
@@ -1260,7 +1260,7 @@ Public Class frmBsrGraph
                         ch.Model.LegendAreas.Add(LegendArea)
                         ch.Locked = True
 
-                        For Each s In ch.Model.PlotAreas(0).Series
+                        For Each s As Object In ch.Model.PlotAreas(0).Series
                             Dim bar As BarSeries = s
 
                             bar.CategoryNames.DataSource = Nothing
@@ -1305,7 +1305,7 @@ Public Class frmBsrGraph
                         ch.Model.LegendAreas.Add(LegendArea)
                         ch.Locked = True
 
-                        For Each s In ch.Model.PlotAreas(0).Series
+                        For Each s As Object In ch.Model.PlotAreas(0).Series
                             Dim bar As BarSeries = s
 
                             bar.CategoryNames.DataSource = Nothing
@@ -1440,7 +1440,7 @@ Public Class frmBsrGraph
 
                 ch.Locked = True
 
-                For Each s In ch.Model.PlotAreas(0).Series
+                For Each s As Object In ch.Model.PlotAreas(0).Series
                     Dim line1 As LineSeries = s
 
                     line1.CategoryNames.DataSource = Nothing

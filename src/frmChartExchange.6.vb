@@ -19,7 +19,7 @@ Partial Public Class frmChartExchange
 
     Private Function chung_TableCheck(tableName As String, Optional fieldName2 As String = "", Optional fieldJumin As String = "") As String
         '청구 데이터
-        Select Case LCase(Left(tableName, 2))
+        Select Case LCase(Strings.Left(tableName, 2))
             Case "gc"
                 Return "gc_chart"
             Case "ge"
@@ -85,7 +85,7 @@ Partial Public Class frmChartExchange
         End Select
 
         ' The prefix check runs only when none of the exact names above matched.
-        Select Case LCase(Left(tableName, 4))
+        Select Case LCase(Strings.Left(tableName, 4))
             Case "emrf"
                 ' Only names starting with "emrf" that are exactly 14 characters long map; any
                 ' other length falls through to "".
@@ -104,7 +104,7 @@ Partial Public Class frmChartExchange
         End Select
 
         ' Any table starting with rvtr or rvpr maps, checked only after the exact names above.
-        Select Case LCase(Left(tableName, 4))
+        Select Case LCase(Strings.Left(tableName, 4))
             Case "rvtr" : Return "rt_chart"
             Case "rvpr" : Return "rp_chart"
         End Select

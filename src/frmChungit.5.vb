@@ -486,4 +486,14 @@ Partial Public Class frmChungit
     Private Function SqlText(value As String) As String
         Return MySql.Data.MySqlClient.MySqlHelper.EscapeString(If(value, ""))
     End Function
+
+    ' Inside the form, Left and Right would name the form's position properties; the pieces call
+    ' them as the string functions.
+    Private Shadows Function Left(ByVal str As String, ByVal length As Integer) As String
+        Return Strings.Left(str, length)
+    End Function
+
+    Private Shadows Function Right(ByVal str As String, ByVal length As Integer) As String
+        Return Strings.Right(str, length)
+    End Function
 End Class

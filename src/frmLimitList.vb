@@ -123,7 +123,7 @@ Public Class frmLimitList
             Seq = Seq + 1
             ' From 20090101 on, each period ends on 31 December of tYmd's year.
             If Trim(tYmd) >= "20090101" Then
-                bSanhanymd = Left(tYmd, 4) & "1231"
+                bSanhanymd = Strings.Left(tYmd, 4) & "1231"
             Else
                 ' Before 2009 a period is six months counted from Syymm01. When the day of month
                 ' survives the month add, one day is taken off; e.g. 20080315 gives an end of

@@ -60,6 +60,10 @@ Public Class frmPatientGroup
         AddHandler btnAdd.Click, AddressOf btnAdd_Click
     End Sub
 
+    Private Sub btnAdd_Click(sender As Object, e As EventArgs)
+        선택추가_Click(sender, e)
+    End Sub
+
     Private Sub frmPatientGroup_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Me.Dispose()
     End Sub

@@ -1,12 +1,20 @@
-' Opens the test database as the host does and hands the screens what the host hands them.
+Imports pelnodexModCommon.modCommon
+Imports pelnodexVarSetup.clsVarSetup
+
+' Opens the test database as the host does and hands the screens what the host hands them (myCon, WSREC, WKSREC).
 Public Class DatabaseFixture
-    Public Const ConnectionText As String = "Server=127.0.0.1;Port=3306;Uid=welva;Pwd=welva;Database=welva;CharSet=utf8mb4;SslMode=None;AllowPublicKeyRetrieval=true"
+    Public Const ConnectionText As String = "Server=127.0.0.1;Port=3306;Uid=welva;Pwd=welva;Database=cs2002;CharSet=utf8mb4;SslMode=None;AllowPublicKeyRetrieval=true"
 
     Public ReadOnly Connection As MySqlConnection
 
     Public Sub New()
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("ko-KR")
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         Connection = New MySqlConnection(ConnectionText)
         Connection.Open()
+        myCon = Connection
+        WSREC = New SuRec With {.DBDir = "cs2002", .JinryoDir = "jinryo", .MisDir = "han"}
+        WKSREC = {New KwaSuRec With {.SaupNo = "01"}}
     End Sub
 
     Public Function Execute(sql As String, ParamArray values() As Object) As Integer

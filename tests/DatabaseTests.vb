@@ -8,6 +8,6 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub SchemaIsLoaded()
-        Assert.True(CInt(db.Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0", "welva")) > 0)
+        Assert.True(CInt(db.Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = @p0", "cs2002")) > 0)
     End Sub
 End Class

@@ -151,5 +151,11 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("검사완료1", resourceCulture), Global.System.Drawing.Bitmap)
             End Get
         End Property
+
+        Friend ReadOnly Property _48x48() As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("_48x48", resourceCulture), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
     End Module
 End Namespace

@@ -114,7 +114,6 @@ Namespace FarPoint.Win.Spread.CellType
         Public Property DecimalPlaces As Integer
         Public Property ShowSeparator As Boolean
         Public Property Separator As String = ","
-        Public Property DecimalSeparator As String = "."
         Public Property MaximumValue As Decimal = 99999999999999D
         Public Property MinimumValue As Decimal = -99999999999999D
         Public Property FixedPoint As Boolean = True
@@ -132,7 +131,7 @@ Namespace FarPoint.Win.Spread.CellType
             If Not IsNumeric(value) Then Return MyBase.Format(value)
             Dim pattern As String = If(ShowSeparator, "#,##0", "0") & If(DecimalPlaces > 0, "." & New String(If(FixedPoint, "0"c, "#"c), DecimalPlaces), "")
             Dim text As String = CDec(value).ToString(pattern, Globalization.CultureInfo.InvariantCulture)
-            text = text.Replace(",", vbNullChar).Replace(".", DecimalSeparator).Replace(vbNullChar, Separator)
+            If Separator <> "," Then text = text.Replace(",", Separator)
             Return Symbol & text
         End Function
 
@@ -229,7 +228,6 @@ Namespace FarPoint.Win.Spread.CellType
     Public Class CheckBoxCellType
         Inherits BaseCellType
         Public Property Picture As New CheckBoxPicture()
-        Public Property Caption As String = ""
 
         Friend Shared Function IsChecked(value As Object) As Boolean
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return False

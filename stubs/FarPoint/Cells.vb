@@ -83,15 +83,6 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
-        Public Property Note As String
-            Get
-                Return If(Data?.Note, "")
-            End Get
-            Set(v As String)
-                Apply(Sub(d) d.Note = v)
-            End Set
-        End Property
-
         Public Property Tag As Object
             Get
                 Return Data?.Tag
@@ -536,10 +527,6 @@ Namespace FarPoint.Win.Spread
                 Return New Column(Grid, -1, -1, Grid.DefaultColumn)
             End Get
         End Property
-
-        Public Sub Add(index As Integer, count As Integer)
-            Grid.Sheet.AddColumns(index, count)
-        End Sub
     End Class
 
     Public Class Rows
@@ -597,21 +584,9 @@ Namespace FarPoint.Win.Spread
             End Get
         End Property
 
-        Public Sub Add(index As Integer, count As Integer)
-            Grid.Sheet.AddRows(index, count)
-        End Sub
-
-        Public Sub Remove(index As Integer, count As Integer)
-            Grid.Sheet.RemoveRows(index, count)
-        End Sub
-
         Public Sub Clear()
             Grid.Sheet.RowCount = 0
         End Sub
-
-        Public Function IndexOf(row As Row) As Integer
-            Return If(row Is Nothing, -1, row.Index)
-        End Function
     End Class
 
     ''' <summary>A header or footer area of a sheet: its own cells, rows or columns, and default style.</summary>

@@ -4,7 +4,7 @@
 ' active cell, resize columns and edit a cell in an editor placed over it. It raises CellClick and
 ' CellDoubleClick with the row and column under the mouse, LeaveCell, EditChange, Change,
 ' EditModeOff, ComboCloseUp, ButtonClicked, DialogKey (keys that end an edit), ActiveSheetChanged,
-' LeftChange, TopChange and ColumnWidthChanged, besides the Control events.
+' LeftChange and ColumnWidthChanged, besides the Control events.
 Imports System.ComponentModel
 
 Namespace FarPoint.Win.Spread
@@ -166,7 +166,6 @@ Namespace FarPoint.Win.Spread
         Public Event CellClick As EventHandler(Of CellClickEventArgs)
         Public Event CellDoubleClick As EventHandler(Of CellClickEventArgs)
         Public Event EditChange As EventHandler(Of EditorNotifyEventArgs)
-        Public Event EditModeOn As EventHandler
         Public Event EditModeOff As EventHandler
         Public Event ComboCloseUp As EventHandler(Of EditorNotifyEventArgs)
         Public Event ButtonClicked As EventHandler(Of EditorNotifyEventArgs)
@@ -175,7 +174,6 @@ Namespace FarPoint.Win.Spread
         Public Event DialogKey As EventHandler(Of DialogKeyEventArgs)
         Public Event ActiveSheetChanged As EventHandler
         Public Event LeftChange As EventHandler
-        Public Event TopChange As EventHandler
         Public Event ColumnWidthChanged As EventHandler
         Public Event PrintPreviewShowing As EventHandler(Of PrintPreviewShowingEventArgs)
 
@@ -338,11 +336,10 @@ Namespace FarPoint.Win.Spread
             row = Math.Max(0, Math.Min(row, sheet.RowCount - 1)) : column = Math.Max(0, Math.Min(column, sheet.ColumnCount - 1))
             If row = topRow AndAlso column = leftColumn Then Return
             If editor IsNot Nothing Then FinishEdit()
-            Dim leftMoved As Boolean = column <> leftColumn, topMoved As Boolean = row <> topRow
+            Dim leftMoved As Boolean = column <> leftColumn
             topRow = row : leftColumn = column
             Invalidate()
             If leftMoved Then RaiseEvent LeftChange(Me, EventArgs.Empty)
-            If topMoved Then RaiseEvent TopChange(Me, EventArgs.Empty)
         End Sub
 
         ''' <summary>The screen rectangle of a body cell (with its span), or Empty when it is not in view.</summary>
@@ -377,11 +374,15 @@ Namespace FarPoint.Win.Spread
             If row < topRow OrElse verticalPosition = VerticalPosition.Top Then
                 newTop = row
             ElseIf Not Bands(sheet.BodyGrid, True, topRow, area.Top + HeaderHeight(sheet), area.Bottom).Any(Function(b) b.Index = row AndAlso b.Start + b.Size <= area.Bottom) Then
-                Dim space As Integer = area.Height - HeaderHeight(sheet)
+                ' the top row that leaves the cell's row at the bottom of the view
+                Dim space As Integer = area.Height - HeaderHeight(sheet), used As Integer = 0
                 newTop = row
-                While newTop > 0 AndAlso Bands(sheet.BodyGrid, True, newTop - 1, 0, Integer.MaxValue).TakeWhile(Function(b) b.Index <= row).Sum(Function(b) b.Size) <= space
-                    newTop -= 1
-                End While
+                For r As Integer = row To 0 Step -1
+                    If Not sheet.RowList(r).Visible Then Continue For
+                    used += CInt(sheet.BodyGrid.RowSize(r))
+                    If used > space Then Exit For
+                    newTop = r
+                Next
             End If
             If column < leftColumn OrElse horizontalPosition = HorizontalPosition.Left Then
                 newLeft = column
@@ -421,7 +422,9 @@ Namespace FarPoint.Win.Spread
             If sheet Is Nothing Then Return
             UpdateScrollBars(sheet)
             Dim area As Rectangle = SheetArea()
-            g.FillRectangle(New SolidBrush(sheet.GrayAreaBackColor), area)
+            Using gray As New SolidBrush(sheet.GrayAreaBackColor)
+                g.FillRectangle(gray, area)
+            End Using
             Dim headerHeight As Integer = FpSpread.HeaderHeight(sheet), headerWidth As Integer = FpSpread.HeaderWidth(sheet)
             Dim rows As List(Of Band) = Bands(sheet.BodyGrid, True, topRow, area.Top + headerHeight, area.Bottom)
             Dim cols As List(Of Band) = Bands(sheet.BodyGrid, False, leftColumn, area.Left + headerWidth, area.Right)
@@ -519,7 +522,8 @@ Namespace FarPoint.Win.Spread
                         End If
                     End If
                     Dim type As CellType.BaseCellType = If(style.CellType, New CellType.GeneralCellType())
-                    type.Paint(g, bounds, value, text, If(style.Font, font), style.ForeColor, style.HorizontalAlignment, style.VerticalAlignment)
+                    Dim horizontal As CellHorizontalAlignment = If(header AndAlso style.HorizontalAlignment = CellHorizontalAlignment.General, CellHorizontalAlignment.Center, style.HorizontalAlignment)
+                    type.Paint(g, bounds, value, text, If(style.Font, font), style.ForeColor, horizontal, style.VerticalAlignment)
                     If Not lineColor.IsEmpty Then
                         Using pen As New Pen(lineColor)
                             g.DrawLine(pen, bounds.Right - 1, bounds.Top, bounds.Right - 1, bounds.Bottom - 1)
@@ -814,7 +818,6 @@ Namespace FarPoint.Win.Spread
             Controls.Add(box)
             box.Focus()
             If TypeOf box Is TextBoxBase Then CType(box, TextBoxBase).SelectionStart = box.Text.Length
-            RaiseEvent EditModeOn(Me, EventArgs.Empty)
             If typed IsNot Nothing Then RaiseEvent EditChange(Me, New EditorNotifyEventArgs(sheet, box, row, column))
         End Sub
 

@@ -3,7 +3,7 @@
 ' preview when the settings ask): the header and footer with their codes (/l /c /r align, /n new
 ' line, /p page, /pc page count, /fn"face" /fz"size" /fb1 /fi1 /fu1 /fk1 font, // a slash), the
 ' column and row headers, the cells and the sheet's charts, paged down and across, in the chosen
-' orientation and margins, scaled by the zoom or by the smart-print scale rule to fit the page width.
+' orientation and margins, scaled by the smart-print scale rule to fit the page width.
 Imports System.Drawing.Printing
 Imports System.Text.RegularExpressions
 
@@ -93,7 +93,6 @@ Namespace FarPoint.Win.Spread
     Public Class PrintInfo
         Public Property Header As String = ""
         Public Property Footer As String = ""
-        Public Property JobName As String = ""
         Public Property Margin As New PrintMargin()
         Public Property Orientation As PrintOrientation
         Public Property PrintType As PrintType
@@ -109,7 +108,6 @@ Namespace FarPoint.Win.Spread
         Public Property ShowRowHeader As PrintHeader = PrintHeader.Show
         Public Property Centering As Centering
         Public Property UseMax As Boolean = True
-        Public Property ZoomFactor As Single = 1
         Public Property UseSmartPrint As Boolean
         Public Property SmartPrintRules As New SmartPrintRulesCollection()
         Public Property SmartPrintPagesWide As Integer = 1
@@ -136,7 +134,7 @@ Namespace FarPoint.Win.Spread
             FinishEdit()
             Dim job As New SheetPrintJob(sheet, Font)
             Using document As New PrintDocument()
-                document.DocumentName = If(sheet.PrintInfo.JobName <> "", sheet.PrintInfo.JobName, sheet.SheetName)
+                document.DocumentName = sheet.SheetName
                 job.Attach(document)
                 If sheet.PrintInfo.ShowPrintDialog Then
                     Using dialog As New PrintDialog With {.Document = document, .UseEXDialog = True}
@@ -235,7 +233,7 @@ Namespace FarPoint.Win.Spread
             Dim columnHeaderHeight As Integer = If(PrintsColumnHeader, FpSpread.HeaderHeight(sheet), 0)
             Dim rowHeaderWidth As Integer = If(PrintsRowHeader, FpSpread.HeaderWidth(sheet), 0)
             If rowPages Is Nothing Then
-                scale = If(info.ZoomFactor > 0, info.ZoomFactor, 1)
+                scale = 1
                 Dim rule As ScaleRule = If(info.UseSmartPrint, info.SmartPrintRules.OfType(Of ScaleRule).FirstOrDefault(), Nothing)
                 If rule IsNot Nothing Then
                     Dim fit As Single = CSng(bounds.Width * Math.Max(1, info.SmartPrintPagesWide) / Math.Max(1, ContentWidth()))

@@ -24,7 +24,6 @@ Namespace FarPoint.Win.Spread
         Inherits ItemData
         Friend Value As Object
         Friend Formula As String
-        Friend Note As String
         Friend RowSpan As Integer = 1
         Friend ColumnSpan As Integer = 1
         Friend RowAxis As AxisData

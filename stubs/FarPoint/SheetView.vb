@@ -247,22 +247,12 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
-        Public ReadOnly Property ActiveCell As Cell
-            Get
-                Return Cells(activeRow, activeColumn)
-            End Get
-        End Property
-
         ''' <summary>Makes (row, column) the active cell; an edit under way is finished first.</summary>
         Public Sub SetActiveCell(row As Integer, column As Integer)
             If Owner IsNot Nothing Then Owner.FinishEdit()
             activeRow = Math.Max(0, row) : activeColumn = Math.Max(0, column)
             If Owner IsNot Nothing AndAlso Owner.ActiveSheet Is Me Then Owner.ShowActiveCell()
             Changed()
-        End Sub
-
-        Public Sub SetActiveCell(row As Integer, column As Integer, clearSelection As Boolean)
-            SetActiveCell(row, column)
         End Sub
 
         ' ---- values and text ----
@@ -302,14 +292,6 @@ Namespace FarPoint.Win.Spread
 
         Public Sub SetValue(row As Integer, column As Integer, value As Object)
             Cells(row, column).Value = value
-        End Sub
-
-        Public Function GetTag(row As Integer, column As Integer) As Object
-            Return Cells(row, column).Tag
-        End Function
-
-        Public Sub SetTag(row As Integer, column As Integer, value As Object)
-            Cells(row, column).Tag = value
         End Sub
 
         Public Sub AddSpanCell(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer)
@@ -371,10 +353,6 @@ Namespace FarPoint.Win.Spread
 
         Public Sub AddSelection(row As Integer, column As Integer, rowCount As Integer, columnCount As Integer)
             Selections.Add(New Rectangle(column, row, columnCount, rowCount)) : Changed()
-        End Sub
-
-        Public Sub ClearSelection()
-            Selections.Clear() : Changed()
         End Sub
 
         Public Function IsSelected(row As Integer, column As Integer) As Boolean
@@ -485,12 +463,6 @@ Namespace FarPoint.Win.Spread
             ColumnList.InsertNew(column, count) : Changed()
         End Sub
 
-        Public Sub RemoveColumns(column As Integer, count As Integer)
-            ColumnList.RemoveSpan(column, count)
-            If activeColumn >= ColumnList.Count Then activeColumn = Math.Max(0, ColumnList.Count - 1)
-            Changed()
-        End Sub
-
         ''' <summary>Sorts the rows by one column; empty cells go last either way.</summary>
         Public Sub SortRows(column As Integer, ascending As Boolean, showIndicator As Boolean)
             If column < 0 OrElse column >= ColumnList.Count OrElse RowList.Count < 2 Then Return
@@ -505,10 +477,6 @@ Namespace FarPoint.Win.Spread
                 ColumnList(i).SortIndicator = If(i = column AndAlso showIndicator, If(ascending, Model.SortIndicator.Ascending, Model.SortIndicator.Descending), Model.SortIndicator.None)
             Next
             Changed()
-        End Sub
-
-        Public Sub SortRows(column As Integer, ascending As Boolean)
-            SortRows(column, ascending, True)
         End Sub
 
         ''' <summary>Sorts by the column, ascending first and reversing on each further call for the same column.</summary>
