@@ -164,7 +164,7 @@ Public Class FrmSnSunapBigupList
         Dim Saup As String
         Dim Ymd As String
 
-        Saup = Left(cmbSaup.Text, 2)
+        Saup = Strings.Left(cmbSaup.Text, 2)
         If Val(Saup) < 1 Then
             Msg("사업자를 선택하세요.!!")
             Exit Sub
@@ -188,7 +188,7 @@ Public Class FrmSnSunapBigupList
 
         sprList.Sheets(0).RowCount = 0
 
-        guR.Saup = Left(cmbSaup.Text, 2)
+        guR.Saup = Strings.Left(cmbSaup.Text, 2)
         If Val(guR.Saup) < 1 Then
             Msg("사업자를 선택하세요.!!")
             Exit Sub
@@ -208,10 +208,10 @@ Public Class FrmSnSunapBigupList
             guR.Weibgu = "1"
         End If
 
-        guR.Jinchal = Left(cmbJinchal.Text, 2)
+        guR.Jinchal = Strings.Left(cmbJinchal.Text, 2)
         If Val(guR.Jinchal) < 1 Then guR.Jinchal = "00"
 
-        guR.Yuhyung = Left(cmbYuhyung.Text, 2)
+        guR.Yuhyung = Strings.Left(cmbYuhyung.Text, 2)
         Select Case Trim(guR.Yuhyung)
             Case "04" ' 보험
             Case "05" ' 의급
@@ -224,7 +224,7 @@ Public Class FrmSnSunapBigupList
         End Select
 
         guR.User = Trim(Mid(cmbUser.Text, 16))
-        guR.Duty = Left(cmbDuty.Text, 1)
+        guR.Duty = Strings.Left(cmbDuty.Text, 1)
 
         Select Case Trim(guR.Duty)
             Case "0", "1"
@@ -232,8 +232,8 @@ Public Class FrmSnSunapBigupList
                 guR.Duty = ""
         End Select
 
-        guR.SMagam = Left(cmbSMagam.Text, 1)
-        guR.EMagam = Left(cmbEMagam.Text, 1)
+        guR.SMagam = Strings.Left(cmbSMagam.Text, 1)
+        guR.EMagam = Strings.Left(cmbEMagam.Text, 1)
         guR.Codes = Trim(txtCodes.Text)
         guR.Gubun = csCombo.SelectedValue(cmbGubun)
 
@@ -272,17 +272,17 @@ Public Class FrmSnSunapBigupList
         Fymd = ""
         Lymd = ""
 
-        If LoopYear = Left(StartYmd, 4) Then
+        If LoopYear = Strings.Left(StartYmd, 4) Then
             Fymd = Trim(StartYmd)
-            SMagam = Left(cmbSMagam.Text, 1)
+            SMagam = Strings.Left(cmbSMagam.Text, 1)
         Else
             Fymd = Trim(LoopYear) & "0101"
             SMagam = "1"
         End If
 
-        If LoopYear = Left(EndYmd, 4) Then
+        If LoopYear = Strings.Left(EndYmd, 4) Then
             Lymd = Trim(EndYmd)
-            EMagam = Left(cmbEMagam.Text, 1)
+            EMagam = Strings.Left(cmbEMagam.Text, 1)
         Else
             Lymd = Trim(LoopYear) & "1231"
             EMagam = "3"
@@ -314,8 +314,8 @@ Public Class FrmSnSunapBigupList
 
         Dim rFlag As Boolean = False
 
-        year = Left(guR.sYmd, 4)
-        Do While Trim(year) <= Left(guR.eYmd, 4)
+        year = Strings.Left(guR.sYmd, 4)
+        Do While Trim(year) <= Strings.Left(guR.eYmd, 4)
             rFlag = False
             preDay = ""
 
@@ -509,7 +509,7 @@ Public Class FrmSnSunapBigupList
 
                             cnt += 1
                             Bar.Value = Int(cnt / maxCnt * 100)
-                            Bar.Text = Left(year, 4) & "년 ( " & Bar.Value & "% )"
+                            Bar.Text = Strings.Left(year, 4) & "년 ( " & Bar.Value & "% )"
                             DoEvents(30)
                         Next
 
@@ -643,7 +643,7 @@ Public Class FrmSnSunapBigupList
         Dim grpWeibgu As String
         Dim grpJinchal As String = Trim(Mid(cmbJinchal.Text, 3))
         Dim grpYuhyung As String = Trim(Mid(cmbYuhyung.Text, 3))
-        Dim grpUser As String = Trim(Left(cmbUser.Text, 15))
+        Dim grpUser As String = Trim(Strings.Left(cmbUser.Text, 15))
         Dim grpDuty As String = Trim(Mid(cmbDuty.Text, 3))
 
         If optWe.Checked Then

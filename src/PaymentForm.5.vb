@@ -452,7 +452,7 @@ Partial Public Class PaymentForm
                     Dim v_newymd = MisuList(i + 1).Ymd
                     If v_newymd <> Srec.Ymd Then
                         MsSumDisplay("d", t1, 2, Nothing, t4, t7)
-                        If Left(v_newymd, 6) <> Left(Srec.Ymd, 6) Then
+                        If Strings.Left(v_newymd, 6) <> Strings.Left(Srec.Ymd, 6) Then
                             MsSumDisplay("m", t2, 2, Nothing, t5, t8)
                         End If
                     End If

@@ -35,15 +35,15 @@ Partial Public Class PaymentForm
 
         ' The first two characters of the combo are the reason code. A blank selection becomes
         ' "00", which adds no reason filter.
-        SayuS = Left(ReasonCombo.Text, 2)
+        SayuS = Strings.Left(ReasonCombo.Text, 2)
         If Trim(SayuS) = "" Then
             SayuS = "00"
         End If
 
-        I = Left(Symd, 4)
+        I = Strings.Left(Symd, 4)
         ' Years are compared as strings, which orders correctly only for four-digit years. I + 1
         ' below relies on Option Strict Off to turn "2023" into "2024".
-        Do While Trim(I) <= Left(Eymd, 4)
+        Do While Trim(I) <= Strings.Left(Eymd, 4)
             Call Set_FLymd(Symd1, Eymd1, JymdS, JymdE, Symd, Eymd, Trim(I))
             IpgbnS = "sn" + I
             ' Years without a table are skipped with no rows and no year subtotal.
@@ -219,8 +219,8 @@ Partial Public Class PaymentForm
                                         If NextYmd <> "" Then
                                             Call SayuSumDisplay(DR, "d")
                                         End If
-                                        If Left(NextYmd, 6) <> Left(Ymd, 6) Then
-                                            If Left(NextYmd, 6) <> "" Then
+                                        If Strings.Left(NextYmd, 6) <> Strings.Left(Ymd, 6) Then
+                                            If Strings.Left(NextYmd, 6) <> "" Then
                                                 Call SayuSumDisplay(MR, "m")
                                             End If
                                         End If

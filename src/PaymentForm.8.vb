@@ -123,7 +123,7 @@ Partial Public Class PaymentForm
                                 TongSumDisplay("d", TongRD)
                                 ' The first six characters of a yyyyMMdd value are year and month,
                                 ' so a month change writes both a daily and a monthly total.
-                                If Not (Left(MonthArrYmd, 6) = Left(DataArrYmd, 6)) Then
+                                If Not (Strings.Left(MonthArrYmd, 6) = Strings.Left(DataArrYmd, 6)) Then
                                     TongSumDisplay("m", TongRM)
 
                                 End If

@@ -508,7 +508,7 @@ Partial Public Class PaymentForm
                                     If MyYMD <> Yongwhang.Ymd Then
                                         YmdGaesan(PreYmd, Yuhyung, MyChart, "d", seYuhyung)
                                         PreSaup = ""
-                                        If Left(MyYMD, 6) <> Left(Yongwhang.Ymd, 6) Then
+                                        If Strings.Left(MyYMD, 6) <> Strings.Left(Yongwhang.Ymd, 6) Then
                                             YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "m", seYuhyung)
                                         End If
                                     End If

@@ -192,7 +192,6 @@ Namespace FarPoint.Win.Spread
             SheetChanged(Nothing)
         End Sub
 
-        ' ---- settings the screens give (style only) ----
         Public ReadOnly Property HorizontalScrollBar As FpScrollBar
             Get
                 Return horizontal
@@ -204,6 +203,8 @@ Namespace FarPoint.Win.Spread
                 Return vertical
             End Get
         End Property
+
+        ' ---- settings the screens give (the policies and tab-strip policy act; the rest only style) ----
         Public Property HorizontalScrollBarPolicy As ScrollBarPolicy
         Public Property VerticalScrollBarPolicy As ScrollBarPolicy
         Public Property Skin As SpreadSkin
@@ -368,7 +369,7 @@ Namespace FarPoint.Win.Spread
         ''' <summary>Scrolls so that the cell is in view.</summary>
         Public Sub ShowCell(rowViewport As Integer, columnViewport As Integer, row As Integer, column As Integer, verticalPosition As VerticalPosition, horizontalPosition As HorizontalPosition)
             Dim sheet As SheetView = ActiveSheet
-            If sheet Is Nothing OrElse row < 0 OrElse column < 0 Then Return
+            If sheet Is Nothing OrElse row < 0 OrElse column < 0 OrElse row >= sheet.RowCount OrElse column >= sheet.ColumnCount Then Return
             Dim area As Rectangle = SheetArea()
             Dim newTop As Integer = topRow, newLeft As Integer = leftColumn
             If row < topRow OrElse verticalPosition = VerticalPosition.Top Then
@@ -399,6 +400,10 @@ Namespace FarPoint.Win.Spread
         Public Sub SetViewportTopRow(sheet As Integer, viewport As Integer, row As Integer)
             If sheet = ActiveSheetIndex Then ScrollTo(row, leftColumn)
         End Sub
+
+        Public Function GetViewportLeftColumn(viewport As Integer) As Integer
+            Return leftColumn
+        End Function
 
         Public Sub SetViewportLeftColumn(viewport As Integer, column As Integer)
             ScrollTo(topRow, column)
