@@ -112,7 +112,7 @@ Public Class HostMain
         myCon = New MySqlConnection(ConfigurationManager.ConnectionStrings("welva").ConnectionString)
         myCon.Open()
         myCon.ChangeDatabase(settings("DBDir"))
-        WSREC = New SuRec With {.DBDir = settings("DBDir"), .JinryoDir = settings("JinryoDir"), .MisDir = settings("MisDir")}
+        WSREC = New SuRec With {.DBDir = settings("DBDir"), .JinryoDir = settings("JinryoDir"), .MisDir = settings("MisDir"), .DBEtc = settings("DBEtc")}
         WKSREC = {New KwaSuRec With {.SaupNo = settings("Saup")}}
         Application.EnableVisualStyles()
         Dim main As New HostMain(ReadUser(userId))

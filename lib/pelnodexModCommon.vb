@@ -417,11 +417,18 @@ Namespace pelnodexModCommon
             Next
         End Sub
 
-        ''' <summary>Loads a class by name from a DLL in the program's folder and creates it; Nothing when the DLL is not there.</summary>
+        ''' <summary>
+        ''' Creates the class className of the library dllName: the class of that name in a loaded
+        ''' assembly whose namespace is the DLL's name (cspX read as pelnodexX: pelnodexSeek.clsSeek,
+        ''' welvaVik.clsWonmu), else the class loaded from that DLL in the program's folder; Nothing
+        ''' when neither is there.
+        ''' </summary>
         Public Function DllReflection(dllName As String, className As String) As Object
+            Dim space = Path.GetFileNameWithoutExtension(dllName)
+            If space.StartsWith("csp") Then space = "pelnodex" & space.Substring(3)
+            Dim type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType(space & "." & className, False)).FirstOrDefault(Function(t) t IsNot Nothing)
             Dim file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dllName)
-            If Not IO.File.Exists(file) Then Return Nothing
-            Dim type = Assembly.LoadFrom(file).GetTypes().FirstOrDefault(Function(t) t.Name = className OrElse t.FullName = className)
+            If type Is Nothing AndAlso IO.File.Exists(file) Then type = Assembly.LoadFrom(file).GetTypes().FirstOrDefault(Function(t) t.Name = className OrElse t.FullName = className)
             Return If(type Is Nothing, Nothing, Activator.CreateInstance(type))
         End Function
 
@@ -639,12 +646,15 @@ Namespace pelnodexModCommon
 
         ''' <summary>
         ''' The department (gubun "0") or the business code (gubun "1") of the 진료실 on ymd, within
-        ''' saup when given; kwamok when the doctor is not found.
+        ''' saup when given; saup and kwamok take the doctor's business code and department; kwamok
+        ''' when the doctor is not found.
         ''' </summary>
-        Public Function JinchalCheck3(jinchal As String, ymd As String, saup As String, kwamok As String, gubun As String) As String
-            Dim column = If(gubun = "1", "doctor_saup", "doctor_kwamok")
-            Dim value = SeekValue("SELECT " & column & DoctorOnDay & "AND (@p2 = '' OR doctor_saup = @p2) ORDER BY doctor_ymd DESC LIMIT 1", WSREC.DBDir, Trim(jinchal & ""), ymd, Trim(saup & ""))
-            Return If(value = "", kwamok, value)
+        Public Function JinchalCheck3(jinchal As String, ymd As String, ByRef saup As String, ByRef kwamok As String, gubun As String) As String
+            Dim found = SeekRows("SELECT doctor_saup, doctor_kwamok" & DoctorOnDay & "AND (@p2 = '' OR doctor_saup = @p2) ORDER BY doctor_ymd DESC LIMIT 1", WSREC.DBDir, Trim(jinchal & ""), ymd, Trim(saup & ""))
+            If found.Rows.Count = 0 Then Return kwamok
+            saup = Trim(found.Rows(0)("doctor_saup") & "")
+            kwamok = Trim(found.Rows(0)("doctor_kwamok") & "")
+            Return If(gubun = "1", saup, kwamok)
         End Function
 
         ''' <summary>The name of the 진료실 on ymd; kwamok takes its department.</summary>

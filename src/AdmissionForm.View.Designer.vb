@@ -169,10 +169,11 @@ Partial Class AdmissionForm
         Me.TextBoxX2 = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.TextBoxX3 = New DevComponents.DotNetBar.Controls.TextBoxX()
 
-        Me.dtpYmd = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
-        Me.IbDateInput = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
-        Me.dtpYmd1 = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
-        Me.dtpWFirstYmd = New DevComponents.Editors.DateTimeAdv.DateTimeInput()
+        ' The code reads and writes the dates as yyyy-MM-dd text.
+        Me.dtpYmd = New DevComponents.Editors.DateTimeAdv.DateTimeInput() With {.Format = DevComponents.Editors.eDateTimePickerFormat.Custom, .CustomFormat = "yyyy-MM-dd"}
+        Me.IbDateInput = New DevComponents.Editors.DateTimeAdv.DateTimeInput() With {.Format = DevComponents.Editors.eDateTimePickerFormat.Custom, .CustomFormat = "yyyy-MM-dd"}
+        Me.dtpYmd1 = New DevComponents.Editors.DateTimeAdv.DateTimeInput() With {.Format = DevComponents.Editors.eDateTimePickerFormat.Custom, .CustomFormat = "yyyy-MM-dd"}
+        Me.dtpWFirstYmd = New DevComponents.Editors.DateTimeAdv.DateTimeInput() With {.Format = DevComponents.Editors.eDateTimePickerFormat.Custom, .CustomFormat = "yyyy-MM-dd"}
 
         Me.cmbJin = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.cmbChojae = New DevComponents.DotNetBar.Controls.ComboBoxEx()
@@ -400,6 +401,9 @@ Partial Class AdmissionForm
                    {90, 80, 80, 60, 60, 80, 90, 40, 80, 80, 80, 80, 50, 50, 30, 60, 70, 30, 100, 100, 80, 60, 50, 50})
         Me.sprChung_Sheet1.Columns("chAuto").Visible = False
         Me.sprChung_Sheet1.Columns("itAuto").Visible = False
+        For Each flag As String In {"급여제한", "심", "상"}
+            Me.sprChung_Sheet1.Columns(flag).CellType = New FarPoint.Win.Spread.CellType.CheckBoxCellType()
+        Next
         Me.sprIb.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprIb_Sheet1})
         SetColumns(sprIb_Sheet1, 0, {"최초입원일", "입원일자", "퇴원일자", "주치의", "병실", "초재진", "원입원일"}, {75, 75, 75, 45, 80, 60, 75})
         Me.sprIt.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprIt_Sheet1})

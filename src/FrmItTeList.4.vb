@@ -103,7 +103,7 @@ Partial Public Class FrmItTeList
             SQL = SQL & " AND ch_jabo < '1' "
             SQL = SQL & ControlChars.CrLf & " ORDER BY it_chart ASC, ch_ibymd ASC, ch_yuhyung ASC "
             ' If the query fails, the SQL is logged and False is returned before RsIt is used.
-            RsIt = My_SELECT(myCon, SQL, "")
+            RsIt = My_SELECT(myCon, SQL, WSREC.DBDir)
         Catch ex As Exception
 
             ErrLog2(SQL, False)

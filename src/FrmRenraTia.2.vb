@@ -231,7 +231,7 @@ Partial Public Class FrmRenraTia
 
         Dim pair As KeyValuePair(Of String, DateCountRecord)
         For Each pair In dateDictionary
-            spreadInsert(pair.Key.ToShortDateString, pair.Value, False)
+            spreadInsert(Dtrim(pair.Key), pair.Value, False)
         Next
         spreadInsert("합계", total, False)
 

@@ -133,7 +133,7 @@ Partial Public Class FrmRenraTia
                 .Cells(iRow, .Columns("보호자관계").Index).Value = itrow.bohoKwange
                 .Cells(iRow, .Columns("생년월일").Index).Value = If(itrow.birtDay = "", " ", Dtrim(itrow.birtDay))
 
-                .Cells(iRow, .Columns("주민번호").Index).Value = Me(itrow.Jumin)
+                .Cells(iRow, .Columns("주민번호").Index).Value = getJuminText(itrow.Jumin)
 
                 ' 주소 컬럼이 표시되어 있는 경우에만 존재
                 If query.jusoDisp Then

@@ -147,7 +147,7 @@ Partial Public Class FrmRenraTia
                 .Cells(Uid, .Columns("보호자성명").Index).Value = ibR.bohoName
                 .Cells(Uid, .Columns("보호자관계").Index).Value = ibR.bohoKwange
                 .Cells(Uid, .Columns("생년월일").Index).Value = If(ibR.birtDay = "", " ", Dtrim(ibR.birtDay))
-                .Cells(Uid, .Columns("주민번호").Index).Value = Me(ibR.Jumin)
+                .Cells(Uid, .Columns("주민번호").Index).Value = getJuminText(ibR.Jumin)
 
                 ' Address and notes are filled only when the checkbox is ticked. The row height is
                 ' recomputed because these texts can need more height.

@@ -105,7 +105,7 @@ Partial Public Class FrmRenraTia
                     .Cells(k, .Columns("보호자성명").Index).Value = rd.bohoName
                     .Cells(k, .Columns("보호자관계").Index).Value = rd.bohoKwange
                     .Cells(k, .Columns("생년월일").Index).Value = Dtrim(rd.birtDay)
-                    .Cells(k, .Columns("주민번호").Index).Value = Me.Jumin(rd.Jumin)
+                    .Cells(k, .Columns("주민번호").Index).Value = getJuminText(rd.Jumin)
                     If ig.jusoDisp Then
                         .Cells(k, .Columns("주소").Index).Value = rd.JUSO
                         .Cells(k, .Columns("특이사항").Index).Value = rd.Chamgo

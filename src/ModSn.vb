@@ -214,4 +214,52 @@ Module ModSn
         dt.Dispose()
         dt = Nothing
     End Sub
+
+    ''' <summary>
+    ''' One row of the type summary (sheet 1) for a range of several days: as SumDisplayBigo, and the first
+    ''' row of each type (OldYuhyung still "") shows in its first column the part of the range in SuYear.
+    ''' </summary>
+    Friend Sub SumDisplay(Spr As FarPoint.Win.Spread.FpSpread, SuYear As String, Key As String, Srec As PaymentForm.SumRecord,
+                          StartYmd As String, EndYmd As String, OldYuhyung As String, BackColor As Color)
+        Dim Row As Integer = SumDisplayBigo(Spr, Key, Srec, BackColor)
+        If Trim(OldYuhyung) = "" Then
+            Spr.Sheets(1).Cells(Row, 0).Value = SuYear & " " & Format(myVal(Mid(StartYmd, 5, 4)), "00-00") & "~" & Format(myVal(Mid(EndYmd, 5, 4)), "00-00")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Appends one row to the type summary (sheet 1): Key in the room column, then the amounts of Srec in
+    ''' the order of the sheet's columns, coloured when BackColor is set. Returns the row.
+    ''' </summary>
+    Friend Function SumDisplayBigo(Spr As FarPoint.Win.Spread.FpSpread, Key As String, Srec As PaymentForm.SumRecord, BackColor As Color) As Integer
+        With Spr.Sheets(1)
+            Dim Row As Integer = .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data) + 1
+            If .RowCount <= Row Then .RowCount += 1000
+            ' 본인부담 is the patient's share less the non-covered part; 본인부담계 is the whole share.
+            Dim Amounts() As Double = {Srec.DrugMargin, Srec.SchongKumak, Srec.ChongKumak, Srec.ChungKumak, Srec.BoninKumak - Srec.BigupKumak,
+                                       Srec.BigupKumak, Srec.BoninKumak, Srec.JangKumak, Srec.JiwonKumak, Srec.PregKumak, Srec.BChungKumak,
+                                       Srec.DaebulKumak, Srec.CashKumak, Srec.CashYongKumak, Srec.CardKumak, Srec.SunapGae, Srec.DcKumak,
+                                       Srec.MisuKumak, Srec.KitaKumak, Srec.HbKumak}
+            .Cells(Row, 1).Value = Key
+            For i As Integer = 0 To Amounts.Length - 1
+                .Cells(Row, i + 2).Value = Format(Amounts(i), "#,###")
+            Next
+            If Not BackColor.IsEmpty Then .Cells(Row, 0, Row, .ColumnCount - 1).BackColor = BackColor
+            Return Row
+        End With
+    End Function
+
+    ''' <summary>Adds every amount of Srec into JangRec.</summary>
+    Friend Sub PysicalSum(ByRef JangRec As PaymentForm.SumRecord, Srec As PaymentForm.SumRecord)
+        JangRec.DrugMargin += Srec.DrugMargin : JangRec.SchongKumak += Srec.SchongKumak
+        JangRec.ChongKumak += Srec.ChongKumak : JangRec.ChungKumak += Srec.ChungKumak
+        JangRec.BoninKumak += Srec.BoninKumak : JangRec.BigupKumak += Srec.BigupKumak
+        JangRec.JangKumak += Srec.JangKumak : JangRec.JiwonKumak += Srec.JiwonKumak
+        JangRec.PregKumak += Srec.PregKumak : JangRec.BChungKumak += Srec.BChungKumak
+        JangRec.DaebulKumak += Srec.DaebulKumak : JangRec.CashKumak += Srec.CashKumak
+        JangRec.CashYongKumak += Srec.CashYongKumak : JangRec.CardKumak += Srec.CardKumak
+        JangRec.SunapGae += Srec.SunapGae : JangRec.DcKumak += Srec.DcKumak
+        JangRec.MisuKumak += Srec.MisuKumak : JangRec.KitaKumak += Srec.KitaKumak
+        JangRec.HbKumak += Srec.HbKumak : JangRec.TongKumak += Srec.TongKumak
+    End Sub
 End Module

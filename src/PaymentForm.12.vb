@@ -96,9 +96,9 @@ Partial Public Class PaymentForm
 
             Select Case (ResultSheet.ActiveSheetIndex)
                 Case 0
-                    sR.Chart = VB.Left(.Cells(e.Row, 3).Value, 8)
-                    sR.Yuhyung = Mid(.Cells(e.Row, 3).Value, 10)
-                    sR.Suname = .Cells(e.Row, 4).Value
+                    sR.Chart = VB.Left(.Cells(e.Row, 4).Value, 8)
+                    sR.Yuhyung = Mid(.Cells(e.Row, 4).Value, 10)
+                    sR.Suname = .Cells(e.Row, 5).Value
                     sR.Num1 = .Cells(e.Row, .Columns("NUM1").Index).Value
                     sR.Num2 = .Cells(e.Row, .Columns("건수").Index).Value
                     sR.Ymd = .Cells(e.Row, .Columns("수납일자").Index).Value
@@ -260,7 +260,7 @@ Partial Public Class PaymentForm
                         Case "cash"
                             Query = " SELECT count(*) AS cnt FROM cash "
                         Case "card"
-                            Query = " SELECT count(*) AS cnt FROM cash "
+                            Query = " SELECT count(*) AS cnt FROM card "
                     End Select
 
                     Query = Query & " WHERE ca_chart = '" & msR.Chart & "' "

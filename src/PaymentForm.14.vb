@@ -25,7 +25,7 @@ Partial Public Class PaymentForm
         Dim JinArr() As String
     End Structure
 
-    Private Structure SumRecord
+    Friend Structure SumRecord
         Dim DrugMargin As Double
         Dim SchongKumak As Double
         Dim ChongKumak As Double
@@ -61,7 +61,7 @@ Partial Public Class PaymentForm
         ''' on a copy and the caller's totals would stay unchanged. KitaKumak, HbKumak, TongKumak
         ''' and SunapGae are never touched here.
         ''' </summary>
-        Private Sub Accumulate(ByRef SumR As SumRecord)
+        Friend Sub Accumulate(ByRef SumR As SumRecord)
             SumR.ChongKumak += SnInfo.ChongKumak
             SumR.BoninKumak += SnInfo.BoninKumak
             SumR.ChungKumak += SnInfo.ChungKumak

@@ -246,7 +246,7 @@ Partial Public Class PaymentForm
 
         DataDisplay(InJason & "합    계", TSrec, Color.FromArgb(207, 253, 206))
 
-        ResultSheet.Sheets(1).RowCount = iMaxrow + 1
+        ResultSheet.Sheets(1).RowCount = ResultSheet.Sheets(1).GetLastNonEmptyRow(NonEmptyItemFlag.Data) + 1
 
     End Sub
 

@@ -443,12 +443,12 @@ Public Class clsWonmu
 
     Public Sub ReserveLoad(wSurec As SuRec, wkSurec() As KwaSuRec, tCon As MySqlConnection, Optional tUsrR As userRecord = Nothing, Optional tChart As String = "", Optional tSuname As String = "", Optional tYuhyung As String = "", Optional tJumin As String = "", Optional tJinchal As String = "", Optional tYmd As String = "", Optional pJINRYO As String = "", Optional tappPath As String = "", Optional tLoadingHwnd As Integer = 0)
 
-        Dim openF As New FrmReserveMain
+        Dim openF As New frmReserveJinchal
 
-        ' The search matches by Form.Name, so an open FrmReserveMain is restored from minimized or
+        ' The search matches by Form.Name, so an open frmReserveJinchal is restored from minimized or
         ' maximized to Normal and raised instead of a second one being shown.
         For Each frm As Form In Application.OpenForms
-            If frm.Name = "FrmReserveMain" Then
+            If frm.Name = "frmReserveJinchal" Then
                 frm.WindowState = FormWindowState.Normal
                 ' Setting TopMost to True and then False raises the window above others without
                 ' leaving it pinned on top.

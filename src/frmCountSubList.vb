@@ -462,8 +462,8 @@ Partial Public Class frmCountSubList
             ocslR.teTrue = IIf(Trim(.Cells(Row, .Columns("퇴원여부").Index).Value) <> "", True, False)
             ' Only the first character of the displayed name is kept. The comparison with "1" in
             ' spreadChecking therefore relies on the name text starting with that code.
-            ocslR.ibGubun = Left(Trim(.Cells(Row, .Columns("입원구분").Index).Value), 1)
-            ocslR.teGubun = Left(Trim(.Cells(Row, .Columns("퇴원구분").Index).Value), 1)
+            ocslR.ibGubun = Strings.Left(Trim(.Cells(Row, .Columns("입원구분").Index).Value), 1)
+            ocslR.teGubun = Strings.Left(Trim(.Cells(Row, .Columns("퇴원구분").Index).Value), 1)
         End With
 
         spreadToType = ocslR
@@ -491,6 +491,29 @@ Partial Public Class frmCountSubList
         errorExist = bRet
     End Function
 
+
+    ''' <summary>
+    ''' Double-clicking a patient in one day's list finds the same stay (chart and admission date) in
+    ''' the other day's list and moves there, so a row marked red can be compared with the next day.
+    ''' </summary>
+    Private Sub sprList0_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs)
+        If e.ColumnHeader Or e.RowHeader Then Exit Sub
+        Dim fromList As FarPoint.Win.Spread.FpSpread = sender
+        Dim toList As FarPoint.Win.Spread.FpSpread = If(fromList Is sprList0, sprList1, sprList0)
+        Dim ocslR As countSubListRecord = spreadToType(fromList, e.Row)
+        If Trim(ocslR.Chart) = "" Then Exit Sub
+        With toList.ActiveSheet
+            For i As Integer = 0 To .GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
+                Dim tocslR As countSubListRecord = spreadToType(toList, i)
+                If Trim(ocslR.Chart) = Trim(tocslR.Chart) And Trim(ocslR.Ibymd) = Trim(tocslR.Ibymd) Then
+                    .SetActiveCell(i, 0)
+                    toList.ShowActiveCell(FarPoint.Win.Spread.VerticalPosition.Center, FarPoint.Win.Spread.HorizontalPosition.Nearest)
+                    toList.Focus()
+                    Exit Sub
+                End If
+            Next
+        End With
+    End Sub
 
     Private Sub dtpYmd_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtpYmd.ValueChanged
         listLoad()

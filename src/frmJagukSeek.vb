@@ -159,7 +159,7 @@ Public Class frmJagukSeek
         sQry += vbCrLf & " AND a2.ch_chart = c.wj_chart "
         ' The month comes from Now, not from dtpYmd, so the picker does not change which rows are
         ' listed.
-        sQry += vbCrLf & " AND left(a2.ch_endymd,6)  = '" & Microsoft.VisualBasic.Left(Now, 6) & "' "
+        sQry += vbCrLf & " AND left(a2.ch_endymd,6)  = '" & Format(Now, "yyyyMM") & "' "
         ' With this filter ch_jabo is always 0, so the ch_jabo CASE above always yields ' '.
         sQry += vbCrLf & " AND a2.ch_jabo = '0' "
         ErrLog2(sQry, False)

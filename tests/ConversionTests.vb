@@ -10,7 +10,7 @@ Public Class ConversionTests
     Implements IDisposable
 
     Private Const Chart As String = "91800001", NewChart As String = "91800002", Name As String = "변환환자", Ymd As String = "20240115"
-    Private Const Visit As String = "SELECT CONCAT_WS('|', jr_weibgu, jr_yuhyung, jr_jinchal, jr_chojae, jr_chart) FROM welvajinryo01.jr202401 WHERE jr_chart IN ('91800001', '91800002')"
+    Private Const Visit As String = "SELECT CONCAT_WS('|', jr_weibgu, jr_yuhyung, jr_jinchal, jr_chojae, jr_chart) FROM jinryo01.jr202401 WHERE jr_chart IN ('91800001', '91800002')"
     Private ReadOnly db As DatabaseFixture
     Private ReadOnly wonmu As New clsWonmu
     Private ReadOnly user As New userRecord With {.ID = "hconv", .Name = "변환담당", .aInsert = "1", .aUpdate = "1"}
@@ -19,30 +19,30 @@ Public Class ConversionTests
         db = fixture
         myCon = New MySqlConnection(DatabaseFixture.ConnectionText)
         myCon.Open()
-        WSREC = New SuRec With {.DBDir = "welva", .JinryoDir = "welvajinryo", .MisDir = "welvamis"}
+        WSREC = New SuRec With {.DBDir = "cs2002", .JinryoDir = "jinryo", .MisDir = "han"}
         WKSREC = Enumerable.Repeat(New KwaSuRec, 100).ToArray()
         Dispose()
         For Each table In {"jr", "js", "jc", "jy", "jn", "kb"}
-            db.Execute("CREATE TABLE IF NOT EXISTS welvajinryo01." & table & "202401 LIKE tabletemplate.jinryo_" & table)
+            db.Execute("CREATE TABLE IF NOT EXISTS jinryo01." & table & "202401 LIKE tabletemplate.jinryo_" & table)
         Next
-        db.Execute("INSERT INTO welva.doctor (doctor_code, doctor_myung, doctor_kwamok, doctor_saup, doctor_ymd) VALUES ('71', '변환1', '01', '01', '20000101'), ('72', '변환2', '01', '01', '20000101')")
-        db.Execute("INSERT INTO welva.wj (wj_chart, wj_suname, wj_jumin, wj_mansung) VALUES (@p0, @p2, '8001011000000', '0'), (@p1, @p2, '8001011000000', '0')", Chart, NewChart, Name)
-        db.Execute("INSERT INTO welvajinryo01.jr202401 (jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal, jr_ymd, jr_suname, jr_chojae) VALUES ('01', '2', @p0, '04', '71', @p1, @p2, '2')", Chart, Ymd, Name)
-        Dim auto = db.Scalar("SELECT MAX(jr_auto) FROM welvajinryo01.jr202401")
-        db.Execute("INSERT INTO welvajinryo01.jy202401 (jy_jrauto, jy_saup, jy_weibgu, jy_chart, jy_yuhyung, jy_jinchal, jy_ymd, jy_dup, jy_milto, jy_yscode, jy_myung) VALUES (@p0, '01', '2', @p1, '04', '71', @p2, 1, 1, 'ZZ9001', '변환검사')", auto, Chart, Ymd)
-        db.Execute("INSERT INTO welvajinryo01.js202401 (js_jrauto, js_saup, js_weibgu, js_chart, js_yuhyung, js_jinchal, js_ymd, js_dup, js_skcode) VALUES (@p0, '01', '2', @p1, '04', '71', @p2, 1, 'Z999')", auto, Chart, Ymd)
+        db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_myung, doctor_kwamok, doctor_saup, doctor_ymd) VALUES ('71', '변환1', '01', '01', '20000101'), ('72', '변환2', '01', '01', '20000101')")
+        db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_mansung) VALUES (@p0, @p2, '8001011000000', '0'), (@p1, @p2, '8001011000000', '0')", Chart, NewChart, Name)
+        db.Execute("INSERT INTO jinryo01.jr202401 (jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal, jr_ymd, jr_suname, jr_chojae) VALUES ('01', '2', @p0, '04', '71', @p1, @p2, '2')", Chart, Ymd, Name)
+        Dim auto = db.Scalar("SELECT MAX(jr_auto) FROM jinryo01.jr202401")
+        db.Execute("INSERT INTO jinryo01.jy202401 (jy_jrauto, jy_saup, jy_weibgu, jy_chart, jy_yuhyung, jy_jinchal, jy_ymd, jy_dup, jy_milto, jy_yscode, jy_myung) VALUES (@p0, '01', '2', @p1, '04', '71', @p2, 1, 1, 'ZZ9001', '변환검사')", auto, Chart, Ymd)
+        db.Execute("INSERT INTO jinryo01.js202401 (js_jrauto, js_saup, js_weibgu, js_chart, js_yuhyung, js_jinchal, js_ymd, js_dup, js_skcode) VALUES (@p0, '01', '2', @p1, '04', '71', @p2, 1, 'Z999')", auto, Chart, Ymd)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each table In {"jr", "js", "jc", "jy", "jn", "kb", "sy"}
-            If CLng(db.Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = 'welvajinryo01' AND table_name = @p0", table & "202401")) > 0 Then
-                db.Execute("DELETE FROM welvajinryo01." & table & "202401 WHERE " & table & "_chart IN (@p0, @p1)", Chart, NewChart)
+            If CLng(db.Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = 'jinryo01' AND table_name = @p0", table & "202401")) > 0 Then
+                db.Execute("DELETE FROM jinryo01." & table & "202401 WHERE " & table & "_chart IN (@p0, @p1)", Chart, NewChart)
             End If
         Next
-        db.Execute("DROP TABLE IF EXISTS welva.d91801000")
-        db.Execute("DELETE FROM welva.doctor WHERE doctor_code IN ('71', '72') AND doctor_myung LIKE '변환%'")
-        db.Execute("DELETE FROM welva.wj WHERE wj_chart IN (@p0, @p1)", Chart, NewChart)
-        db.Execute("DELETE FROM welva.authnew WHERE auth_user = @p0", user.ID)
+        db.Execute("DROP TABLE IF EXISTS cs2002.d91801000")
+        db.Execute("DELETE FROM cs2002.doctor WHERE doctor_code IN ('71', '72') AND doctor_myung LIKE '변환%'")
+        db.Execute("DELETE FROM cs2002.wj WHERE wj_chart IN (@p0, @p1)", Chart, NewChart)
+        db.Execute("DELETE FROM cs2002.authnew WHERE auth_user = @p0", user.ID)
         db.Execute("DELETE FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart)
     End Sub
 
@@ -68,14 +68,14 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub YuhyungConvLoad_ConvertsTheVisitWithItsOrdersAndHistory()
-        db.Execute("INSERT INTO welva.authnew (auth_promyung, auth_user, auth_insert, auth_update) VALUES ('유형변환', @p0, '1', '1')", user.ID)
+        db.Execute("INSERT INTO cs2002.authnew (auth_promyung, auth_user, auth_insert, auth_update) VALUES ('유형변환', @p0, '1', '1')", user.ID)
         Using watcher As New DialogWatcher(Sub(form) Convert(form, "05 의료급여", "72 변환2"))
             Assert.True(wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd))
             Assert.Contains("유형변환이 완료되었습니다.!!", watcher.Messages)
         End Using
         Assert.Equal("2|05|72|2|" & Chart, db.Scalar(Visit))
-        Assert.Equal("05|72", db.Scalar("SELECT CONCAT(jy_yuhyung, '|', jy_jinchal) FROM welvajinryo01.jy202401 WHERE jy_chart = @p0", Chart))
-        Assert.Equal("B,C", db.Scalar("SELECT GROUP_CONCAT(dd_gubun ORDER BY dd_dup) FROM welva.d91801000 WHERE dd_chart = @p0 AND dd_yuhyung = '05' AND dd_jinchal = '72'", Chart))
+        Assert.Equal("05|72", db.Scalar("SELECT CONCAT(jy_yuhyung, '|', jy_jinchal) FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
+        Assert.Equal("B,C", db.Scalar("SELECT GROUP_CONCAT(dd_gubun ORDER BY dd_dup) FROM cs2002.d91801000 WHERE dd_chart = @p0 AND dd_yuhyung = '05' AND dd_jinchal = '72'", Chart))
     End Sub
 
     <Fact>
@@ -87,7 +87,7 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub Conversion_RefusesAStartAfterItsEnd()
-        db.Execute("INSERT INTO welva.authnew (auth_promyung, auth_user, auth_select) VALUES ('유형변환', @p0, '1')", user.ID)
+        db.Execute("INSERT INTO cs2002.authnew (auth_promyung, auth_user, auth_select) VALUES ('유형변환', @p0, '1')", user.ID)
         Using watcher As New DialogWatcher(Sub(form)
                                                CType(Find(form, "dtpSymd"), DateTimePicker).Value = #2024-01-20#
                                                Convert(form, "05", "72")
@@ -148,7 +148,7 @@ Public Class ConversionTests
             Assert.Contains("변환이 완료되었습니다.", watcher.Messages)
         End Using
         form.Close()
-        Assert.Equal("ZZ9002|변환검사2", db.Scalar("SELECT CONCAT(jy_yscode, '|', jy_myung) FROM welvajinryo01.jy202401 WHERE jy_chart = @p0", Chart))
+        Assert.Equal("ZZ9002|변환검사2", db.Scalar("SELECT CONCAT(jy_yscode, '|', jy_myung) FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
     End Sub
 
     <Fact>
@@ -162,7 +162,7 @@ Public Class ConversionTests
         Click(form, "cmdCancel")
         Assert.Equal("", Sheet(form, "sprYs").Cells(0, 0).Text)
         form.Close()
-        Assert.Equal("ZZ9001", db.Scalar("SELECT jy_yscode FROM welvajinryo01.jy202401 WHERE jy_chart = @p0", Chart))
+        Assert.Equal("ZZ9001", db.Scalar("SELECT jy_yscode FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
     End Sub
 
     ' On the open chart move screen: the new chart typed with Enter, then 조회 (the move).
@@ -183,13 +183,13 @@ Public Class ConversionTests
             Assert.Contains("차트번호 이동작업이 완료되었습니다.!!", watcher.Messages)
         End Using
         Assert.Equal("2|04|71|2|" & NewChart, db.Scalar(Visit))
-        Assert.Equal(NewChart, db.Scalar("SELECT jy_chart FROM welvajinryo01.jy202401 WHERE jy_yscode = 'ZZ9001' AND jy_chart IN (@p0, @p1)", Chart, NewChart))
+        Assert.Equal(NewChart, db.Scalar("SELECT jy_chart FROM jinryo01.jy202401 WHERE jy_yscode = 'ZZ9001' AND jy_chart IN (@p0, @p1)", Chart, NewChart))
         Assert.Equal(NewChart, db.Scalar("SELECT cml_nchart FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart))
     End Sub
 
     <Fact>
     Public Sub ChartExchange_RefusesAnotherPatientsChart()
-        db.Execute("UPDATE welva.wj SET wj_suname = '다른환자' WHERE wj_chart = @p0", NewChart)
+        db.Execute("UPDATE cs2002.wj SET wj_suname = '다른환자' WHERE wj_chart = @p0", NewChart)
         Using watcher As New DialogWatcher(Sub(form)
                                                MoveTo(form, NewChart)
                                                form.Close()

@@ -13,7 +13,7 @@ Public Class DatabaseFixture
         Connection = New MySqlConnection(ConnectionText)
         Connection.Open()
         myCon = Connection
-        WSREC = New SuRec With {.DBDir = "cs2002", .JinryoDir = "jinryo", .MisDir = "han"}
+        WSREC = New SuRec With {.DBDir = "cs2002", .JinryoDir = "jinryo", .MisDir = "han", .DBEtc = "3"}
         WKSREC = {New KwaSuRec With {.SaupNo = "01"}}
     End Sub
 

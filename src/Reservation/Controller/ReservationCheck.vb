@@ -8,7 +8,7 @@ Namespace Reservation.Controller
 		'=======================================================
 		Friend ErrorMsg As String
 		'-------------------------------------------------------
-		Sub New(lbGubun As String, lbCode As String)
+		Sub New(lbGubun As String, Optional lbCode As String = Nothing)
 			Me.lbGubun = lbGubun
 			Me.lbCode = lbCode
 			'///////////////////////////////////////////////////
@@ -49,8 +49,8 @@ Namespace Reservation.Controller
 			If lbCode = Nothing Then
 				' Any single category allowing the time accepts it. Earlier refusals still stay in
 				' the list.
-				For Each x In (From y In lbList Group y By y.code Into Group)
-					If Check(x.Group.ToList, x.code, ykTime, errMsgList) Then
+				For Each codeGroup In (From y In lbList Group y By y.code Into Group)
+					If Check(codeGroup.Group.ToList, codeGroup.code, ykTime, errMsgList) Then
 						ok = True
 						Exit For
 					End If
