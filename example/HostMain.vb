@@ -68,9 +68,9 @@ Public Class HostMain
                                           Show("ByungInjukLoad", code)
                                       End Sub)
         Dim panel As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
-        For Each name In entries.Keys
-            Dim button As New Button With {.Text = name, .Width = 150}
-            AddHandler button.Click, Sub() Open(name, {})
+        For Each entry In entries.Keys
+            Dim button As New Button With {.Text = entry, .Width = 150}
+            AddHandler button.Click, Sub() Open(entry, {})
             panel.Controls.Add(button)
         Next
         Controls.Add(panel)

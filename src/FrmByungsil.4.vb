@@ -105,7 +105,7 @@ Partial Public Class FrmByungsil
           Next
           dp.Font("돋움", 12)
           dp.myCelText_ForVB("병실 " & nNames.Byungsil, 0, 2, 0, 9, "L", 10)
-          dp.myCelText_ForVB("등록번호 " & nNames.Chart, 0, 2, 9, 18, "R", 10)
+          dp.myCelText_ForVB("등록번호 " & nNames.Chart, 0, 2, 11, 18, "L", 10)
           dp.Font("돋움", 32, FontStyle.Bold)
           dp.myCelText_ForVB(nNames.Suname, 2, 6, 0, 18, "C", 10, 0, Nothing, 0)
           dp.Font("돋움", 11)

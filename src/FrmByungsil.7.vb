@@ -71,6 +71,7 @@ Partial Public Class FrmByungsil
             Else
                 .Post = Trim(dt.Rows(0)("wj_post") & "")
                 .Juso = Trim(dt.Rows(0)("wj_juso") & "")
+                .Bunji = Trim(dt.Rows(0)("wj_bunji") & "")
             End If
             dt.Dispose()
             dt = Nothing

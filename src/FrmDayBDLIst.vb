@@ -128,7 +128,7 @@ Public Class FrmDayBDLIst
                 ' Age is counted as of today, not the chosen date.
                 .Cells(p, .Columns("나이").Index).Value = Val(Strings.Left(AgeCalculate(Format(Today, "yyyyMMdd"), Trim(r.Item("it_birthday") & "")), 3))                                               '나이
 
-                .Cells(p, .Columns("종별").Index).Value = JongblNameSeek(r.Item("it_chart"))                                                                    '종별
+                .Cells(p, .Columns("종별").Index).Value = JongblNameSeek(Trim(r.Item("ch_etc2") & ""))                                                                    '종별
                 .Cells(p, .Columns("진료실").Index).Value = jinchalMyungSeek(Trim(r.Item("it_jinchal") & ""), ymd, strMmeno)                                                 '진료실
 
                 ' Pads the bed code to 9 digits and splits it into groups of 3, 4 and 2, e.g.

@@ -184,7 +184,7 @@ Public Class FrmMonBDList
                 .Cells(SetRow, .Columns("성").Index).Value = DR("it_sex")
                 ' Age is taken as of today, not as of admission.
                 .Cells(SetRow, .Columns("나이").Index).Value = Val(Strings.Left(AgeCalculate(Format(Today, "yyyyMMdd"), Trim(DR("it_birthday") & "")), 3))
-                .Cells(SetRow, .Columns("종별").Index).Value = JongblNameSeek(DR("it_chart"))
+                .Cells(SetRow, .Columns("종별").Index).Value = JongblNameSeek(Trim(DR("ch_etc2") & ""))
                 .Cells(SetRow, .Columns("진료실").Index).Value = jinchalMyungSeek(Trim(DR("bsh_jinchal") & ""), ItTeymd, jinchalMyung)
                 .Cells(SetRow, .Columns("병실").Index).Value = Format(Val(Trim(DR("bsh_bscode") & "")), "000/0000/00")
                 .Cells(SetRow, .Columns("초재").Index).Value = RenratiachojaeNameSeek(Trim(DR("it_chojae") & ""))

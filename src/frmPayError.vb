@@ -22,6 +22,15 @@ Public Class frmPayError
         AddHandler BtnClose.Click, AddressOf ButtonX3_Click
     End Sub
 
+    ''' <summary>
+    ''' 종료 및 재집계: the submission form counts the period again with the values it handed over,
+    ''' then this list closes.
+    ''' </summary>
+    Private Sub ButtonX3_Click(sender As Object, e As EventArgs)
+        PublicMain.ReCount(Symd, Eymd, SaupNO, YoyangNO, notBigup)
+        Me.Close()
+    End Sub
+
     Private Sub frmPayError_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         SpreadSetCursor(Me)
 
@@ -32,7 +41,7 @@ Public Class frmPayError
         ' These locals shadow the public fields of the same names, which stay unchanged. cmbSaup
         ' text is read by position: the first 12 characters with dashes removed, e.g.
         ' "123-45-67890" becomes "1234567890", and the 8 characters from position 16.
-        Dim SaupNO As String = Left(frmPaySubmit.cmbSaup.Text, 12)
+        Dim SaupNO As String = Strings.Left(frmPaySubmit.cmbSaup.Text, 12)
         SaupNO = Replace(SaupNO, "-", "")
 
         Dim YoyangNO As String = Mid(frmPaySubmit.cmbSaup.Text, 16, 8)
@@ -284,7 +293,7 @@ Public Class frmPayError
         Dim oddtital As String
         oddtital = "에러리스트"
 
-        Dim rightprintstr As String = "출력일자 : " & Left(MyRD, 4) & " - " & Mid(MyRD, 5, 2) & " - " & Mid(MyRD, 7)
+        Dim rightprintstr As String = "출력일자 : " & Strings.Left(MyRD, 4) & " - " & Mid(MyRD, 5, 2) & " - " & Mid(MyRD, 7)
 
         Dim fontstr1 = "/fn""돋움""/fz""22""/fb1/fi0/fu1/fk0/fs1"
         Dim fontstr2 = "/fn""돋움""/fz""10""/fb0/fi0/fu0/fk0/fs2"
@@ -376,7 +385,7 @@ Public Class frmPayError
             End If
 
             ' The list is reloaded even when the deletion was declined.
-            Dim SaupNO As String = Left(frmPaySubmit.cmbSaup.Text, 12)
+            Dim SaupNO As String = Strings.Left(frmPaySubmit.cmbSaup.Text, 12)
             SaupNO = Replace(SaupNO, "-", "")
 
             Dim YoyangNO As String = Mid(frmPaySubmit.cmbSaup.Text, 16, 8)

@@ -25,6 +25,16 @@ Partial Public Class frmPayList
         PrintSetting = tmpPrint.PrinterSettings
     End Sub
     ''' <summary>
+    ''' Every text box of the form selects its whole text when it gets the focus, so what is typed
+    ''' replaces the old value.
+    ''' </summary>
+    Private Sub TxtSelectALL(Optional ByVal Parent As Control = Nothing)
+        For Each c As Control In If(Parent, Me).Controls
+            If TypeOf c Is TextBoxBase Then AddHandler c.Enter, Sub(s, e) CType(s, TextBoxBase).SelectAll()
+            TxtSelectALL(c)
+        Next
+    End Sub
+    ''' <summary>
     ''' Builds three button color tables that differ only in text color (dark blue, black, red with
     ''' a yellow hover), and registers them under the names "MyColors1" to "MyColors3".
     ''' </summary>
@@ -231,7 +241,7 @@ Partial Public Class frmPayList
                             ' The first 7 characters are turned into a number and padded back to
                             ' width, so "0501013" gives 501013 and shows as "050101-3******"; a
                             ' non-numeric value shows as "000000-0******".
-                            sv.Cells(nRow, 3).Value = Format(Val(Left(tmpJumin, 7)), "000000-0******")
+                            sv.Cells(nRow, 3).Value = Format(Val(Strings.Left(tmpJumin, 7)), "000000-0******")
                             nRow = nRow + 1
 
                             sv = Nothing
@@ -271,7 +281,7 @@ Partial Public Class frmPayList
             If cmbSaup.Text = "전체" Then
             Else
                 ' The two-digit code after " / " must be numeric and between 1 and the item count.
-                SaupCode = Left(Temp(1), 2)
+                SaupCode = Strings.Left(Temp(1), 2)
                 If IsNumeric(SaupCode) Then
                     If CInt(SaupCode) <= 0 Or CInt(SaupCode) > cmbSaup.Items.Count Then
                         Msg("사업자코드를 잘못 입력하셨습니다.!!", MessageBoxButtons.OK, 1, "")
@@ -310,9 +320,9 @@ Partial Public Class frmPayList
         obj.InjukSearch(WSREC, myCon, "", SeekCd)
         If Trim(SeekCd) <> "" Then
             ' Only the first 8 characters of the returned code are taken as the chart number.
-            txtChart.Text = Left(SeekCd, 8)
+            txtChart.Text = Strings.Left(SeekCd, 8)
             dtpSymd.Focus()
-            WjSuname(Left(SeekCd, 8), "", "")
+            WjSuname(Strings.Left(SeekCd, 8), "", "")
         End If
     End Sub
 
@@ -337,7 +347,7 @@ Partial Public Class frmPayList
             SaupCode = "01"
         Else
             If chkSaupCode.Checked = True Then
-                SaupCode = Left(Split(cmbSaup.Text, " / ")(1), 2)
+                SaupCode = Strings.Left(Split(cmbSaup.Text, " / ")(1), 2)
             Else
                 SaupCode = "01" '기본 첫번째 사업자
             End If
@@ -393,9 +403,10 @@ Partial Public Class frmPayList
         FcQuery()
 
         ' A reply starting with "N" carries its message from the third character on.
-        If Left(retMsg, 1) = "N" Then
+        If Strings.Left(retMsg, 1) = "N" Then
             Msg(Mid(retMsg, 3), MessageBoxButtons.OK, 1, "")
             txtChart.Focus()
+            cmdStart.Enabled = True
             Exit Sub
         End If
 

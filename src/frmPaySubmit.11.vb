@@ -577,7 +577,7 @@ Partial Public Class frmPaySubmit
         End If
     End Sub
 
-    Private Sub frmPaySubmit_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmPaySubmit_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' 로그아웃
         If pusrR.plogAuto > 0 Then
             ' The logout entry is written only when a login log key was recorded, that is, when

@@ -7,9 +7,9 @@ Imports pelnodexModComSpread
 Partial Public Class frmPaySubmit
     Inherits DevComponents.DotNetBar.OfficeForm
 
-    Private Sub frmPaySubmit_Load(sender As Object, e As EventArgs)
+    Private Sub frmPaySubmit_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call modComSpread.SpreadSetCursor(Me)
-        Call clsWonmu.mycolor()
+        Call New clsWonmu().mycolor()
 
         panelmain.SelectedTabIndex = 2
 

@@ -22,7 +22,7 @@ Partial Public Class frmPaySubmit
         ' Every handler slices cmbSaup the same way: the first 12 characters give the business
         ' number and 8 characters from position 16 give the provider number. The combo text layout
         ' must keep these positions.
-        SaupNo = NumericConcat(Left(cmbSaup.Text, 12))
+        SaupNo = NumericConcat(Strings.Left(cmbSaup.Text, 12))
         YoyangNo = NumericConcat(Mid(cmbSaup.Text, 16, 8))
         ' This relies on the picker value turning into a '-'-separated date, so yyyy-MM-dd becomes
         ' yyyyMMdd.
@@ -91,7 +91,7 @@ Partial Public Class frmPaySubmit
         Dim notBigup As String
 
         ' These are the same filter values ErrCount builds, passed to the error list form.
-        SaupNO = NumericConcat(Left(cmbSaup.Text, 12))
+        SaupNO = NumericConcat(Strings.Left(cmbSaup.Text, 12))
         YoyangNO = NumericConcat(Mid(cmbSaup.Text, 16, 8))
         Symd = Replace(StartDatePicker.Value, "-", "")
         Eymd = Replace(EndDatePicker.Value, "-", "")
@@ -132,7 +132,7 @@ Partial Public Class frmPaySubmit
         chkJumin.Checked = False
         ' The last two characters of the combo text must be numeric, because SaupLoad receives
         ' them.
-        Dim iSaup As String = Right(cmbSaup.Text, 2)
+        Dim iSaup As String = Strings.Right(cmbSaup.Text, 2)
         If Not IsNumeric(iSaup) Then
             Msg("사업자 선택이 잘못 되었습니다.!!", MessageBoxButtons.OK, 1, "")
             cmbSaup.Focus()
@@ -200,7 +200,7 @@ Partial Public Class frmPaySubmit
         Dim PsMaxNo As Integer
         Dim E As Double
 
-        SaupNO = NumericConcat(Left(cmbSaup.Text, 12))
+        SaupNO = NumericConcat(Strings.Left(cmbSaup.Text, 12))
         YoyangNO = NumericConcat(Mid(cmbSaup.Text, 16, 8))
 
         TotGunsu = 0
@@ -410,7 +410,7 @@ Partial Public Class frmPaySubmit
         Dim SaupNO As String
         Dim YoyangNO As String
 
-        SaupNO = NumericConcat(Left(cmbSaup.Text, 12))
+        SaupNO = NumericConcat(Strings.Left(cmbSaup.Text, 12))
         YoyangNO = NumericConcat(Mid(cmbSaup.Text, 16, 8))
 
         If IncludeRegionalCheck.Checked = True Then
@@ -420,15 +420,15 @@ Partial Public Class frmPaySubmit
         End If
 
         ' The phone number must start with "0", meaning it includes the area code.
-        If Left(lblDamdangTel.Text, 1) <> "0" Then
+        If Strings.Left(lblDamdangTel.Text, 1) <> "0" Then
             Msg("담당자 전화번호를 지역번호 포함하여 입력하십시오!", MessageBoxButtons.OK, 1, "")
             lblDamdangTel.Focus()
             Exit Sub
         End If
         ' A number not starting with "02" needs a digit or '-' as its 4th character. A "02" number
         ' needs one as its 3rd character. "031)123" is rejected because ')' is 4th.
-        If (Not Left(lblDamdangTel.Text, 2) = "02" And Not IsNumeric(Mid(lblDamdangTel.Text, 4, 1)) And Not Mid(lblDamdangTel.Text, 4, 1) = _
-            "-") Or (Left(lblDamdangTel.Text, 2) = "02" And Not IsNumeric(Mid(lblDamdangTel.Text, 3, 1)) And Not Mid(lblDamdangTel.Text, 3, 1) = _
+        If (Not Strings.Left(lblDamdangTel.Text, 2) = "02" And Not IsNumeric(Mid(lblDamdangTel.Text, 4, 1)) And Not Mid(lblDamdangTel.Text, 4, 1) = _
+            "-") Or (Strings.Left(lblDamdangTel.Text, 2) = "02" And Not IsNumeric(Mid(lblDamdangTel.Text, 3, 1)) And Not Mid(lblDamdangTel.Text, 3, 1) = _
             "-") Then
             Msg("전화번호와 지역번호를 구분하는 기호는 '-'로만 사용할 수 있습니다.", MessageBoxButtons.OK, 1, "")
             Exit Sub

@@ -8,6 +8,8 @@ Public Class frmReserveJinchal
     Friend ykRR As ModReserve.YkRecord
     Friend ykUsrR As pelnodexVarSetup.clsVarSetup.userRecord
     Friend pJinchal As String
+    ' The host's loading window that clsWonmu.ReserveLoad hands in (0 when none).
+    Friend LoadingHwnd As Integer
 
     ''' <summary>
     ''' Doubles backslashes and single quotes so a value can sit inside a quoted MySQL literal;
@@ -489,6 +491,13 @@ Public Class frmReserveJinchal
 
     Private Sub frmReserveJinchal_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         SpreadSetCursor(Me)
+        ' Opened by clsWonmu.ReserveLoad (YkSearch sets JinYmd): the patient's day, today when none, in the reservation hours.
+        If Trim(JinYmd) = "" Then
+            JinYmd = If(Trim(ykRR.ReserveYmd) = "", Format(Now, "yyyyMMdd"), ykRR.ReserveYmd)
+            AllTimeSeek(sTime, eTime)
+            dtpSymd.Value = CDate(Dtrim(JinYmd))
+            dtpEymd.Value = dtpSymd.Value
+        End If
         ComboJinchalSet(dtpSymd.Value.ToString("yyyyMMdd"), cmbJinchal, True)
 
         MCombox_Bsbase(cmbBs)

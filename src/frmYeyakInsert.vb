@@ -561,6 +561,67 @@ Public Class frmYeyakInsert
         mRs = Nothing
     End Sub
 
+    ''' <summary>
+    ''' 예약: checks the time (CheckTime: empty or past refused, outside the reservation hours asked) and the
+    ''' reason's time table, then writes the yk row: a new one, or with Job the booking being changed, whose
+    ''' values before the change are kept in yklog. chgYk gets the booking's yk_auto.
+    ''' </summary>
+    Private Sub btnSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSave.Click
+        Dim ykR As New ModReserve.YkRecord With {.Chart = Trim(Me.txtChart.Text), .Suname = Trim(Me.txtSuname.Text), .Jumin = Replace(Me.txtJumin.Text, "-", ""),
+            .Jinchal = Strings.Left(Me.cmbJinchal.Text, 2), .ReserveYmd = Format(Me.dtiYmd.Value, "yyyyMMdd"), .SayuCode = Code, .Gubun = Gubun}
+        If ykR.Chart = "" Then
+            Msg("차트번호를 확인하세요!", MessageBoxButtons.OK, 1, "")
+            Exit Sub
+        End If
+        If Trim(ykR.Jinchal) = "" Then
+            Msg("진료실을 확인하세요.!!!", MessageBoxButtons.OK, 1, "")
+            Me.cmbJinchal.Focus()
+            Exit Sub
+        End If
+        ' "9:30" and "0930" become "093000"; an empty time stays empty, so that CheckTime refuses it.
+        ykR.ykTime = If(Trim(Me.cmbTime.Text) = "", "", Format(Val(Replace(Me.cmbTime.Text, ":", "")), "0000") & "00")
+        If Not YeyakLib.CheckTime(ykR.ReserveYmd, ykR.ykTime) Then
+            Me.cmbTime.Focus()
+            Exit Sub
+        End If
+        If Not modWonmu.IsPossibleReservation(ykR.Gubun, ykR.SayuCode, ykR.ykTime) Then Exit Sub
+        ' A checkup-only reason is booked in the checkup reservation, which clsWonmu opens when _isClose is set.
+        If BaseListR.검진실.검진사용 AndAlso IsLabsubCode() Then
+            _isClose = True
+            Me.Close()
+            Exit Sub
+        End If
+        If Msg(ykR.Suname & "님을 " & Format(myVal(ykR.ReserveYmd), "0000년 00월 00일") & " " & Format(myVal(Strings.Left(ykR.ykTime, 4)), "00시 00분") & "으로 예약하시겠습니까?", MessageBoxButtons.YesNo, 1, "") = DialogResult.No Then Exit Sub
+
+        Dim values = New With {.auto = Val(Me.Job), .chart = ykR.Chart, .yuhyung = Me.Yuhyung & "", .ymd = ykR.ReserveYmd, .time = ykR.ykTime, .suname = ykR.Suname, .jumin = ykR.Jumin,
+            .jinchal = ykR.Jinchal, .gubun = ykR.Gubun & "", .sayucode = ykR.SayuCode & "", .sayu = Me.txtSayu.Text, .rtf = Me.txtSayu.Rtf, .user = ykUsrR.ID & ""}
+        If Trim(Me.Job) <> "" Then
+            DpExecute(myCon, $"REPLACE INTO {WSREC.DBDir}log.yklog SELECT * FROM {WSREC.DBDir}.yk WHERE yk_auto = @auto", values)
+            DpExecute(myCon, "UPDATE yk SET yk_ykymd = @ymd, yk_yktime = @time, yk_jinchal = @jinchal, yk_gubun = @gubun, yk_sayucode = @sayucode, yk_sayu = @sayu, yk_rtf = @rtf WHERE yk_auto = @auto", values, WSREC.DBDir)
+            Me.chgYk = Trim(Me.Job)
+        Else
+            Me.chgYk = DpExecuteScalar(myCon, "INSERT INTO yk (yk_chojin, yk_gubun, yk_chart, yk_yuhyung, yk_ykymd, yk_yktime, yk_suname, yk_jumin, yk_dymd, yk_dtime, yk_jinchal, yk_sayucode, yk_sayu, yk_rtf, yk_check, yk_username)
+                 VALUES ('0', @gubun, @chart, @yuhyung, @ymd, @time, @suname, @jumin, DATE_FORMAT(now(),'%Y%m%d'), DATE_FORMAT(now(),'%H%i%s'), @jinchal, @sayucode, @sayu, @rtf, '0', @user);
+                 SELECT LAST_INSERT_ID()", values, WSREC.DBDir).ToString()
+        End If
+        CsLog.Save(WSREC.DBDir, "yk", SaveLogKind.Insert, ykUsrR.ID, "AND yk_auto = " & Val(Me.chgYk))
+        Msg("예약이 완료되었습니다.!!", MessageBoxButtons.OK, 1, "")
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' 예약사유: the reason text with its RTF note in a larger box with the font bar; 확인 writes it back.
+    ''' </summary>
+    Private Sub lblSayu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblSayu.Click
+        Using dlg As New Form With {.Text = Me.lblSayu.Text, .Size = New Size(520, 380), .StartPosition = FormStartPosition.CenterParent, .MinimizeBox = False, .MaximizeBox = False}
+            Dim box As New RichTextBox With {.Dock = DockStyle.Fill, .Rtf = Me.txtSayu.Rtf}
+            Dim bar As New pelnodexControls.userFontController With {.Dock = DockStyle.Top, .Height = 26}
+            bar.SetRichTextBox(box)
+            dlg.Controls.AddRange(New Control() {box, bar, New Button With {.Text = "확인", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}})
+            If dlg.ShowDialog(Me) = DialogResult.OK Then Me.txtSayu.Rtf = box.Rtf
+        End Using
+    End Sub
+
     Private Sub lblSayu_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles lblSayu.MouseEnter
         Me.lblSayu.BackColor = Color.FromArgb(255, 192, 192)
 

@@ -73,6 +73,12 @@ Public Class ByungsilTests
         Return CType(form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), T)
     End Function
 
+    ' Opens a settings flyout by its button and clicks a button on it.
+    Private Shared Sub InFlyout(form As Form, opener As String, button As String)
+        Field(Of Button)(form, opener).PerformClick()
+        Field(Of Button)(form, button).PerformClick()
+    End Sub
+
     ' Chooses the bed's row and clicks the context menu item.
     Private Shared Sub MenuOnBed(form As Form, bsCode As String, item As String)
         Board(form).SetActiveCell(BedRow(form, bsCode), 0)
@@ -104,6 +110,8 @@ Public Class ByungsilTests
         Assert.Equal(Chart, sheet.GetText(row, sheet.Columns("차트번호").Index))
         Assert.Equal("병실환자", sheet.GetText(row, sheet.Columns("수진자").Index))
         Assert.Equal("M", sheet.GetText(row, sheet.Columns("성").Index))
+        Assert.Equal("2", sheet.GetText(row, sheet.Columns("HD").Index))
+        Assert.Equal(Color.FromArgb(219, 238, 253), sheet.Cells(BedRow(form, "951-0102-01"), 0).BackColor)
         Assert.Equal("", sheet.GetText(BedRow(form, "951-0101-02"), sheet.Columns("차트번호").Index))
         Assert.Equal("* 재원환자수 : 1 / 3", Find(form, "lblNum").Text)
     End Sub
@@ -226,8 +234,8 @@ Public Class ByungsilTests
         CType(Field(Of FlowLayoutPanel)(form, "flpnlPrintGu").Controls("의사"), CheckBox).Checked = False
         Assert.False(Board(form).Columns("의사").Visible)
         Using New DialogWatcher
-            Field(Of Button)(form, "btnSizeSave").PerformClick()
-            Field(Of Button)(form, "btnPGsave").PerformClick()
+            InFlyout(form, "btnSetting", "btnSizeSave")
+            InFlyout(form, "btnColSetting", "btnPGsave")
         End Using
         form.Close()
         form = OpenBoard()
@@ -238,8 +246,8 @@ Public Class ByungsilTests
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(all, {EventArgs.Empty})
         Assert.True(Board(form).Columns("의사").Visible)
         Using New DialogWatcher
-            Field(Of Button)(form, "btnPGsave").PerformClick()
-            Field(Of Button)(form, "btnSizeClear").PerformClick()
+            InFlyout(form, "btnColSetting", "btnPGsave")
+            InFlyout(form, "btnSetting", "btnSizeClear")
         End Using
         form.Close()
         form = OpenBoard()

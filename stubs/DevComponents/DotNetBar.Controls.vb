@@ -153,6 +153,7 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public ReadOnly Property BackgroundStyle As New ElementStyle
         Public Property TextVisible As Boolean
+        Public Shadows Property Style As eDotNetBarStyle
 
         Public Shadows Property Value As Integer
             Get

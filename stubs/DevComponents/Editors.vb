@@ -126,6 +126,7 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         Private _empty As Boolean
         Private _announcingEmpty As Boolean
+        Private _initializing As Boolean
         Private _format As eDateTimePickerFormat = eDateTimePickerFormat.Short
         Private _customFormat As String
 
@@ -139,6 +140,9 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public Property AutoAdvance As Boolean
         Public Property AutoSelectDate As Boolean
         Public Property Style As eDotNetBarStyle
+        ' Kept as set: a Value outside them is taken (callers set the Value before moving the bounds).
+        Public Shadows Property MinDate As Date = DateTimePicker.MinimumDateTime
+        Public Shadows Property MaxDate As Date = DateTimePicker.MaximumDateTime
 
         Public Sub New()
             ApplyFormat()
@@ -220,6 +224,8 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         Protected Overrides Sub OnValueChanged(e As EventArgs)
             If _empty AndAlso Not _announcingEmpty Then SetEmpty(False)
+            ' A value set by the designer between BeginInit and EndInit raises no ValueChanged.
+            If _initializing Then Exit Sub
             MyBase.OnValueChanged(e)
         End Sub
 
@@ -233,9 +239,11 @@ Namespace DevComponents.Editors.DateTimeAdv
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            _initializing = True
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            _initializing = False
         End Sub
     End Class
 

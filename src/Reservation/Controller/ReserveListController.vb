@@ -181,7 +181,7 @@ Friend Class ReserveListController
         If IsPossibleReservation = False Then Exit Sub
 
         With New clsWonmu
-            .YeyakInsert(WSREC, WKSREC, myCon, g_ykR.Chart, g_ykR.Yuhyung, g_ymd, g_ykR.Suname, g_ykR.Jumin, g_ykR.Jinchal, g_gubun, g_ykR.ykTime, g_ykUsrR, BasePath:=BasePath)
+            .YeyakInsert(WSREC, WKSREC, myCon, g_ykR.Chart, g_ykR.Yuhyung, g_ymd, g_ykR.Suname, g_ykR.Jumin, g_ykR.Jinchal, g_gubun, g_ykR.ykTime, g_ykUsrR, tappPath:=BasePath)
         End With
         ListLoad(GetGubun)
     End Sub
@@ -225,7 +225,7 @@ Friend Class ReserveListController
                 yuhyung = bR.yuhyung
             End If
 
-            wonmu.YeyakInsert(WSREC, WKSREC, myCon, chart, yuhyung, ykDate, suname, jumin, gubun, sayuGubun, ykTime, g_ykUsrR, BasePath:=BasePath, sayu:=sayu, rtf:=rtf, newYeyak:=True)
+            wonmu.YeyakInsert(WSREC, WKSREC, myCon, chart, yuhyung, ykDate, suname, jumin, gubun, sayuGubun, ykTime, g_ykUsrR, tappPath:=BasePath, SayuText:=sayu, sayuRtf:=rtf, reReserve:=True)
             ListLoad(GetGubun)
         End With
     End Sub
@@ -701,6 +701,26 @@ Friend Class ReserveListController
                 Return True
             End If
         End With
+    End Function
+
+    ''' <summary>
+    ''' 예약 변경: the row's booking opens in its booking form as Job; a first-visit booking opens in the first-visit form.
+    ''' </summary>
+    Public Function ChangeYk() As Boolean
+        Dim sheet = view.sprList.Sheets(0)
+        Dim auto As String = CellX(sheet, sheet.ActiveRowIndex, "Auto").Value & ""
+        If Val(auto) = 0 Then
+            Msg("환자를 선택해주세요.")
+            Return False
+        End If
+        Dim ykR As YkModel = YkData.GetModel("*", String.Format("AND yk_auto = {0}", Val(auto)))
+        If Msg($"{ykR.suname}({ykR.chart})님의 예약을 변경하시겠습니까?", MessageBoxButtons.YesNo) = DialogResult.No Then Return False
+        If ykR.chojin = "1" Then
+            Call New clsWonmu().YeyakInsertChoJin(WSREC, WKSREC, myCon, ykR.ykymd, ykR.yktime, ykR.jinchal, ykR.suname, ykR.hpTel, auto, ykR.sayu, True)
+        Else
+            Call New clsWonmu().YeyakInsert(WSREC, WKSREC, myCon, ykR.chart, ykR.yuhyung, ykR.ykymd, ykR.suname, JuminSeek(ykR.chart), ykR.jinchal, ykR.gubun, ykR.yktime, g_ykUsrR, JobGubun:=auto, tappPath:=BasePath)
+        End If
+        Return True
     End Function
 
     ''' <summary>
