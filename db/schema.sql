@@ -266,7 +266,8 @@ CREATE TABLE IF NOT EXISTS itlog (
 CREATE TABLE IF NOT EXISTS jd (
   jd_boryu VARCHAR(100) DEFAULT '', jd_chart VARCHAR(100) DEFAULT '', jd_check VARCHAR(100) DEFAULT '',
   jd_jinchal VARCHAR(100) DEFAULT '', jd_saup VARCHAR(100) DEFAULT '', jd_time VARCHAR(100) DEFAULT '',
-  jd_ymd VARCHAR(100) DEFAULT '', jd_yuhyung VARCHAR(100) DEFAULT ''
+  jd_ymd VARCHAR(100) DEFAULT '', jd_yuhyung VARCHAR(100) DEFAULT '', jd_suname VARCHAR(100) DEFAULT '',
+  jd_nai VARCHAR(100) DEFAULT '', jd_sayu VARCHAR(100) DEFAULT ''
 );
 CREATE TABLE IF NOT EXISTS jh (
   jh_saupkiho VARCHAR(100) DEFAULT '', jh_saupmyung VARCHAR(100) DEFAULT ''
@@ -441,7 +442,7 @@ CREATE TABLE IF NOT EXISTS setup (
 CREATE TABLE IF NOT EXISTS sjc (
   sjc_chart VARCHAR(100) DEFAULT '', sjc_etc1 VARCHAR(255) DEFAULT '', sjc_etc2 VARCHAR(255) DEFAULT '',
   sjc_etc3 VARCHAR(255) DEFAULT '', sjc_index VARCHAR(100) DEFAULT '', sjc_jc VARCHAR(100) DEFAULT '',
-  sjc_rtf TEXT DEFAULT ''
+  sjc_rtf TEXT DEFAULT '', PRIMARY KEY (sjc_index, sjc_chart)
 );
 CREATE TABLE IF NOT EXISTS sk (
   sk_code VARCHAR(100) DEFAULT '', sk_engmyung VARCHAR(100) DEFAULT '', sk_kormyung VARCHAR(100) DEFAULT '',

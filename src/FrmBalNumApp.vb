@@ -1,5 +1,3 @@
-Imports pelnodexModCommon
-
 ' 차트번호 발번: shows the chart number that a new patient gets next, one above the highest numeric
 ' 8-digit chart number in the patient register (wj). Opened modeless by clsWonmu.balNumApp, which hands
 ' in the user at work as bnaUsrR.

@@ -1,5 +1,3 @@
-Imports pelnodexModCommon
-
 ' 병실 입원환자: the beds of one room (bs) on a day, each with the inpatient lying in it (it). Opened by
 ' clsWonmu.ByungInjukLoad, which reads the chosen bed's number (two digits) from modWonmu.RECODE after
 ' the dialog closes; the admission form puts it in its bed box.

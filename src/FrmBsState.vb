@@ -1,5 +1,3 @@
-Imports pelnodexModCommon
-
 ' 병실현황: every bed of the rooms in force on a day (bs) with the inpatient lying in it (it). Opened by
 ' clsWonmu.bsLoad and BsStateLoad, which read the chosen bed's code (ward 3, room 4 and bed 2 digits,
 ' as it_bscode holds it) from modWonmu.RECODE after the dialog closes, and by frmChungit's btnBSLoad.

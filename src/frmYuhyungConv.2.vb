@@ -76,9 +76,9 @@ Partial Public Class frmYuhyungConv
         dtpEymd.Value = Format(modCommon.myVal(_beforeRecord.Eymd), "0000-00-00")
 
         ' Both site combos are filled by the before record's Hanbang flag, so the before and after
-        ' lists match.
-        Call saupComboSet(cmbSaup_B, _beforeRecord.Hanbang, True)
-        Call saupComboSet(cmbSaup_A, _beforeRecord.Hanbang, True)
+        ' lists match; the first business is chosen only when no record gave one.
+        Call saupComboSet(cmbSaup_B, _beforeRecord.Hanbang, Trim(_beforeRecord.Chart) = "")
+        Call saupComboSet(cmbSaup_A, _beforeRecord.Hanbang, Trim(_beforeRecord.Chart) = "")
 
 
         firstSetting = True

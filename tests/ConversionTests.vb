@@ -14,6 +14,7 @@ Public Class ConversionTests
     Private ReadOnly db As DatabaseFixture
     Private ReadOnly wonmu As New clsWonmu
     Private ReadOnly user As New userRecord With {.ID = "hconv", .Name = "변환담당", .aInsert = "1", .aUpdate = "1"}
+    Private ReadOnly watcher As New DialogWatcher
 
     Public Sub New(fixture As DatabaseFixture)
         db = fixture
@@ -21,7 +22,7 @@ Public Class ConversionTests
         myCon.Open()
         WSREC = New SuRec With {.DBDir = "cs2002", .JinryoDir = "jinryo", .MisDir = "han"}
         WKSREC = Enumerable.Repeat(New KwaSuRec, 100).ToArray()
-        Dispose()
+        Cleanup()
         For Each table In {"jr", "js", "jc", "jy", "jn", "kb"}
             db.Execute("CREATE TABLE IF NOT EXISTS jinryo01." & table & "202401 LIKE tabletemplate.jinryo_" & table)
         Next
@@ -34,6 +35,11 @@ Public Class ConversionTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        watcher.Dispose()
+        Cleanup()
+    End Sub
+
+    Private Sub Cleanup()
         For Each table In {"jr", "js", "jc", "jy", "jn", "kb", "sy"}
             If CLng(db.Scalar("SELECT COUNT(*) FROM information_schema.tables WHERE table_schema = 'jinryo01' AND table_name = @p0", table & "202401")) > 0 Then
                 db.Execute("DELETE FROM jinryo01." & table & "202401 WHERE " & table & "_chart IN (@p0, @p1)", Chart, NewChart)
@@ -58,6 +64,11 @@ Public Class ConversionTests
         CType(Find(form, name), Button).PerformClick()
     End Sub
 
+    ' Acts on the next screen the entry opens once that screen's own loop runs (the watcher's tick has returned).
+    Private Sub OnScreen(action As Action(Of Form))
+        watcher.OnDialog = Sub(form) form.BeginInvoke(Sub() action(form))
+    End Sub
+
     ' Chooses the after-side type and room on the open conversion screen, presses 변환 and closes it.
     Private Shared Sub Convert(form As Form, yuhyung As String, jinchal As String)
         Find(form, "cmbYuhyung_A").Text = yuhyung
@@ -69,10 +80,9 @@ Public Class ConversionTests
     <Fact>
     Public Sub YuhyungConvLoad_ConvertsTheVisitWithItsOrdersAndHistory()
         db.Execute("INSERT INTO cs2002.authnew (auth_promyung, auth_user, auth_insert, auth_update) VALUES ('유형변환', @p0, '1', '1')", user.ID)
-        Using watcher As New DialogWatcher(Sub(form) Convert(form, "05 의료급여", "72 변환2"))
-            Assert.True(wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd))
-            Assert.Contains("유형변환이 완료되었습니다.!!", watcher.Messages)
-        End Using
+        OnScreen(Sub(form) Convert(form, "05 의료급여", "72 변환2"))
+        Assert.True(wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd))
+        Assert.Contains("유형변환이 완료되었습니다.!!", watcher.Messages)
         Assert.Equal("2|05|72|2|" & Chart, db.Scalar(Visit))
         Assert.Equal("05|72", db.Scalar("SELECT CONCAT(jy_yuhyung, '|', jy_jinchal) FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
         Assert.Equal("B,C", db.Scalar("SELECT GROUP_CONCAT(dd_gubun ORDER BY dd_dup) FROM cs2002.d91801000 WHERE dd_chart = @p0 AND dd_yuhyung = '05' AND dd_jinchal = '72'", Chart))
@@ -80,21 +90,18 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub YuhyungConvLoad_WithoutTheRightOpensNothing()
-        Using watcher As New DialogWatcher()
-            Assert.False(wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd))
-        End Using
+        Assert.False(wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd))
     End Sub
 
     <Fact>
     Public Sub Conversion_RefusesAStartAfterItsEnd()
         db.Execute("INSERT INTO cs2002.authnew (auth_promyung, auth_user, auth_select) VALUES ('유형변환', @p0, '1')", user.ID)
-        Using watcher As New DialogWatcher(Sub(form)
-                                               CType(Find(form, "dtpSymd"), DateTimePicker).Value = #2024-01-20#
-                                               Convert(form, "05", "72")
-                                           End Sub)
-            wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd)
-            Assert.Contains("시작일자가 종료일자보다 큽니다.!!", watcher.Messages)
-        End Using
+        OnScreen(Sub(form)
+                     CType(Find(form, "dtpSymd"), DateTimePicker).Value = #2024-01-20#
+                     Convert(form, "05", "72")
+                 End Sub)
+        wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd)
+        Assert.Contains("시작일자가 종료일자보다 큽니다.!!", watcher.Messages)
         Assert.Equal("2|04|71|2|" & Chart, db.Scalar(Visit))
     End Sub
 
@@ -106,10 +113,8 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub JinchalExchange_RefusesUnchangedConditions()
-        Using watcher As New DialogWatcher()
-            Assert.False(wonmu.jinchalExchange("01", "71", "01", "2", Chart, "04", "71", Name, Ymd, Ymd))
-            Assert.Contains("변환전 조건과 변환후 조건이 같습니다.!!", watcher.Messages)
-        End Using
+        Assert.False(wonmu.jinchalExchange("01", "71", "01", "2", Chart, "04", "71", Name, Ymd, Ymd))
+        Assert.Contains("변환전 조건과 변환후 조건이 같습니다.!!", watcher.Messages)
     End Sub
 
     <Fact>
@@ -143,10 +148,8 @@ Public Class ConversionTests
     <Fact>
     Public Sub CodeConvLoad_ConvertsTheOrderCodeOfThePeriod()
         Dim form = OpenCodeConv()
-        Using watcher As New DialogWatcher()
-            Click(form, "cmdChange")
-            Assert.Contains("변환이 완료되었습니다.", watcher.Messages)
-        End Using
+        Click(form, "cmdChange")
+        Assert.Contains("변환이 완료되었습니다.", watcher.Messages)
         form.Close()
         Assert.Equal("ZZ9002|변환검사2", db.Scalar("SELECT CONCAT(jy_yscode, '|', jy_myung) FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
     End Sub
@@ -155,10 +158,8 @@ Public Class ConversionTests
     Public Sub CodeConv_RefusesAnEmptyChartAndCancelClearsTheSheets()
         Dim form = OpenCodeConv()
         Find(form, "txtChart").Text = ""
-        Using watcher As New DialogWatcher()
-            Click(form, "cmdChange")
-            Assert.Contains("차트번호를 확인하세요.!!", watcher.Messages)
-        End Using
+        Click(form, "cmdChange")
+        Assert.Contains("차트번호를 확인하세요.!!", watcher.Messages)
         Click(form, "cmdCancel")
         Assert.Equal("", Sheet(form, "sprYs").Cells(0, 0).Text)
         form.Close()
@@ -175,13 +176,12 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub ChartExchange_MovesTheDataToTheNewChartAndLogsIt()
-        Using watcher As New DialogWatcher(Sub(form)
-                                               MoveTo(form, NewChart)
-                                               form.Close()
-                                           End Sub)
-            wonmu.chartExchange(user, Chart, "01")
-            Assert.Contains("차트번호 이동작업이 완료되었습니다.!!", watcher.Messages)
-        End Using
+        OnScreen(Sub(form)
+                     MoveTo(form, NewChart)
+                     form.Close()
+                 End Sub)
+        wonmu.chartExchange(user, Chart, "01")
+        Assert.Contains("차트번호 이동작업이 완료되었습니다.!!", watcher.Messages)
         Assert.Equal("2|04|71|2|" & NewChart, db.Scalar(Visit))
         Assert.Equal(NewChart, db.Scalar("SELECT jy_chart FROM jinryo01.jy202401 WHERE jy_yscode = 'ZZ9001' AND jy_chart IN (@p0, @p1)", Chart, NewChart))
         Assert.Equal(NewChart, db.Scalar("SELECT cml_nchart FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart))
@@ -190,13 +190,12 @@ Public Class ConversionTests
     <Fact>
     Public Sub ChartExchange_RefusesAnotherPatientsChart()
         db.Execute("UPDATE cs2002.wj SET wj_suname = '다른환자' WHERE wj_chart = @p0", NewChart)
-        Using watcher As New DialogWatcher(Sub(form)
-                                               MoveTo(form, NewChart)
-                                               form.Close()
-                                           End Sub)
-            wonmu.chartExchange(user, Chart, "01")
-            Assert.Contains("이동전 환자이름과 이동후 환자이름이 서로 다릅니다.!!", watcher.Messages)
-        End Using
+        OnScreen(Sub(form)
+                     MoveTo(form, NewChart)
+                     form.Close()
+                 End Sub)
+        wonmu.chartExchange(user, Chart, "01")
+        Assert.Contains("이동전 환자이름과 이동후 환자이름이 서로 다릅니다.!!", watcher.Messages)
         Assert.Equal("2|04|71|2|" & Chart, db.Scalar(Visit))
     End Sub
 End Class

@@ -18,9 +18,10 @@ Public Class PayListTests
     Public Sub New(fixture As DatabaseFixture)
         db = fixture
         db.Execute("CREATE TABLE IF NOT EXISTS cs2002.sn2024 LIKE tabletemplate.sunap_sn")
+        db.Execute("CREATE TABLE IF NOT EXISTS cs2002.sn2025 LIKE tabletemplate.sunap_sn")
         Clean()
         db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('hps1', '01', '01', '20000101', '')")
-        db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_tel) VALUES ('95000001', '환자일', '8001011234567', '02-951-0001'), ('95000002', '환자이', '1001013234567', '02-951-0001')")
+        db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_tel) VALUES ('95000001', '납입일', '8001011234567', '02-951-0001'), ('95000002', '납입이', '1001013234567', '02-951-0001')")
         db.Execute("INSERT INTO cs2002.bh (bh_chart, bh_chymd, bh_kwange) VALUES ('95000001', '20240101', '1'), ('95000002', '20240101', '3')")
         If WKSREC.Length < 100 Then ReDim Preserve WKSREC(99)
         WKSREC(1) = New KwaSuRec With {.SaupNo = "123-45-67890", .Yoyangno = "12345678", .SangHo = "웰바병원", .Daepyo = "김대표", .TelNo = "02-123-4567", .Address = "서울 중구 명동 1"}
@@ -77,20 +78,110 @@ Public Class PayListTests
         Return String.Join("/", Enumerable.Range(0, sheet.RowCount).Select(Function(r) String.Join("|", Enumerable.Range(first, last - first + 1).Select(Function(c) sheet.Cells(r, c).Text))))
     End Function
 
-    Private Shared Function Row(sheet As SheetView, r As Integer, ParamArray columns() As Integer) As String
-        Return String.Join("|", columns.Select(Function(c) sheet.Cells(r, c).Text))
-    End Function
+    ' Runs a print and waits for the PDF printer's new file.
+    Private Sub Printed(print As Action)
+        Dim before = IO.Directory.GetFiles(pdf).Length
+        print()
+        For i = 1 To 100
+            If IO.Directory.GetFiles(pdf).Length > before Then Return
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Fail("no PDF printed")
+    End Sub
 
     <Fact>
     Public Sub JinapLoad_ListsThePatientsPaymentsOfThePeriodWithTheirTotal()
         Receipt("95000001", "20240310", 50000, 20000, 5000, 15000)
         Receipt("95000001", "20240305", 300000, 100000, 100000, 0, "1", fymd:="20240301")
         Open()
-        Assert.Equal({"환자일", "800101-1******"}, {C("txtSuname").Text, C("txtJumin").Text})
+        Assert.Equal({"납입일", "800101-1******"}, {C("txtSuname").Text, C("txtJumin").Text})
         Dim sheet = List()
         Assert.Equal("2024.03.01~2024.03.05|입원|300,000|200,000|100,000|||100,000|||100,000/" &
                      "2024.03.10|외래|50,000|30,000|20,000|||20,000|15,000||5,000/" &
                      "계||350,000|230,000|120,000|||120,000|15,000||105,000", Rows(sheet, 0, 10))
         Assert.Equal({"123-45-67890", "웰바병원", "350,000", "105,000"}, {C("txtSaupNO").Text, C("txtSangho").Text, C("lblChong").Text, C("lblCash").Text})
+    End Sub
+
+    <Fact>
+    Public Sub Find_PicksThePatientAndListsThoseSharingHisTelephone()
+        watcher.OnDialog = Sub(dlg)
+                               dlg.Controls.Find("SeekText", True).First().Text = "납입일"
+                               dlg.GetType().GetMethod("ListLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dlg, Nothing)
+                               CType(dlg.Controls.Find("PickButton", True).First(), Button).PerformClick()
+                           End Sub
+        Open("")
+        C("cmdFind").PerformClick()
+        Assert.Equal({"95000001", "납입일"}, {C("txtChart").Text, C("txtSuname").Text})
+        List()
+        Assert.Equal("95000001|납입일|본  인|800101-1******/95000002|납입이|  자  |100101-3******", Rows(C("Spr").Sheets(0), 0, 3))
+        Assert.Equal({"자료가 없습니다."}, watcher.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Start_KeepsToTheKindChosenAndToThePeriodAcrossYears()
+        Receipt("95000001", "20241205", 300000, 100000, 100000, 0, "1", fymd:="20241201")
+        Receipt("95000001", "20241210", 50000, 20000, 20000, 0)
+        Receipt("95000001", "20250105", 10000, 3000, 3000, 0)
+        Receipt("95000001", "20250305", 10000, 3000, 3000, 0)
+        Open()
+        Assert.Equal("2024.12.01~2024.12.05|입원/계|", Rows(List("optIb", #12/1/2024#, #1/31/2025#), 0, 1))
+        Assert.Equal("2024.12.10|외래/2025.01.05|외래/계|", Rows(List("optWe", #12/1/2024#, #1/31/2025#), 0, 1))
+    End Sub
+
+    <Fact>
+    Public Sub Start_RefusesAnEmptyChartAReversedPeriodAndAnUnknownPatient()
+        Receipt("95000001", "20240310", 50000, 20000, 20000, 0)
+        Open("")
+        List()
+        C("txtChart").Text = "95000001"
+        List(symd:=#12/31/2024#, eymd:=#1/1/2024#)
+        C("txtChart").Text = "95009999"
+        List()
+        Assert.Equal({"차트번호가 없습니다.!!", "시작일자가 종료일자보다 큽니다.!!", "인적사항이 없습니다. 확인하세요."}, watcher.Messages)
+        C("txtChart").Text = "95000001"
+        Assert.Equal(2, List().RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub Start_TakesTheExcludedAmountOffAndARefundOffTheCash()
+        Receipt("95000001", "20240310", 50000, 20000, 5000, 15000, sets:="sn_kumak1 = 8000")
+        Receipt("95000001", "20240312", 0, 0, 5000, 0, sunapgu:="5")
+        Open()
+        Dim sheet = List()
+        Assert.Equal("2024.03.10|외래|42,000|30,000|12,000|||12,000|12,000|||||8,000/" &
+                     "2024.03.12(환불)|외래|||||||||-5,000|||/" &
+                     "계||42,000|30,000|12,000|||12,000|12,000||-5,000|||8,000", Rows(sheet, 0, 13))
+        Assert.Equal(Color.Red, sheet.Cells(1, 5).ForeColor)
+    End Sub
+
+    <Fact>
+    Public Sub Print_PrintsTheCertificateAndClearsTheForm()
+        Receipt("95000001", "20240310", 50000, 20000, 20000, 0)
+        Open()
+        List()
+        Printed(Sub() C("cmdPrint").PerformClick())
+        Assert.Equal({"", "0"}, {C("txtChart").Text, CStr(C("sprPayList").Sheets(0).RowCount)})
+        C("cmdPrint").PerformClick()
+        Assert.Equal({"인쇄할 데이터가 존재하지 않습니다."}, watcher.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewAndPrintSetup_ShowAndPrintTheCertificateAndCancelClears()
+        Receipt("95000001", "20240310", 50000, 20000, 20000, 0)
+        Open()
+        List()
+        Dim shown As String = ""
+        watcher.OnDialog = Sub(dlg)
+                               shown = dlg.GetType().Name
+                               CType(dlg, PrintPreviewDialog).PrintPreviewControl.Refresh()
+                               dlg.Close()
+                           End Sub
+        C("cmdPreview").PerformClick()
+        Assert.Equal("PrintPreviewDialog", shown)
+        Assert.Equal(1, form.GetType().GetField("pList", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form).nPage)
+        watcher.OnDialog = Sub(dlg) dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        Printed(Sub() C("cmdPrintSet").PerformClick())
+        C("cmdCancel").PerformClick()
+        Assert.Equal({"", "", "0"}, {C("txtSuname").Text, C("lblChong").Text, CStr(C("sprPayList").Sheets(0).RowCount)})
     End Sub
 End Class

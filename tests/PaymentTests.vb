@@ -154,9 +154,13 @@ Public Class PaymentTests
     <Fact>
     Public Sub Ledger_RefusesAnEmptyChartAndAUserWithoutTheViewRight()
         Search(0)
+        Console.WriteLine("A")
         C("ChkChartFilter").Checked = True
+        Console.WriteLine("B")
         C("cmdOK").PerformClick()
+        Console.WriteLine("C")
         form.Close() : form = Nothing
+        Console.WriteLine("D")
         user.aSelect = ""
         Search(0)
         Assert.Equal({"차트번호를 선택하세요.!!!", "해당 사용자(hpay)는 조회 권한이 없습니다." & vbCr & "관리자에게 문의하십시오."}, watcher.Messages)

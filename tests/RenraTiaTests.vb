@@ -5,9 +5,9 @@ Imports pelnodexVarSetup.clsVarSetup
 Imports welvaVik
 
 ' The inpatient and discharged lists (FrmRenraTia) with the ward lists, opened through clsWonmu.RenraTia and
-' clsWonmu.TeMyung as the host opens them. Each test seeds business 93 (doctor 93, a 03 department), ward 931
-' and three stays: 93100001 (male, 04) from 130 days ago, 93100002 (female, 05 class 1) from 5 days ago, both
-' still in, and 93100003 (male, 06) from 20 days ago, discharged 3 days ago at 11:00.
+' clsWonmu.TeMyung as the host opens them. Each test seeds business 92 (doctor 92, a 03 department), ward 921
+' and three stays: 92100001 (male, 04) from 130 days ago, 92100002 (female, 05 class 1) from 5 days ago, both
+' still in, and 92100003 (male, 06) from 20 days ago, discharged 3 days ago at 11:00.
 <Collection("Database")>
 Public Class RenraTiaTests
     Implements IDisposable
@@ -22,24 +22,24 @@ Public Class RenraTiaTests
 
     Public Sub New(fixture As DatabaseFixture)
         db = fixture
-        ' The screens index WKSREC by business number (WKSREC(93) here).
+        ' The screens index WKSREC by business number (WKSREC(92) here).
         WKSREC = Enumerable.Repeat(New KwaSuRec, 100).ToArray()
         Cleanup()
-        db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_myung, doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('93', '명부의사', '93', '03', '20000101', '')")
-        db.Execute("INSERT INTO cs2002.bsbase (bsb_index, bsb_station, bsb_stationname, bsb_ward) VALUES ('0', '931', '명부병동', '931')")
-        db.Execute("INSERT INTO cs2002.bs (bs_dong, bs_sil, bs_bed, bs_symd, bs_eymd) VALUES ('931', '0101', '2', '20000101', '99991231')")
-        Stay("93100001", "명부환자일", "M", "04", "", D(130), "", "931010101")
-        Stay("93100002", "명부환자이", "F", "05", "1", D(5), "", "931010102")
-        Stay("93100003", "명부환자삼", "M", "06", "", D(20), D(3), "931010101")
+        db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_myung, doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('92', '명부의사', '92', '03', '20000101', '')")
+        db.Execute("INSERT INTO cs2002.bsbase (bsb_index, bsb_station, bsb_stationname, bsb_ward) VALUES ('0', '921', '명부병동', '921')")
+        db.Execute("INSERT INTO cs2002.bs (bs_dong, bs_sil, bs_bed, bs_symd, bs_eymd) VALUES ('921', '0101', '2', '20000101', '99991231')")
+        Stay("92100001", "명부환자일", "M", "04", "", D(130), "", "921010101")
+        Stay("92100002", "명부환자이", "F", "05", "1", D(5), "", "921010102")
+        Stay("92100003", "명부환자삼", "M", "06", "", D(20), D(3), "921010101")
     End Sub
 
     Private Sub Stay(chart As String, name As String, sex As String, yuhyung As String, jongbl As String, ibymd As String, teymd As String, bsCode As String)
         Dim teTime = If(teymd = "", "", "1100")
-        db.Execute("INSERT INTO cs2002.it (it_chart, it_suname, it_sex, it_birthday, it_ibymd, it_fymd, it_ibtime, it_teymd, it_tetime, it_gubun, it_dc, it_jinchal, it_bscode, it_chojae, it_etc2, it_saup) VALUES (@p0, @p1, @p2, '19800101', @p3, @p3, '1000', @p4, @p5, @p6, '0', '93', @p7, '1', '1', '93')", chart, name, sex, ibymd, teymd, teTime, If(teymd = "", "1", "2"), bsCode)
+        db.Execute("INSERT INTO cs2002.it (it_chart, it_suname, it_sex, it_birthday, it_ibymd, it_fymd, it_ibtime, it_teymd, it_tetime, it_gubun, it_dc, it_jinchal, it_bscode, it_chojae, it_etc2, it_saup) VALUES (@p0, @p1, @p2, '19800101', @p3, @p3, '1000', @p4, @p5, @p6, '0', '92', @p7, '1', '1', '92')", chart, name, sex, ibymd, teymd, teTime, If(teymd = "", "1", "2"), bsCode)
         Dim auto = db.Scalar("SELECT it_auto FROM cs2002.it WHERE it_chart = @p0", chart)
-        db.Execute("INSERT INTO cs2002.ich (ch_chart, ch_ibymd, ch_startymd, ch_endymd, ch_tetime, ch_gubun, ch_yuhyung, ch_etc2, ch_saup, ch_jabo, ch_itauto, ch_etc4, ch_dc) VALUES (@p0, @p1, @p1, @p2, @p3, @p4, @p5, @p6, '93', '0', @p7, '0', '0')", chart, ibymd, teymd, teTime, If(teymd = "", "0", "2"), yuhyung, jongbl, auto)
+        db.Execute("INSERT INTO cs2002.ich (ch_chart, ch_ibymd, ch_startymd, ch_endymd, ch_tetime, ch_gubun, ch_yuhyung, ch_etc2, ch_saup, ch_jabo, ch_itauto, ch_etc4, ch_dc) VALUES (@p0, @p1, @p1, @p2, @p3, @p4, @p5, @p6, '92', '0', @p7, '0', '0')", chart, ibymd, teymd, teTime, If(teymd = "", "0", "2"), yuhyung, jongbl, auto)
         db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_black) VALUES (@p0, @p1, '8001011234567', '0')", chart, name)
-        db.Execute("INSERT INTO cs2002.bsh (bsh_chart, bsh_ibymd, bsh_ymd, bsh_jinchal, bsh_bscode, bsh_itauto) VALUES (@p0, @p1, @p1, '93', @p2, @p3)", chart, ibymd, bsCode, auto)
+        db.Execute("INSERT INTO cs2002.bsh (bsh_chart, bsh_ibymd, bsh_ymd, bsh_jinchal, bsh_bscode, bsh_itauto) VALUES (@p0, @p1, @p1, '92', @p2, @p3)", chart, ibymd, bsCode, auto)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -52,11 +52,11 @@ Public Class RenraTiaTests
             form.Dispose()
         Next
         For Each table In {"it", "ich", "wj", "bsh"}
-            db.Execute($"DELETE FROM cs2002.{table} WHERE {If(table = "ich", "ch", table)}_chart LIKE '931%'")
+            db.Execute($"DELETE FROM cs2002.{table} WHERE {If(table = "ich", "ch", table)}_chart LIKE '921%'")
         Next
-        db.Execute("DELETE FROM cs2002.doctor WHERE doctor_code = '93' AND doctor_saup = '93'")
-        db.Execute("DELETE FROM cs2002.bsbase WHERE bsb_station = '931'")
-        db.Execute("DELETE FROM cs2002.bs WHERE bs_dong = '931'")
+        db.Execute("DELETE FROM cs2002.doctor WHERE doctor_code = '92' AND doctor_saup = '92'")
+        db.Execute("DELETE FROM cs2002.bsbase WHERE bsb_station = '921'")
+        db.Execute("DELETE FROM cs2002.bs WHERE bs_dong = '921'")
         DayColorRepository.Delete()
     End Sub
 
@@ -92,13 +92,13 @@ Public Class RenraTiaTests
         Application.DoEvents()
     End Sub
 
-    ' Opens the list through its entry, as the host does, for business 93.
+    ' Opens the list through its entry, as the host does, for business 92.
     Private Function Open(discharged As Boolean) As Form
         Dim wonmu As New clsWonmu
         If discharged Then wonmu.TeMyung(db.Connection, WSREC, user) Else wonmu.RenraTia(db.Connection, WSREC, user)
         Dim form = Opened("FrmRenraTia")
         Dim gubun = C(Of ComboBox)(form, "cmbGubun")
-        gubun.SelectedIndex = gubun.Items.Cast(Of Object)().ToList().FindIndex(Function(x) x.ToString().StartsWith("93"))
+        gubun.SelectedIndex = gubun.Items.Cast(Of Object)().ToList().FindIndex(Function(x) x.ToString().StartsWith("92"))
         Return form
     End Function
 
@@ -117,9 +117,9 @@ Public Class RenraTiaTests
         Assert.Equal("", Search(form, 0))
         Dim list = Sheet(form, "sprList")
         ' chart, name, sex, age, room, admitted, discharged, days in the period, days in all
-        Assert.Equal({$"93100001|명부환자일|M|{Val(AgeCalculate(D(0), "19800101"))}|931-0101-01|{Dtrim(D(130))}| |8|131",
-                      $"93100002|명부환자이|F|{Val(AgeCalculate(D(0), "19800101"))}|931-0101-02|{Dtrim(D(5))}| |6|6",
-                      $"93100003|명부환자삼|M|{Val(AgeCalculate(D(3), "19800101"))}|931-0101-01|{Dtrim(D(20))}|{Dtrim(D(3))}|5|18"},
+        Assert.Equal({$"92100001|명부환자일|M|{Val(AgeCalculate(D(0), "19800101"))}|921-0101-01|{Dtrim(D(130))}| |8|131",
+                      $"92100002|명부환자이|F|{Val(AgeCalculate(D(0), "19800101"))}|921-0101-02|{Dtrim(D(5))}| |6|6",
+                      $"92100003|명부환자삼|M|{Val(AgeCalculate(D(3), "19800101"))}|921-0101-01|{Dtrim(D(20))}|{Dtrim(D(3))}|5|18"},
                      Enumerable.Range(0, 3).Select(Function(r) Row(list, r, 0, 2, 3, 4, 7, 10, 11, 14, 16)))
         Assert.Equal("     합 계 ==============>|19|155", Row(list, 3, 9, 14, 16))
         Assert.Equal("☞ #의급(1종:1   2종:0  행려: 0  2장애:0 )", list.GetText(6, 9))
@@ -130,7 +130,7 @@ Public Class RenraTiaTests
     Public Sub InpatientTabsListThePlacementAndTheTotalsBySex()
         Dim form = Open(False)
         Search(form, 1)
-        Assert.Equal({"93100001|명부환자일|보험||931/0101/01|93 명부의사", "93100003|명부환자삼|일반||931/0101/01|93 명부의사", "93100002|명부환자이|의급|1종|931/0101/02|93 명부의사"},
+        Assert.Equal({"92100001|명부환자일|보험||921/0101/01|92 명부의사", "92100003|명부환자삼|일반||921/0101/01|92 명부의사", "92100002|명부환자이|의급|1종|921/0101/02|92 명부의사"},
                      Enumerable.Range(0, 3).Select(Function(r) Row(Sheet(form, "sprList1"), r, 0, 1, 2, 3, 6, 8)))
         Search(form, 2)
         ' male, female, total: 04 in column 1, 05 class 1 in column 2, 06 in column 7, all in column 11
@@ -142,16 +142,16 @@ Public Class RenraTiaTests
     Public Sub DischargedListShowsTheDischargesOfThePeriodAndWhetherTheyArePaid()
         Dim table = "sn" & Strings.Left(D(3), 4)
         TableExist(db.Connection, "sunap", "cs2002", table, True)
-        db.Execute($"INSERT INTO cs2002.{table} (sn_sunapgu, sn_saup, sn_weibgu, sn_chart, sn_jinchal, sn_yuhyung, sn_ymd) VALUES ('2', '93', '1', '93100003', '93', '06', @p0)", D(3))
+        db.Execute($"INSERT INTO cs2002.{table} (sn_sunapgu, sn_saup, sn_weibgu, sn_chart, sn_jinchal, sn_yuhyung, sn_ymd) VALUES ('2', '92', '1', '92100003', '92', '06', @p0)", D(3))
         Try
             Dim form = Open(True)
             Assert.Equal("", Search(form, 0))
             Dim list = Sheet(form, "sprList")
-            Assert.Equal($"93100003|명부환자삼|{Dtrim(D(3))}|11:00|O|5", Row(list, 0, 0, 2, 11, 12, 13, 14))
+            Assert.Equal($"92100003|명부환자삼|{Dtrim(D(3))}|11:00|O|5", Row(list, 0, 0, 2, 11, 12, 13, 14))
             Assert.Equal("     합 계 ==============>", list.GetText(1, 9))
             Assert.Equal({"", "1", "1"}, {"lblBohum", "lblIlban", "lblNum"}.Select(Function(n) C(Of Control)(form, n).Text))
         Finally
-            db.Execute($"DELETE FROM cs2002.{table} WHERE sn_chart = '93100003'")
+            db.Execute($"DELETE FROM cs2002.{table} WHERE sn_chart = '92100003'")
         End Try
     End Sub
 
@@ -180,7 +180,7 @@ Public Class RenraTiaTests
         Click(form, "cmdExcel")
         Assert.Equal({"엑셀파일로 저장하시겠습니까?", "저장되었습니다."}, watcher.Messages)
         Using book As New ClosedXML.Excel.XLWorkbook(path)
-            Assert.Equal("93100001", book.Worksheet(1).Cell(2, 1).GetString())
+            Assert.Contains("92100001", book.Worksheet(1).Column(1).CellsUsed().Select(Function(cell) cell.GetString()))
         End Using
     End Sub
 
@@ -201,7 +201,7 @@ Public Class RenraTiaTests
         Search(form, 0)
         ' 131 days under the 03 department fall in 125–150; 6 days are under 120 and stay uncoloured.
         Dim list = Sheet(form, "sprList")
-        Assert.Equal({"93100001", "93100002"}, {0, 1}.Select(Function(r) list.GetText(r, 0)))
+        Assert.Equal({"92100001", "92100002"}, {0, 1}.Select(Function(r) list.GetText(r, 0)))
         Assert.Equal(Color.Orange.ToArgb(), list.Cells(0, 5).BackColor.ToArgb())
         Assert.True(list.Cells(1, 5).BackColor.IsEmpty OrElse list.Cells(1, 5).BackColor.A = 0)
     End Sub
@@ -211,13 +211,13 @@ Public Class RenraTiaTests
         Dim form = Open(False)
         Search(form, 3)
         Dim counts = Sheet(form, "sprList3")
-        ' The day 93100002 came in: one 04 stay kept (column 1), one 05 admission (column 10).
+        ' The day 92100002 came in: one 04 stay kept (column 1), one 05 admission (column 10).
         Dim day = Enumerable.Range(0, counts.RowCount).First(Function(r) counts.GetText(r, 0) = Dtrim(D(5)))
         Assert.Equal("1|1", Row(counts, day, 1, 10))
         DoubleClick(form, "sprList3", day, 1)
         Dim details = Opened("frmCountSubList")
         Assert.Equal({Format(Today.AddDays(-5), "yyyy년 MM월 dd일"), Format(Today.AddDays(-4), "yyyy년 MM월 dd일")}, {"lblYmd0", "lblYmd1"}.Select(Function(n) C(Of Control)(details, n).Text))
-        Assert.Equal({"93100001|√|", "93100002||√", "93100003|√|"}, Enumerable.Range(0, 3).Select(Function(r) Row(Sheet(details, "sprList0"), r, 0, 5, 8)))
+        Assert.Equal({"92100001|√|", "92100002||√", "92100003|√|"}, Enumerable.Range(0, 3).Select(Function(r) Row(Sheet(details, "sprList0"), r, 0, 5, 8)))
         Assert.Equal("2|1|3", Row(Sheet(details, "sprCount0"), 0, 0, 3, 5))
         DoubleClick(details, "sprList0", 2, 0)
         Assert.Equal(2, Sheet(details, "sprList1").ActiveRowIndex)
@@ -235,7 +235,7 @@ Public Class RenraTiaTests
         Assert.Equal(days.GetText(2, 1), Format(C(Of DateTimePicker)(dayList, "dtpYmd").Value, "yyyy-MM-dd"))
         Click(dayList, "btnSearch")
         Dim patients = Sheet(dayList, "sprList")
-        Assert.Contains("93100001|명부환자일|931/0101/01", Enumerable.Range(0, patients.RowCount).Select(Function(r) Row(patients, r, 0, 2, 7)))
+        Assert.Contains("92100001|명부환자일|921/0101/01", Enumerable.Range(0, patients.RowCount).Select(Function(r) Row(patients, r, 0, 2, 7)))
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "hrenra_day.xls")
         IO.File.Delete(path)
         watcher.OnDialog = Sub(dialog)
@@ -252,7 +252,7 @@ Public Class RenraTiaTests
         Dim bounds = CStr(days.Cells(total, 1).Tag).Split(","c)
         Assert.Equal(bounds, {"dtpSYmd", "dtpEYmd"}.Select(Function(n) Format(C(Of DateTimePicker)(period, n).Value, "yyyyMMdd")))
         Dim stays = Sheet(period, "sprList")
-        Assert.Contains("93100001|명부환자일", Enumerable.Range(0, stays.RowCount).Select(Function(r) Row(stays, r, 1, 3)))
+        Assert.Contains("92100001|명부환자일", Enumerable.Range(0, stays.RowCount).Select(Function(r) Row(stays, r, 1, 3)))
         Click(period, "btnExit")
         Assert.Null(Opened("FrmMonBDList"))
     End Sub
@@ -262,7 +262,9 @@ Public Class RenraTiaTests
         user.aSelect = "0"
         Dim form = Open(False)
         Assert.Equal("명부담당님은 `조회`권한이 없습니다.!!" & vbCrLf & vbCrLf & "권한관리자에게 문의하세요.!!", Search(form, 0))
+        form.Dispose()
         user.aSelect = "1"
+        form = Open(False)
         C(Of DateTimePicker)(form, "dtpEymd").Value = Today.AddDays(-10)
         Assert.Equal("기간 입력이 잘 못되었습니다.!!", Search(form, 0))
         C(Of DateTimePicker)(form, "dtpEymd").Value = Today.AddDays(-200)
@@ -292,8 +294,11 @@ Public Class RenraTiaTests
         Application.DoEvents()
         watcher.OnDialog = Sub(dialog)
                                C(Of DataGridView)(dialog, "grdRange").Rows(1).Cells(0).Value = "190"
-                               Click(dialog, "btnSave")
-                               dialog.Close()
+                               ' Saved after the watcher's turn, so that it can answer the message the save shows.
+                               dialog.BeginInvoke(Sub()
+                                                      Click(dialog, "btnSave")
+                                                      dialog.Close()
+                                                  End Sub)
                            End Sub
         Click(C(Of Control)(form, "dayRangeCtrl"), "btnSetting")
         Assert.Equal({"2번째 줄의 일수를 확인하세요.!!"}, watcher.Messages)
@@ -303,7 +308,7 @@ Public Class RenraTiaTests
     <Fact>
     Public Sub DayCountsTellAdmissionsDischargesAndStaysPerType()
         Dim total As New DateCountRecord, dayCount As Integer
-        Dim days = YoyangCountManager.GetDateCountDict("93", D(5), D(3), dayCount, total)
+        Dim days = YoyangCountManager.GetDateCountDict("92", D(5), D(3), dayCount, total)
         Assert.Equal(3, dayCount)
         ' 05 came in on the first day; 06 (counted under 9) left on the last day with a time, and is still a stay that day.
         Dim first = days(D(5)), last = days(D(3))

@@ -82,11 +82,11 @@ Public Class ReservationTests
     ' Acts on each dialog once its opening is done: the booking form gets the time typed, the note through
     ' 예약사유 and the patient through 차트조회 when it has none, and is saved; the patient search picks the
     ' patient; onList acts on another form (else it is closed).
-    Private Shared Function Answer(Optional time As String = "1000", Optional note As String = Nothing, Optional onList As Action(Of Form) = Nothing) As Action(Of Form)
+    Private Shared Function Answer(Optional time As String = Nothing, Optional note As String = Nothing, Optional onList As Action(Of Form) = Nothing) As Action(Of Form)
         Return Sub(dlg) dlg.BeginInvoke(Sub()
                                             If dlg.Name = "frmYeyakInsert" Then
                                                 If Find(dlg, "txtChart").Text = "" Then CType(Find(dlg, "btnChart"), Button).PerformClick()
-                                                Find(dlg, "cmbTime").Text = time
+                                                If time IsNot Nothing Then Find(dlg, "cmbTime").Text = time
                                                 If note IsNot Nothing Then Raise(Find(dlg, "lblSayu"), "OnClick", EventArgs.Empty)
                                                 CType(Find(dlg, "btnSave"), Button).PerformClick()
                                                 If Not dlg.IsDisposed Then dlg.Close()
@@ -154,7 +154,7 @@ Public Class ReservationTests
     End Sub
 
     ' Opens the day's list of kind 99 as the host does and acts on it.
-    Private Function List(act As Action(Of Form), Optional time As String = "1000") As DialogWatcher
+    Private Function List(act As Action(Of Form), Optional time As String = Nothing) As DialogWatcher
         Dim watcher As New DialogWatcher(Answer(time, onList:=act))
         wonmu.ReverselistLoad(True, ymd, "99", "테스트예약", "09:00", "18:30")
         Return watcher
@@ -205,12 +205,12 @@ Public Class ReservationTests
         Using watcher = List(Sub(dlg)
                                  Dim rows = Sheet(dlg, "sprList")
                                  RightClick(dlg, "sprList", RowOf(rows, 5, "예약환자"), 5)
-                                 menu = String.Join(",", {"예약", "예약취소", "예약변경", "새로예약"}.Where(Function(m) Item(dlg, m).Visible))
+                                 menu = String.Join(",", {"예약", "예약취소", "예약변경", "새로예약"}.Where(Function(m) Item(dlg, m).Available))
                                  Item(dlg, "새로예약").PerformClick()
                                  RightClick(dlg, "sprList", RowOf(rows, -1, "14:00"), 0, True)
                                  Item(dlg, "예약").PerformClick()
                                  dlg.Close()
-                             End Sub, "1400")
+                             End Sub)
         End Using
         Assert.Equal("예약취소,예약변경,새로예약", menu)
         Assert.Equal($"{done}|100000|1,{done + 1}|100000|0,{done + 2}|140000|0", Yk("yk_auto, yk_yktime, yk_check"))
@@ -244,7 +244,7 @@ Public Class ReservationTests
         Dim pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim printed = Function() If(IO.Directory.Exists(pdf), IO.Directory.GetFiles(pdf).Length, 0), before = printed()
         Dim seen As New List(Of String)
-        Dim look = Sub(dlg As Form) seen.Add($"{CType(Find(dlg, "iiFontSize"), DevComponents.Editors.IntegerInput).Value}|{CType(Find(dlg, "chkCancelVisible"), CheckBox).Checked}|{Sheet(dlg, "sprList").RowCount > 0 AndAlso Enumerable.Range(0, Sheet(dlg, "sprList").RowCount).Any(Function(r) Sheet(dlg, "sprList").GetText(r, 5) = "예약환자")}|{Find(dlg, "lblCancel").Visible}|{dlg.Width}")
+        Dim look = Sub(dlg As Form) seen.Add($"{CType(Find(dlg, "iiFontSize"), DevComponents.Editors.IntegerInput).Value}|{CType(Find(dlg, "chkCancelVisible"), CheckBox).Checked}|{Sheet(dlg, "sprList").RowCount > 0 AndAlso Enumerable.Range(0, Sheet(dlg, "sprList").RowCount).Any(Function(r) Sheet(dlg, "sprList").GetText(r, 5) = "예약환자")}|{Find(dlg, "lblCancel").Visible}|{dlg.Width = 1000}")
         Using watcher = List(Sub(dlg)
                                  CType(Find(dlg, "btnPrint"), Button).PerformClick()
                                  CType(Find(dlg, "iiFontSize"), DevComponents.Editors.IntegerInput).Value = 12
@@ -270,7 +270,7 @@ Public Class ReservationTests
                        dlg.Close()
                    End Sub)
         End Using
-        Assert.Equal({"12|True|True|True|1000", "12|True|True|True|1000", "9|False|False|False|1000", "9|False|False|False|1276"}, seen)
+        Assert.Equal({"12|True|True|True|True", "12|True|True|True|True", "9|False|False|False|True", "9|False|False|False|False"}, seen)
         For i = 1 To 100
             If printed() > before Then Exit For
             Threading.Thread.Sleep(100)

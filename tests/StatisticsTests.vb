@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports FarPoint.Win.Spread
 Imports pelnodexModCommon.modCommon
 Imports pelnodexVarSetup.clsVarSetup
@@ -36,7 +35,7 @@ Public Class StatisticsTests
             db.Execute($"DELETE FROM {table} WHERE {prefix}_chart LIKE '961%'")
         Next
         db.Execute("DELETE FROM groupbase WHERE gb_gubun = '96'")
-        db.Execute("DELETE FROM doctor WHERE doctor_code = '96'")
+        db.Execute("DELETE FROM doctor WHERE doctor_code = '94' AND doctor_myung = '대기의사'")
     End Sub
 
     Private Shared Function Opened(name As String) As Form
@@ -219,7 +218,7 @@ Public Class StatisticsTests
     End Sub
     ' Seeds 96100002's claim period of this month (type 06, 일반) with its patient register row.
     Private Sub SeedClaim()
-        db.Execute("UPDATE it SET it_jumin = '9001012000000' WHERE it_chart = '96100002'")
+        db.Execute("UPDATE it SET it_jumin = '9001012000000', it_fymd = it_ibymd WHERE it_chart = '96100002'")
         db.Execute("INSERT INTO ich (ch_itauto, ch_chart, ch_ibymd, ch_yuhyung, ch_startymd, ch_endymd, ch_jabo, ch_gubun) SELECT it_auto, it_chart, it_ibymd, '06', it_ibymd, @p0, '0', '0' FROM it WHERE it_chart = '96100002'", d0)
         db.Execute("INSERT INTO wj (wj_chart, wj_csuname) VALUES ('96100002', '통계환자이')")
     End Sub
@@ -333,11 +332,11 @@ Public Class StatisticsTests
 
     <Fact>
     Public Sub ShowJdWaitList_ShowsTheDaysWaitingPatientsOfTheChosenRoom()
-        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('96', '대기의사', '20000101', '')")
-        db.Execute("INSERT INTO jd (jd_chart, jd_ymd, jd_jinchal, jd_check, jd_time, jd_boryu, jd_yuhyung, jd_suname, jd_nai, jd_sayu) VALUES ('96100001', @p0, '96', '0', '093000', '0', '04', '통계환자일', '045', '재진'), ('96100002', @p0, '96', '1', '091000', '0', '04', '통계환자이', '035', '')", d0)
+        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('94', '대기의사', '20000101', '')")
+        db.Execute("INSERT INTO jd (jd_chart, jd_ymd, jd_jinchal, jd_check, jd_time, jd_boryu, jd_yuhyung, jd_suname, jd_nai, jd_sayu) VALUES ('96100001', @p0, '94', '0', '093000', '0', '04', '통계환자일', '045', '재진'), ('96100002', @p0, '94', '1', '091000', '0', '04', '통계환자이', '035', '')", d0)
         wonmu.ShowJdWaitList(user)
         Dim form = Opened("frmJdWaitlist"), rooms = Find(Of DevExpress.XtraEditors.ComboBoxEdit)(form, "ArrivalTimeCombo1")
-        rooms.SelectedIndex = rooms.Properties.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("96 "))
+        rooms.SelectedIndex = rooms.Properties.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("94 "))
         Application.DoEvents()
         Dim list = Sheet(form, "PatientSpread1", 0)
         Assert.Equal({"96100001|통계환자일|45세|09:30|재진"}, Rows(list, list.Columns("차트번호").Index, list.Columns("수진자명").Index, list.Columns("나이").Index, list.Columns("시간").Index, list.Columns("내원사유").Index))
@@ -349,10 +348,11 @@ Public Class StatisticsTests
         Return New DialogWatcher(Sub(dlg)
                                      Dim grades = Find(Of ComboBox)(dlg, "cmbEsGrade")
                                      shown?.Add(grades.Text & "|" & Find(Of Control)(dlg, "txtPatStatus").Text)
-                                     If grade Is Nothing Then Click(dlg, "cmdExit") : Return
-                                     grades.SelectedIndex = grades.FindString(grade)
-                                     Find(Of Control)(dlg, "txtPatStatus").Text = status
-                                     Click(dlg, "cmdWhakin")
+                                     If grade IsNot Nothing Then
+                                         grades.SelectedIndex = grades.FindString(grade)
+                                         Find(Of Control)(dlg, "txtPatStatus").Text = status
+                                     End If
+                                     Find(Of Button)(dlg, If(grade Is Nothing, "cmdExit", "cmdWhakin")).PerformClick()
                                  End Sub)
     End Function
 

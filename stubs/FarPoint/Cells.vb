@@ -506,6 +506,9 @@ Namespace FarPoint.Win.Spread
         Default Public ReadOnly Property Item(label As String) As Column
             Get
                 For i As Integer = 0 To Grid.ColumnList.Count - 1
+                    If CStr(New Column(Grid, i, i).Tag & "") = label Then Return New Column(Grid, i, i)
+                Next
+                For i As Integer = 0 To Grid.ColumnList.Count - 1
                     If New Column(Grid, i, i).Label = label Then Return New Column(Grid, i, i)
                 Next
                 Return Nothing
