@@ -113,7 +113,8 @@ Public Class HostMain
         myCon.Open()
         myCon.ChangeDatabase(settings("DBDir"))
         WSREC = New SuRec With {.DBDir = settings("DBDir"), .JinryoDir = settings("JinryoDir"), .MisDir = settings("MisDir"), .DBEtc = settings("DBEtc")}
-        WKSREC = {New KwaSuRec With {.SaupNo = settings("Saup")}}
+        WKSREC = New KwaSuRec(99) {}
+        WKSREC(1) = New KwaSuRec With {.SaupNo = settings("SaupNo"), .Yoyangno = settings("Yoyangno"), .SangHo = settings("SangHo")}
         Application.EnableVisualStyles()
         Dim main As New HostMain(ReadUser(userId))
         Ref.ChsMain = main
@@ -121,7 +122,7 @@ Public Class HostMain
         Application.Run(main)
     End Sub
 
-    ''' <summary>The user of the given ID from the staff table (member).</summary>
+    ''' <summary>The user of the given ID from the staff table (member), with the user's rights for this program (welvaVik) from authnew.</summary>
     Public Shared Function ReadUser(id As String) As userRecord
         Dim user As New userRecord With {.ID = id}
         Using command As New MySqlCommand("SELECT user_name, user_bu FROM member WHERE user_id = @id", myCon)
@@ -133,6 +134,7 @@ Public Class HostMain
                 End If
             End Using
         End Using
+        authReadFromID(user, "welvaVik", True)
         Return user
     End Function
 End Class

@@ -689,6 +689,7 @@ Partial Public Class AdmissionForm
                        If Record.Auto > 0 Then
                            chSql = " UPDATE ich SET "
                            chSql = chSql & vbCrLf & " ch_startymd = '" & SqlText(Record.Startymd) & "' , "                       '진료시작일자
+                           chSql = chSql & vbCrLf & " ch_yuhyung = '" & Record.Yuhyung & "' , ch_tetime = '" & SqlText(Record.TeTime) & "' , "     '유형, 퇴원시간
                            chSql = chSql & vbCrLf & " ch_endymd = '" & SqlText(Record.Endymd) & "' , "                           '진료마감일자
                            chSql = chSql & vbCrLf & " ch_gubun = '" & Record.Gubun & "' , "                                      '입원중
                            chSql = chSql & vbCrLf & " ch_saup = '" & SqlText(Record.Saup) & "' , "                               '사업
@@ -714,9 +715,9 @@ Partial Public Class AdmissionForm
                            My_EXECUTE(myCon, chSql, WSREC.DBDir)
                        Else
                            chSql = " INSERT INTO ich "
-                           chSql = chSql & vbCrLf & " ( ch_chart, ch_ibymd, ch_saup, ch_startymd, ch_endymd, ch_gubun, ch_kwamok, ch_jabo, ch_etc2, ch_etc4, ch_etc5, ch_update, ch_upuser, ch_etc6, ch_etc7, ch_etc8, ch_etc9, ch_etc10, ch_etc14, ch_etc17, ch_etc18, ch_etc1, ch_bonkumak, ch_sang, ch_etc3, ch_etc11 ) "
+                           chSql = chSql & vbCrLf & " ( ch_itauto, ch_yuhyung, ch_tetime, ch_chart, ch_ibymd, ch_saup, ch_startymd, ch_endymd, ch_gubun, ch_kwamok, ch_jabo, ch_etc2, ch_etc4, ch_etc5, ch_update, ch_upuser, ch_etc6, ch_etc7, ch_etc8, ch_etc9, ch_etc10, ch_etc14, ch_etc17, ch_etc18, ch_etc1, ch_bonkumak, ch_sang, ch_etc3, ch_etc11 ) "
                            chSql = chSql & vbCrLf & " VALUES ( "
-                           chSql = chSql & vbCrLf & " '" & Record.Chart & "', '" & Record.Ibymd & "', '" & SqlText(Record.Saup) & "', '" & SqlText(Record.Startymd) & "', '" & SqlText(Record.Endymd) & "', '" & Record.Gubun & "', '" & SqlText(Record.Kwamok) & "', '" & Record.Jabo & "', '" & Record.Etc2 & "', "
+                           chSql = chSql & vbCrLf & " " & Record.itAuto & ", '" & Record.Yuhyung & "', '" & SqlText(Record.TeTime) & "', '" & Record.Chart & "', '" & Record.Ibymd & "', '" & SqlText(Record.Saup) & "', '" & SqlText(Record.Startymd) & "', '" & SqlText(Record.Endymd) & "', '" & Record.Gubun & "', '" & SqlText(Record.Kwamok) & "', '" & Record.Jabo & "', '" & Record.Etc2 & "', "
                            chSql = chSql & vbCrLf & " '" & Record.Etc4 & "', '" & Record.Etc5 & "', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '" & CurrentUser.ID & "', '" & Record.lastRoom & "', "
                            ' Values follow the column list in order: ch_etc14 takes Etc14,
                            ' ch_etc17 takes Etc15, and both ch_etc18 and ch_etc11 take Etc11.

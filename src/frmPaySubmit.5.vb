@@ -270,7 +270,7 @@ virginNext01:
         End If
 
         For SpdROW = 0 To hSheet.RowCount - 1
-            AR_Ymd = MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(Trim(hSheet.Cells(SpdROW, 0).Value), "-", ""))
+            AR_Ymd = MySql.Data.MySqlClient.MySqlHelper.EscapeString(Replace(Trim(hSheet.Cells(SpdROW, 0).Value), "-", "") & "")
             ' This is the same marker-to-code mapping as in SaveSunap, read from column 1.
             If Trim(hSheet.Cells(SpdROW, 1).Value) = "○" Then
                 AR_gubun = "1"
@@ -350,12 +350,11 @@ EndPart:
 
         Dim DtTemp As DataTable
 
-        ' Tab 0 uses the picker date. Tab 1 uses the row's own date cell as shown, with no dashes
-        ' stripped.
+        ' Tab 0 uses the picker date. Tab 1 uses the row's own date cell, its dashes stripped.
         If TabPayAdd.SelectedTabIndex = 0 Then
             ar_Ymd = Format(dtpYmd.Value, "yyyyMMdd")
         Else
-            ar_Ymd = sprPayYmd.ActiveSheet.Cells(Row, 0).Value
+            ar_Ymd = Replace(sprPayYmd.ActiveSheet.Cells(Row, 0).Value, "-", "")
         End If
 
         SQL = " SELECT wj_suname, " & Decryptsql("wj_jumin", "wj_jumin") & ", bh_jungno, bh_chymd, bh_yuhyung, wj_enctype FROM wj,bh "

@@ -141,7 +141,7 @@ Partial Public Class frmPaySubmit
                                 Msg("날짜 형식이 맞지 않습니다!!", MessageBoxButtons.OK, 1, "")
                                 Exit Sub
                             End If
-                            SS1.Cells(lRow, 0).Value = VB.Format(SS1.Cells(lRow, 0).Value, "0000-00-00")
+                            SS1.Cells(lRow, 0).Value = VB.Format(Val(SS1.Cells(lRow, 0).Value), "0000-00-00")
                         Else
                             Dim strDate As String = SS1.Cells(lRow, 0).Value
                             ' Typed dates lose their dashes and are then reread as 8 digits.

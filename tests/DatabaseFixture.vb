@@ -14,7 +14,9 @@ Public Class DatabaseFixture
         Connection.Open()
         myCon = Connection
         WSREC = New SuRec With {.DBDir = "cs2002", .JinryoDir = "jinryo", .MisDir = "han", .DBEtc = "3"}
-        WKSREC = {New KwaSuRec With {.SaupNo = "01"}}
+        ' The businesses by their number (01 is WKSREC(1)), as the host hands them in.
+        WKSREC = New KwaSuRec(99) {}
+        WKSREC(1) = New KwaSuRec With {.SaupNo = "123-45-67890", .Yoyangno = "12345678", .SangHo = "웰바병원", .Daepyo = "김대표", .TelNo = "02-123-4567", .Address = "서울 중구 명동 1"}
     End Sub
 
     Public Function Execute(sql As String, ParamArray values() As Object) As Integer

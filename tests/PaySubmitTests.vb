@@ -100,13 +100,37 @@ Public Class PaySubmitTests
         Enter("sprPaySubmit", 0, 4, "30000")
         Enter("sprPaySubmit", 0, 5, "5000")
         Assert.Equal("95000011|제출일|800101/남|○|30,000|5,000", Rows(C("sprPaySubmit").Sheets(0), 0, 5).Split(";"c)(0))
-        C("BtnSave").PerformClick()
+        CType(C("BtnSave"), Button).PerformClick()
         Assert.Equal("20240310|95000011|제출일|1|30000|5000|", Added())
         C("nextNext").PerformClick()
         C("nextTest").PerformClick()
         Enter("sprPaySubmit", 0, 4, "40000")
-        C("BtnSave").PerformClick()
+        CType(C("BtnSave"), Button).PerformClick()
         Assert.Equal("20240310|95000011|제출일|1|40000|5000|", Added())
         Assert.Equal({"저장이 완료되었습니다.", "저장이 완료되었습니다."}, watcher.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub DataInput_EntersAPatientsPaymentsOfTheYearAndDeletesThem()
+        Open()
+        Tab(1)
+        C("TabPayAdd").SelectedTabIndex = 1
+        C("optChart").Checked = True
+        C("txtSeekCode").Text = "95000012"
+        Invoke("txtSeekCode_KeyDown", C("txtSeekCode"), New KeyEventArgs(Keys.Enter))
+        Assert.Equal({"95000012", "제출이", "800101-1234567"}, {C("lblChart").Text, C("txtSuname").Text, C("txtJumin").Text})
+        C("AddData1").PerformClick()
+        Enter("sprPayYmd", 0, 0, "20240315")
+        Enter("sprPayYmd", 0, 2, "12000")
+        Enter("sprPayYmd", 0, 3, "3000")
+        CType(C("BtnSave"), Button).PerformClick()
+        Assert.Equal("20240315|95000012|제출이|0|12000|3000|1", Added())
+        Invoke("SuperTabItem2_Click", Nothing, EventArgs.Empty)
+        C("sprChartList").Sheets(0).SetActiveCell(0, 0)
+        Invoke("sprChartList_CellDoubleClick", Nothing, Nothing)
+        Assert.Equal("2024-03-15||12,000|3,000||", Rows(C("sprPayYmd").Sheets(0), 0, 4) & "|")
+        C("BtnDelete").PerformClick()
+        Assert.Equal("", Added())
+        Assert.Equal({"저장이 완료되었습니다.", "차트번호: 95000012번 자료를 삭제하시겠습니까?"}, watcher.Messages)
     End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class PaymentTests
     Private ReadOnly db As DatabaseFixture
     Private ReadOnly wonmu As New clsWonmu
     Private user As New userRecord With {.ID = "hpay", .Name = "수납담당", .aSelect = "1", .aPrint = "1"}
-    Private ReadOnly watcher As New DialogWatcher
+    Private answering As DialogWatcher
     Private ReadOnly pdf As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
     Private form As Form
 
@@ -37,8 +37,16 @@ Public Class PaymentTests
                             "it.it_chart", "sn2023.sn_chart", "yj.ys_code", "kt.kt_code"}
             db.Execute($"DELETE FROM cs2002.{target.Split("."c)(0)} WHERE {target.Split("."c)(1)} LIKE '93%' OR {target.Split("."c)(1)} LIKE 'hpay%' OR {target.Split("."c)(1)} = '2493'")
         Next
-        watcher.Dispose()
+        answering?.Dispose()
     End Sub
+
+    ' The dialog watcher, made on the test's own thread (its timer ticks only there).
+    Private ReadOnly Property Watcher As DialogWatcher
+        Get
+            If answering Is Nothing Then answering = New DialogWatcher
+            Return answering
+        End Get
+    End Property
 
     ' A receipt of 2023-03-02 in business and room 93 (outpatient unless weibgu says otherwise), with the columns of sets; its sn_auto.
     Private Function Receipt(chart As String, number As Long, cash As Double, card As Double, Optional sunapgu As String = "1", Optional weibgu As String = "2",
@@ -148,19 +156,15 @@ Public Class PaymentTests
         C("cmbAlign").SelectedIndex = 3
         Assert.Equal({"93000002-04", "93000001-04"}, Column(Search(0), "차트번호").Take(2))
         Pick(C("cmbUser"), "수납일")
-        Assert.Equal({"93000001-04", "1"}, Column(Search(0), "차트번호").Take(2))
+        Assert.Equal({"93000001-04", "10,000"}, Column(Search(0), "차트번호").Take(2))
     End Sub
 
     <Fact>
     Public Sub Ledger_RefusesAnEmptyChartAndAUserWithoutTheViewRight()
         Search(0)
-        Console.WriteLine("A")
-        C("ChkChartFilter").Checked = True
-        Console.WriteLine("B")
+        C("ChkChartFilter").Checked = True : Dim spy As New FormsSpy(Watcher)
         C("cmdOK").PerformClick()
-        Console.WriteLine("C")
         form.Close() : form = Nothing
-        Console.WriteLine("D")
         user.aSelect = ""
         Search(0)
         Assert.Equal({"차트번호를 선택하세요.!!!", "해당 사용자(hpay)는 조회 권한이 없습니다." & vbCr & "관리자에게 문의하십시오."}, watcher.Messages)

@@ -563,6 +563,9 @@ Namespace FarPoint.Win.Spread
         ''' <summary>The row whose label is the given one, or Nothing.</summary>
         Default Public ReadOnly Property Item(label As String) As Row
             Get
+                For r As Integer = 0 To Grid.RowList.Count - 1
+                    If CStr(New Row(Grid, r, r).Tag & "") = label Then Return New Row(Grid, r, r)
+                Next
                 Dim i As Integer = Grid.FindLabel(Grid.RowList, label)
                 Return If(i < 0, Nothing, New Row(Grid, i, i))
             End Get
