@@ -16,7 +16,8 @@ Namespace pelnodexModCommon
 
         ''' <summary>The first row, or an empty model when there is none.</summary>
         Friend Function ReadModel(Of T As New)(table As String, columns As String, condition As String, Optional db As String = Nothing) As T
-            Dim found = ReadList(Of T)(table, columns, condition & " LIMIT 1", db)
+            Dim limited = Text.RegularExpressions.Regex.IsMatch(condition & "", "\bLIMIT\s+\d+\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Dim found = ReadList(Of T)(table, columns, condition & If(limited, "", " LIMIT 1"), db)
             Return If(found.Count = 0, New T, found(0))
         End Function
 

@@ -614,7 +614,7 @@ Public Class frmYeyakInsert
     ''' </summary>
     Private Sub lblSayu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lblSayu.Click
         Using dlg As New Form With {.Text = Me.lblSayu.Text, .Size = New Size(520, 380), .StartPosition = FormStartPosition.CenterParent, .MinimizeBox = False, .MaximizeBox = False}
-            Dim box As New RichTextBox With {.Dock = DockStyle.Fill, .Rtf = Me.txtSayu.Rtf}
+            Dim box As New DevComponents.DotNetBar.Controls.RichTextBoxEx With {.Dock = DockStyle.Fill, .Rtf = Me.txtSayu.Rtf}
             Dim bar As New pelnodexControls.userFontController With {.Dock = DockStyle.Top, .Height = 26}
             bar.SetRichTextBox(box)
             dlg.Controls.AddRange(New Control() {box, bar, New Button With {.Text = "확인", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}})

@@ -27,12 +27,10 @@ Partial Public Class frmYuhyungConv
                 lblInfor.Text = Format(myVal(month), "0000년 00월") & " 변환중..."
                 Transaction(myCon, Sub()
                                        Dim monthDone As Boolean
-                                       IO.File.AppendAllText("/tmp/htest/dbg.txt", "TRACE month " & month & " " & Fymd & "-" & Lymd & " saup=" & _beforeRecord.Saup & " w=" & _beforeRecord.Weibgu & " y=" & _beforeRecord.Yuhyung & " j=" & _beforeRecord.Jinchal & " -> " & _afterRecord.Saup & "/" & _afterRecord.Weibgu & "/" & _afterRecord.Yuhyung & "/" & _afterRecord.Jinchal & " db=" & _beforeRecord.dbName & " calc=" & (clsCalculate IsNot Nothing) & vbLf)
                                        If DpQueryFirst(Of Long)(myCon, "SELECT COUNT(*) FROM " & _beforeRecord.jrTable & visitWhere("jr") & " AND jr_dc <> '1' ", visitKey(_beforeRecord, Fymd, Lymd), _beforeRecord.dbName) > 0 Then
                                            If Not jinryoConv(month, Fymd, Lymd, wjR, itR, clsCalculate, monthDone) Then
                                                Throw New YuhyungConvException(Format(myVal(month), "0000년 00월") & " 자료를 변환하지 못했습니다.")
                                            End If
-                                           IO.File.AppendAllText("/tmp/htest/dbg.txt", "TRACE after " & monthDone & " rows72=" & My_SELECT(myCon, "SELECT * FROM jr202401 WHERE jr_jinchal='72' AND jr_chart='" & _beforeRecord.Chart & "'", _beforeRecord.dbName).Rows.Count & " info=" & lblInfo.Text & vbLf)
                                            If Trim(_beforeRecord.DataGubun) = "1" Then historyConv(Fymd, Lymd)
                                            converted = True
                                        End If

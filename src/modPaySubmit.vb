@@ -426,9 +426,10 @@ Module modPaySubmit
         FullPath = PayDir + Filename
         Dim Txt As Integer = FreeFile
         Dim csvloc = path + "\" + Yy + "\" + Filename
-        ' The writer opens in append mode with the system ANSI code page. If a file of the same
-        ' name is still there, the new header and rows are added after the old content.
-        Dim dc As New StreamWriter(csvloc, True, Encoding.Default)
+        ' The writer opens in append mode with the Korean code page 949 that the field widths are
+        ' counted in. If a file of the same name is still there, the new header and rows are added
+        ' after the old content.
+        Dim dc As New StreamWriter(csvloc, True, Encoding.GetEncoding(949))
         ' Header record field widths are 10+50+8+40+20+8+50+40+20+8+8+8+15+1+14, a total of 300.
         ' Gunsu and Sunap are right-aligned, and every other field is left-aligned.
         dc.Write(HLeft(pslRec.SaupNO, 10, False))

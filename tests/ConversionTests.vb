@@ -27,7 +27,7 @@ Public Class ConversionTests
             db.Execute("CREATE TABLE IF NOT EXISTS jinryo01." & table & "202401 LIKE tabletemplate.jinryo_" & table)
         Next
         db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_myung, doctor_kwamok, doctor_saup, doctor_ymd) VALUES ('71', '변환1', '01', '01', '20000101'), ('72', '변환2', '01', '01', '20000101')")
-        db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_mansung) VALUES (@p0, @p2, '8001011000000', '0'), (@p1, @p2, '8001011000000', '0')", Chart, NewChart, Name)
+        db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_mansung, wj_fymd, wj_lymd) VALUES (@p0, @p2, '8001011000000', '0', @p3, @p3), (@p1, @p2, '8001011000000', '0', '', '')", Chart, NewChart, Name, Ymd)
         db.Execute("INSERT INTO jinryo01.jr202401 (jr_saup, jr_weibgu, jr_chart, jr_yuhyung, jr_jinchal, jr_ymd, jr_suname, jr_chojae) VALUES ('01', '2', @p0, '04', '71', @p1, @p2, '2')", Chart, Ymd, Name)
         Dim auto = db.Scalar("SELECT MAX(jr_auto) FROM jinryo01.jr202401")
         db.Execute("INSERT INTO jinryo01.jy202401 (jy_jrauto, jy_saup, jy_weibgu, jy_chart, jy_yuhyung, jy_jinchal, jy_ymd, jy_dup, jy_milto, jy_yscode, jy_myung) VALUES (@p0, '01', '2', @p1, '04', '71', @p2, 1, 1, 'ZZ9001', '변환검사')", auto, Chart, Ymd)
@@ -50,6 +50,8 @@ Public Class ConversionTests
         db.Execute("DELETE FROM cs2002.wj WHERE wj_chart IN (@p0, @p1)", Chart, NewChart)
         db.Execute("DELETE FROM cs2002.authnew WHERE auth_user = @p0", user.ID)
         db.Execute("DELETE FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart)
+        db.Execute("DELETE FROM cs2002.ys WHERE ys_code = 'ZZ9001'")
+        db.Execute("DELETE FROM cs2002.jk WHERE jk_code = 'ZZ9001'")
     End Sub
 
     Private Shared Function Find(form As Control, name As String) As Control
@@ -134,6 +136,7 @@ Public Class ConversionTests
         wonmu.codeConvLoad(user, "1", "2")
         Dim form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = "frmCodeConv")
         CType(Find(form, "chkAll"), CheckBox).Checked = False
+        Find(form, "cmbSaup").Text = "01 사업자"
         Find(form, "txtChart").Text = Chart
         CType(Find(form, "dtpSymd"), DateTimePicker).Value = #2024-01-01#
         CType(Find(form, "dtpEymd"), DateTimePicker).Value = #2024-01-31#
@@ -152,6 +155,18 @@ Public Class ConversionTests
         Assert.Contains("변환이 완료되었습니다.", watcher.Messages)
         form.Close()
         Assert.Equal("ZZ9002|변환검사2", db.Scalar("SELECT CONCAT(jy_yscode, '|', jy_myung) FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
+    End Sub
+
+    <Fact>
+    Public Sub CodeConv_ListsTheOutsourcedTestCodesOfTheDay()
+        db.Execute("INSERT INTO cs2002.ys (ys_code, ys_sutakgu, ys_hmcode, ys_jungji, ys_yakgu) VALUES ('ZZ9001', '01', '0912', '', '1')")
+        db.Execute("INSERT INTO cs2002.jk (jk_code, jk_ymd, jk_kormyung, jk_bogasan) VALUES ('ZZ9001', '20000101', '변환검사', '1')")
+        Dim form = OpenCodeConv()
+        CType(Find(form, "chkSutak"), CheckBox).Checked = True
+        Dim list = Sheet(form, "sprYs")
+        Assert.Contains(Enumerable.Range(0, list.GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data) + 1),
+                        Function(r) list.Cells(r, 0).Text = "ZZ9001" AndAlso list.Cells(r, 2).Text = "변환검사" AndAlso list.Cells(r, 8).Text = "09" AndAlso list.Cells(r, 12).Text = "ZZ9001")
+        form.Close()
     End Sub
 
     <Fact>
@@ -197,5 +212,32 @@ Public Class ConversionTests
         wonmu.chartExchange(user, Chart, "01")
         Assert.Contains("이동전 환자이름과 이동후 환자이름이 서로 다릅니다.!!", watcher.Messages)
         Assert.Equal("2|04|71|2|" & Chart, db.Scalar(Visit))
+    End Sub
+
+    <Fact>
+    Public Sub ChartExLog_ListsPrintsAndSavesTheDaysMoves()
+        db.Execute("INSERT INTO cs2002log.chartmovinglog (cml_logdate, cml_loguser, cml_ochart, cml_oname, cml_nchart, cml_nname, cml_loginfo) VALUES (DATE_FORMAT(NOW(), '%Y%m%d%H%i%s'), @p0, @p1, @p2, @p3, @p2, 'jinryo01.jr202401')", user.ID, Chart, Name, NewChart)
+        Dim workbook = IO.Path.Combine(IO.Path.GetTempPath(), "chartmovinglog" & Chart & ".xlsx")
+        Dim pdfs = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim started = Now.AddSeconds(-1)
+        IO.File.Delete(workbook)
+        OnScreen(Sub(form)
+                     form.GetType().GetProperty("btnLog", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form).PerformClick()
+                     form.Close()
+                 End Sub)
+        wonmu.chartExchange(user, Chart, "01")
+        Dim logForm = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = "frmChartExLog")
+        Dim list = Sheet(logForm, "sprList")
+        Assert.Contains(Enumerable.Range(0, list.RowCount), Function(r) list.Cells(r, 3).Text = Chart AndAlso list.Cells(r, 5).Text = NewChart)
+        Click(logForm, "btnPrint")
+        OnScreen(Sub(dialog)
+                     dialog.Controls.OfType(Of ComboBox)().First(Function(box) box.Text = "차트번호간데이터이동로그").Text = workbook
+                     dialog.AcceptButton.PerformClick()
+                 End Sub)
+        Click(logForm, "btnExcel")
+        logForm.Close()
+        Assert.True(IO.File.Exists(workbook))
+        IO.File.Delete(workbook)
+        Assert.True(Threading.SpinWait.SpinUntil(Function() IO.Directory.GetFiles(pdfs, "*.pdf").Any(Function(f) IO.File.GetLastWriteTime(f) >= started), 20000))
     End Sub
 End Class

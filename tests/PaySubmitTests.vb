@@ -27,6 +27,7 @@ Public Class PaySubmitTests
         db.Execute("INSERT INTO cs2002.bh (bh_chart, bh_chymd, bh_yuhyung, bh_jungno) VALUES ('95000011', '20240101', '04', '1234'), ('95000012', '20240101', '05', '')")
         If WKSREC.Length < 100 Then ReDim Preserve WKSREC(99)
         WKSREC(1) = New KwaSuRec With {.SaupNo = "123-45-67890", .Yoyangno = "12345678", .SangHo = "웰바병원", .Daepyo = "김대표", .TelNo = "02-123-4567"}
+        If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         IO.Directory.CreateDirectory(folder)
     End Sub
 
@@ -36,7 +37,7 @@ Public Class PaySubmitTests
         Next
         For Each target In {"paysubmit WHERE ps_yoyangkiho = '12345678' OR ps_pslno IN (SELECT psl_no FROM cs2002.payslist WHERE psl_yoyangkiho = '12345678')",
                          "payslist WHERE psl_yoyangkiho = '12345678'", "payadded WHERE pa_etc3 = '12345678' OR pa_chart LIKE '95%'", "doctor WHERE doctor_code = 'hps2'",
-                         "setup WHERE su_kwamok = '01' AND su_no IN ('028', '029', '030')", "wj WHERE wj_chart LIKE '95%'", "bh WHERE bh_chart LIKE '95%'", "sn2024 WHERE sn_chart LIKE '95%'"}
+                         "setup WHERE su_kwamok = '01' AND su_no IN ('028', '029', '030')", "wj WHERE wj_chart LIKE '95%'", "bh WHERE bh_chart LIKE '95%'", "sn2024 WHERE sn_chart LIKE '95%'", "paysubmitlog WHERE ps_user = 'hps'"}
             db.Execute("DELETE FROM cs2002." & target)
         Next
     End Sub
@@ -55,11 +56,12 @@ Public Class PaySubmitTests
         Return form.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(form, args)
     End Function
 
-    ' Opens the submission screen as the host does.
+    ' Opens the submission screen as the host does and chooses the year 2024.
     Private Sub Open()
         Call New clsWonmu().PaySubmitLoad(myCon, WSREC, WKSREC, New userRecord With {.ID = "hps"})
         Application.DoEvents()
         form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Name = "frmPaySubmit")
+        C("YearSelector").Text = "2024"
     End Sub
 
     ' Chooses a tab of panelmain (0 수납이동, 1 자료입력, 2 자료집계, 3 자료제출) as a click on it does.
@@ -80,6 +82,57 @@ Public Class PaySubmitTests
     ' The rows of a sheet, their cells from column first to last joined by "|", the rows by ";".
     Private Shared Function Rows(sheet As SheetView, first As Integer, last As Integer) As String
         Return String.Join(";", Enumerable.Range(0, sheet.RowCount).Select(Function(r) String.Join("|", Enumerable.Range(first, last - first + 1).Select(Function(c) sheet.Cells(r, c).Text))))
+    End Function
+
+    ' A receipt of business 01 on ymd of 2024 for chart (insurance type 04 unless yuhyung says otherwise).
+    Private Sub Receipt(chart As String, ymd As String, cash As Double, card As Double, bigup As Double, Optional yuhyung As String = "04", Optional sets As String = "sn_etc6 = ''")
+        db.Execute("INSERT INTO cs2002.sn2024 (sn_saup, sn_weibgu, sn_sunapgu, sn_ymd, sn_fymd, sn_lymd, sn_chart, sn_yuhyung, sn_cash, sn_card, sn_bigupkumak) " &
+                   "VALUES ('01', '2', '1', @p0, @p0, @p0, @p1, @p2, @p3, @p4, @p5)", ymd, chart, yuhyung, cash, card, bigup)
+        db.Execute($"UPDATE cs2002.sn2024 SET {sets} WHERE sn_auto = LAST_INSERT_ID()")
+    End Sub
+
+    ' An entry (payadded) of business 01 for chart on ymd of 2024; etc4 "1" marks a wrong resident number.
+    Private Sub Entry(chart As String, ymd As String, sunap As Double, bigup As Double, jiyeok As String, Optional etc4 As String = "", Optional jumin As String = "8001011234560")
+        db.Execute("INSERT INTO cs2002.payadded (pa_saup, pa_ymd, pa_chart, pa_suname, pa_jumin, pa_jiyeok, pa_sunap, pa_bigup, pa_etc1, pa_etc2, pa_etc3, pa_etc4) " &
+                   "VALUES ('01', @p0, @p1, (SELECT wj_suname FROM cs2002.wj WHERE wj_chart = @p1), @p6, @p4, @p2, @p3, '', '1234567890', '12345678', @p5)", ymd, chart, sunap, bigup, jiyeok, etc4, jumin)
+    End Sub
+
+    ' The saved round 1 of 2024 (payslist) with its two entries (paysubmit).
+    Private Sub Round()
+        db.Execute("INSERT INTO cs2002.payslist (psl_saup, psl_year, psl_chasu, psl_chasuilyun, psl_saupno, psl_yoyangkiho, psl_sangho, psl_daepyo, psl_tel, psl_ymd, psl_buseo, " &
+                   "psl_damdang, psl_damdangtel, psl_symd, psl_eymd, psl_fymd, psl_lymd, psl_gunsu, psl_sunap, psl_jaryo, psl_jiyeok) VALUES ('01', '2024', '1', 1, '1234567890', " &
+                   "'12345678', '웰바병원', '김대표', '02-123-4567', '20250110', '원무과', '홍담당', '02-123-4567', '20240101', '20240630', '20240310', '20240320', 2, 40000, '1', '1')")
+        db.Execute("INSERT INTO cs2002.paysubmit (ps_pslno, ps_no, ps_ilyun, ps_yoyangkiho, ps_chart, ps_suname, ps_jumin, ps_ymd, ps_jiyeok, ps_sunap, ps_bigup) VALUES " &
+                   "(LAST_INSERT_ID(), 1, 1, '12345678', '95000011', '제출일', '8001011234560', '20240310', '1', 28000, 5000), " &
+                   "(LAST_INSERT_ID(), 2, 2, '12345678', '95000012', '제출이', '8001011234567', '20240320', '0', 7000, 0)")
+    End Sub
+
+    ' Answers the next folder dialog with the test folder and OK.
+    Private Sub ChooseFolder()
+        watcher.OnDialog = Sub(dlg)
+                               CType(dlg.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(dlg), FolderBrowserDialog).SelectedPath = folder
+                               dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                           End Sub
+    End Sub
+
+    ' Runs a print and waits for the PDF printer's new file.
+    Private Sub Printed(print As Action)
+        Dim pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before = IO.Directory.GetFiles(pdf).Length
+        print()
+        For i = 1 To 100
+            If IO.Directory.GetFiles(pdf).Length > before Then Return
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Fail("no PDF printed")
+    End Sub
+
+    Private Function Table(sql As String) As String
+        Dim dt As New DataTable
+        Using adapter As New MySqlDataAdapter(sql, db.Connection)
+            adapter.Fill(dt)
+        End Using
+        Return String.Join(";", dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
     End Function
 
     Private Function Added() As String
@@ -132,5 +185,231 @@ Public Class PaySubmitTests
         C("BtnDelete").PerformClick()
         Assert.Equal("", Added())
         Assert.Equal({"저장이 완료되었습니다.", "차트번호: 95000012번 자료를 삭제하시겠습니까?"}, watcher.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub DataMove_MovesTheReceiptsOfThePeriodOncePerDayAndChart()
+        Receipt("95000011", "20240310", 20000, 10000, 5000, sets:="sn_num1 = '1', sn_num2 = '1'")
+        Receipt("95000011", "20240310", 3000, 0, 0, sets:="sn_num1 = '1', sn_num2 = '2'")
+        Receipt("95000012", "20240320", 7000, 0, 0, "05")
+        Receipt("95000012", "20240321", 9000, 0, 0, "01")
+        Open()
+        Tab(0)
+        C("dtpSymd").Value = #1/1/2024#
+        C("dtpEymd").Value = #12/31/2024#
+        For i = 1 To 2
+            CType(C("cmdButton"), Button).PerformClick()
+            Assert.Equal("20240310|95000011|제출일|1|28000|5000|;20240320|95000012|제출이|0|7000|0|1", Added())
+        Next
+        Assert.Equal(" 수납자료 이동이 완료되었습니다.!!", watcher.Messages(0))
+        Assert.StartsWith("해당기간( 2024-01-01~2024-12-31 )동안 이미 이동 된 수납자료가 존재합니다.!", watcher.Messages(1))
+        Assert.Equal(2L, db.Scalar("SELECT COUNT(*) FROM cs2002.paysubmitlog WHERE ps_user = 'hps' AND ps_etime <> ''"))
+    End Sub
+
+    <Fact>
+    Public Sub DataCount_CountsTheEntriesOfTheRoundSavesItsListAndRefusesItTwice()
+        Entry("95000011", "20240310", 28000, 5000, "1")
+        Entry("95000012", "20240320", 7000, 0, "0")
+        Open()
+        CType(C("BtnDataCount"), Button).PerformClick()
+        Assert.Equal("2024-03-10|95000011|제출일|800101/남|○|28,000|5,000;2024-03-20|95000012|제출이|800101/남||7,000|", Rows(C("sprPaySubmit1").Sheets(0), 0, 6))
+        Assert.Equal({"2", "40,000", "5,000"}, {C("lblGunsu").Text, C("lblSunap").Text, C("lblBigupChong").Text})
+        CType(C("BtnSave"), Button).PerformClick()
+        Assert.Equal("2024|1|2|40000|20240310|20240320", Table("SELECT psl_year, psl_chasu, psl_gunsu, psl_sunap, psl_fymd, psl_lymd FROM cs2002.payslist WHERE psl_yoyangkiho = '12345678'"))
+        Assert.Equal("1|95000011|제출일|20240310|1|28000|5000;2|95000012|제출이|20240320|0|7000|0",
+                     Table("SELECT ps_ilyun, ps_chart, ps_suname, ps_ymd, ps_jiyeok, ps_sunap, ps_bigup FROM cs2002.paysubmit WHERE ps_yoyangkiho = '12345678' ORDER BY ps_ilyun"))
+        CType(C("BtnDataCount"), Button).PerformClick()
+        Assert.StartsWith("2024년 1차수는 이미 존재합니다.!!", watcher.Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub CountMake_SavesTheRoundAndWritesItsSubmissionFile()
+        Entry("95000011", "20240310", 28000, 5000, "1")
+        Entry("95000012", "20240320", 7000, 0, "0")
+        Open()
+        ChooseFolder()
+        CType(C("BtnCountMake"), Button).PerformClick()
+        Dim lines = IO.File.ReadAllLines(IO.Path.Combine(folder, "2024", "G0003_12345678901234567820240310.D001"), Text.Encoding.GetEncoding(949))
+        Assert.Equal({300, 100, 100}, lines.Select(Function(l) Text.Encoding.GetEncoding(949).GetByteCount(l)))
+        Assert.StartsWith("1234567890웰바병원", lines(0))
+        Assert.Contains("원무과", lines(0))
+        Assert.StartsWith("0000000112345678제출일", lines(1))
+        Assert.Contains("800101123456020240310000000000033000", lines(1).Replace(" ", ""))
+        Assert.Equal("2|40000", Table("SELECT psl_gunsu, psl_sunap FROM cs2002.payslist WHERE psl_yoyangkiho = '12345678'"))
+        Assert.Equal("[ " & folder & " ] 경로에 " & vbCrLf & "의료비 소득공제 증빙자료가 생성되었습니다.!!", watcher.Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub Submission_CreatesTheRoundsFilePrintsItAndSavesItForExcel()
+        Round()
+        Open()
+        Tab(3)
+        CType(C("BtnSmCreate"), Button).PerformClick()
+        Assert.Equal("00000001|12345678|95000011|제출일|800101/남|2024-03-10| 33,000;00000002|12345678|95000012|제출이|800101/남|2024-03-20| 7,000", Rows(C("sprPaySubmit2").Sheets(0), 0, 6))
+        Dim made = IO.Path.Combine(Application.StartupPath, "PAYSUB", "2024", "G0003_12345678901234567820240310.D001")
+        Assert.Equal(3, IO.File.ReadAllLines(made).Length)
+        IO.File.Delete(made)
+        Printed(Sub() CType(C("BtnSmPrint"), Button).PerformClick())
+        watcher.OnDialog = Sub(dlg) dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+        Printed(Sub() CType(C("BtnSmSetup"), Button).PerformClick())
+        ChooseFolder()
+        CType(C("BtnSmExcel"), Button).PerformClick()
+        Dim lines = IO.File.ReadAllLines(IO.Path.Combine(folder, "[웰바병원] 01 사업자의료비수납내역 2024년 1차.xls"), Text.Encoding.GetEncoding(949))
+        Assert.Equal({"123-45-67890", "웰바병원", "12345678"}, lines(1).Split(vbTab).Take(3))
+        Assert.Equal("00000002|12345678|95000012|제출이|800101-1******|2024-03-20|7,000", lines(5).Replace(vbTab, "|"))
+        Assert.Equal("엑셀 파일로 저장 되었습니다.", watcher.Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ErrorCheck_ListsTheWrongNumberSavesItsCorrectionAndCountsAgain()
+        Entry("95000011", "20240310", 28000, 5000, "1")
+        Entry("95000012", "20240320", 7000, 0, "0", "1", "8001011234567")
+        Open()
+        CType(C("BtnDataCount"), Button).PerformClick()
+        Assert.Equal({"1", "1"}, {CStr(C("sprPaySubmit1").Sheets(0).RowCount), C("lblError").Text})
+        Assert.StartsWith("오류건수가 1 건 존재합니다.", watcher.Messages.Last())
+        CType(C("comError"), Button).PerformClick()
+        Dim errors = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "frmPayError")
+        Dim sheet As SheetView = C("sprError", errors).Sheets(0)
+        Assert.Equal("2024-03-20|95000012|제출이|8001011234567||7,000|", Rows(sheet, 0, 6))
+        sheet.Cells(0, 3).Value = "8001011234560"
+        CType(C("BtnSave", errors), Button).PerformClick()
+        Assert.Equal("20240310|95000011|제출일|1|28000|5000|;20240320|95000012|제출이|0|7000|0|", Added())
+        CType(C("BtnClose", errors), Button).PerformClick()
+        Assert.Equal({"2", "0", "False"}, {CStr(C("sprPaySubmit1").Sheets(0).RowCount), C("lblError").Text, CStr(errors.Visible)})
+        Assert.Equal("저장되었습니다.", watcher.Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ErrorList_PreviewsAndDeletesTheWrongEntries()
+        For i = 1 To 3
+            Entry("95000012", "2024032" & i, 1000 * i, 0, "0", "1", "8001011234567")
+        Next
+        Open()
+        CType(C("BtnDataCount"), Button).PerformClick()
+        CType(C("comError"), Button).PerformClick()
+        Dim errors = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "frmPayError")
+        Dim shown As String = ""
+        watcher.OnDialog = Sub(dlg)
+                               shown = dlg.GetType().Name
+                               dlg.Close()
+                           End Sub
+        CType(C("BtnPrint", errors), Button).PerformClick()
+        Assert.Equal("PrintPreviewDialog", shown)
+        Dim sheet As SheetView = C("sprError", errors).Sheets(0)
+        sheet.SetActiveCell(1, 3)
+        C("삭제ToolStripMenuItem", errors).PerformClick()
+        Assert.Equal("2024-03-21|2024-03-23", Rows(sheet, 0, 0).Replace(";", "|"))
+        C("전체삭제ToolStripMenuItem", errors).PerformClick()
+        Assert.Equal({"0", ""}, {CStr(sheet.RowCount), Added()})
+        Assert.Equal({"에러리스트를 출력하시겠습니까?", "2024-03-22의 자료를 삭제하시겠습니까?", "삭제되었습니다.", "자료를 모두 삭제하시겠습니까?", "삭제되었습니다."}, watcher.Messages.Skip(watcher.Messages.Count - 5))
+    End Sub
+
+    <Fact>
+    Public Sub Help_ShowsTheMakingAndSendingSheetsPageByPage()
+        Open()
+        For Each item In {"BtnHelpMake", "BtnHelpSend"}
+            CType(C(item), Button).PerformClick()
+            Dim help = Application.OpenForms.Cast(Of Form)().Last()
+            Dim pages = If(item = "BtnHelpMake", 9, 10)
+            For i = 1 To pages
+                CType(C("BtnNext", help), Button).PerformClick()
+            Next
+            Assert.Equal({"False", "True"}, {CStr(C("BtnNext", help).Visible), CStr(C("BtnPrev", help).Visible)})
+            For i = 1 To pages
+                CType(C("BtnPrev", help), Button).PerformClick()
+            Next
+            Assert.Equal({"True", "False"}, {CStr(C("BtnNext", help).Visible), CStr(C("BtnPrev", help).Visible)})
+        Next
+        Assert.Equal({"frmHelp1", "frmHelp2"}, Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name).Where(Function(n) n.StartsWith("frmHelp")))
+    End Sub
+
+    <Fact>
+    Public Sub DayEntry_ClearsAnUnknownChartAndRefusesTheSameChartTwice()
+        Open()
+        Tab(1)
+        C("dtpYmd").Value = #3/10/2024#
+        C("AddData0").PerformClick()
+        Enter("sprPaySubmit", 0, 0, "95009999")
+        Assert.Equal("", C("sprPaySubmit").Sheets(0).Cells(0, 0).Text)
+        Enter("sprPaySubmit", 0, 0, "95000011")
+        Enter("sprPaySubmit", 0, 4, "1000")
+        Enter("sprPaySubmit", 0, 5, "0")
+        Enter("sprPaySubmit", 1, 0, "95000011")
+        Enter("sprPaySubmit", 1, 4, "2000")
+        CType(C("BtnSave"), Button).PerformClick()
+        Assert.Equal({"", "1 줄과 2 줄의 차트번호가 같습니다. 두 줄의 합계금액을 입력하시기 바랍니다."}, {Added(), watcher.Messages.Last()})
+        C("sprPaySubmit").Sheets(0).SetActiveCell(1, 0)
+        Invoke("sprPaySubmit_DialogKey", C("sprPaySubmit"), New DialogKeyEventArgs(Keys.Delete))
+        CType(C("BtnSave"), Button).PerformClick()
+        Assert.Equal("20240310|95000011|제출일|1|1000|0|", Added())
+    End Sub
+
+    <Fact>
+    Public Sub DataMove_OfOnePatientTakesARefundOffAndSkipsADayThatNetsToNothing()
+        Receipt("95000011", "20240310", 10000, 0, 0)
+        Receipt("95000011", "20240311", 4000, 0, 0, sets:="sn_sunapgu = '5'")
+        Receipt("95000011", "20240312", 0, 0, 0)
+        Receipt("95000012", "20240312", 5000, 0, 0)
+        Open()
+        Tab(0)
+        C("dtpSymd").Value = #1/1/2024#
+        C("optGain").Checked = True
+        CType(C("cmdButton"), Button).PerformClick()
+        Assert.Equal("환자를 선택하세요.!!", watcher.Messages.Last())
+        C("txtChart").Text = "95000011"
+        CType(C("cmdButton"), Button).PerformClick()
+        Assert.Equal("20240310|95000011|제출일|1|10000|0|;20240311|95000011|제출일|1|-4000|0|", Added())
+    End Sub
+
+    <Fact>
+    Public Sub DataCount_LeavesOutRegionalMembersWhenAskedAndRefusesAReversedPeriod()
+        Entry("95000011", "20240310", 28000, 5000, "1")
+        Entry("95000012", "20240320", 7000, 0, "0")
+        Open()
+        C("IncludeRegionalCheck").Checked = False
+        CType(C("BtnDataCount"), Button).PerformClick()
+        Assert.Equal("2024-03-20|95000012", Rows(C("sprPaySubmit1").Sheets(0), 0, 1))
+        C("StartDatePicker").Value = #12/31/2024#
+        C("EndDatePicker").Value = #1/1/2024#
+        CType(C("BtnDataCount"), Button).PerformClick()
+        Assert.StartsWith("지역가입자를 포함하지 않고 집계됩니다.", watcher.Messages(0))
+        Assert.Equal("시작일자가 종료일자보다 큽니다.!!", watcher.Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub CountDetail_ChangesTheAmountsOfAnEntryAndAsksForANewCount()
+        Entry("95000011", "20240310", 28000, 5000, "1")
+        Open()
+        CType(C("BtnDataCount"), Button).PerformClick()
+        Dim counted As SheetView = C("sprPaySubmit1").Sheets(0)
+        For Each button In {"cmbDCancel", "cmbDInsert"}
+            counted.SetActiveCell(0, 0)
+            Invoke("sprPaySubmit1_CellDoubleClick", C("sprPaySubmit1"), New CellClickEventArgs(counted, 0, 0, 10, 10, MouseButtons.Left, False, False))
+            Assert.Equal("2024-03-10|28000|5000", Rows(C("sprDetail").Sheets(0), 0, 2).Replace(",", ""))
+            C("sprDetail").Sheets(0).Cells(0, 1).Value = "30000"
+            CType(C(button), Button).PerformClick()
+            Assert.False(C("gbDetail").Visible)
+        Next
+        Assert.Equal({"20240310|95000011|제출일|1|30000|5000|", "30,000", "True", "False"}, {Added(), counted.Cells(0, 5).Text, CStr(C("lblReTotal").Visible), CStr(C("BtnSave").Enabled)})
+        CType(C("BtnCancel"), Button).PerformClick()
+        Assert.Equal({"False", "0"}, {CStr(C("lblReTotal").Visible), CStr(counted.RowCount)})
+    End Sub
+
+    <Fact>
+    Public Sub Rounds_SecondStartsAfterTheFirstAndASavedRoundShowsItsEntriesAndIsDeleted()
+        Round()
+        Open()
+        C("cmbChasu").SelectedIndex = 1
+        Assert.Equal({#7/1/2024#, #12/31/2024#}, {C("StartDatePicker").Value, C("EndDatePicker").Value})
+        Assert.StartsWith("1차 제출자료와 기간이 중복되지 않게 설정하세요!!", watcher.Messages.Last())
+        Dim rounds As SheetView = C("sprPaySList1").Sheets(0)
+        Assert.Equal("2024|1 차|1||2025-01-10|2024-01-01|2024-06-30", Rows(rounds, 0, 6))
+        rounds.SetActiveCell(0, 0)
+        Invoke("sprPaySList1_CellDoubleClick", Nothing, Nothing)
+        Assert.Equal({"2024-03-10|95000011|제출일|800101/남|○|28,000|5,000;2024-03-20|95000012|제출이|800101/남||7,000|", "2", "40,000"},
+                     {Rows(C("sprPaySubmit1").Sheets(0), 0, 6), C("lblGunsu").Text, C("lblSunap").Text})
+        Invoke("sprPaySList1_KeyDown", Nothing, New KeyEventArgs(Keys.Delete))
+        Assert.Equal({"0", ""}, {CStr(rounds.RowCount), Table("SELECT ps_no FROM cs2002.paysubmit WHERE ps_yoyangkiho = '12345678'")})
     End Sub
 End Class

@@ -87,7 +87,7 @@ Public Class ReservationTests
                                             If dlg.Name = "frmYeyakInsert" Then
                                                 If Find(dlg, "txtChart").Text = "" Then CType(Find(dlg, "btnChart"), Button).PerformClick()
                                                 If time IsNot Nothing Then Find(dlg, "cmbTime").Text = time
-                                                If note IsNot Nothing Then Raise(Find(dlg, "lblSayu"), "OnClick", EventArgs.Empty)
+                                                If note IsNot Nothing Then GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(dlg, "lblSayu"), {EventArgs.Empty})
                                                 CType(Find(dlg, "btnSave"), Button).PerformClick()
                                                 If Not dlg.IsDisposed Then dlg.Close()
                                             ElseIf dlg.Text = "예약사유" Then

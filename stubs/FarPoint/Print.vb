@@ -1,9 +1,11 @@
 ' Stand-in for FarPoint Spread: printing. PrintInfo holds a sheet's print settings; PrintSheet prints
 ' the sheet through System.Drawing.Printing on the default printer (after a print dialog or in a
 ' preview when the settings ask): the header and footer with their codes (/l /c /r align, /n new
-' line, /p page, /pc page count, /fn"face" /fz"size" /fb1 /fi1 /fu1 /fk1 font, // a slash), the
-' column and row headers, the cells and the sheet's charts, paged down and across, in the chosen
-' orientation and margins, scaled by the smart-print scale rule to fit the page width.
+' line, /p page, /pc page count, /fn"face" (/fn alone: the sheet's face) /fz"size" /fb1 /fi1 /fu1
+' /fk1 font, /fs1 keeps the font as number 1 and /f1 takes it back, // a slash), the column and row
+' headers, the cells and the sheet's charts, paged down and across, in the chosen orientation and
+' margins, scaled by the smart-print scale rule to fit the page width (the best-fit rule widens the
+' columns to their text first). Each page is drawn on a bitmap that goes on the paper.
 Imports System.Drawing.Printing
 Imports System.Text.RegularExpressions
 
@@ -155,11 +157,14 @@ Namespace FarPoint.Win.Spread
 
     ''' <summary>Lays a sheet out on pages and draws them for a PrintDocument.</summary>
     Friend Class SheetPrintJob
+        ''' <summary>Bitmap dots per hundredth of an inch (300 dpi).</summary>
+        Private Const Dots As Integer = 3
         Private ReadOnly sheet As SheetView
         Private ReadOnly info As PrintInfo
         Private ReadOnly font As Font
         Private ReadOnly rowList As New List(Of Integer)
         Private ReadOnly columnList As New List(Of Integer)
+        Private ReadOnly columnWidth As New Dictionary(Of Integer, Integer)
         Private rowPages As List(Of List(Of Integer))
         Private columnPages As List(Of List(Of Integer))
         Private scale As Single = 1
@@ -171,8 +176,13 @@ Namespace FarPoint.Win.Spread
             For r As Integer = 0 To lastRow
                 If sheet.RowList(r).Visible Then rowList.Add(r)
             Next
+            ' the best-fit rule widens each column to its widest text, for the print only
+            Dim bestFit As Boolean = info.UseSmartPrint AndAlso info.SmartPrintRules.OfType(Of BestFitColumnRule).Any()
             For c As Integer = 0 To sheet.ColumnCount - 1
-                If sheet.ColumnList(c).Visible Then columnList.Add(c)
+                If Not sheet.ColumnList(c).Visible Then Continue For
+                columnList.Add(c)
+                columnWidth(c) = CInt(sheet.BodyGrid.ColumnSize(c))
+                If bestFit AndAlso columnWidth(c) > 0 Then columnWidth(c) = Math.Max(columnWidth(c), CInt(sheet.Columns(c).GetPreferredWidth()))
             Next
         End Sub
 
@@ -189,28 +199,26 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Private Function ContentWidth() As Integer
-            Return columnList.Sum(Function(c) CInt(sheet.BodyGrid.ColumnSize(c))) + If(PrintsRowHeader, FpSpread.HeaderWidth(sheet), 0)
+            Return columnList.Sum(Function(c) columnWidth(c)) + If(PrintsRowHeader, FpSpread.HeaderWidth(sheet), 0)
         End Function
 
+        ''' <summary>Sets the orientation and margins on the document's page settings (the printer takes the
+        ''' page size from them when the document starts) and joins the page handlers.</summary>
         Friend Sub Attach(document As PrintDocument)
-            AddHandler document.BeginPrint, Sub() rowPages = Nothing
-            AddHandler document.QueryPageSettings, AddressOf QueryPageSettings
-            AddHandler document.PrintPage, AddressOf PrintPage
-        End Sub
-
-        Private Sub QueryPageSettings(sender As Object, e As QueryPageSettingsEventArgs)
+            Dim settings As PageSettings = document.DefaultPageSettings
             Dim landscape As Boolean = info.Orientation = PrintOrientation.Landscape
             If info.UseSmartPrint AndAlso info.SmartPrintRules.OfType(Of LandscapeRule).Any() Then
-                Dim portraitWidth As Integer = e.PageSettings.PaperSize.Width - info.Margin.Left - info.Margin.Right
-                landscape = landscape OrElse ContentWidth() > portraitWidth
+                landscape = landscape OrElse ContentWidth() > settings.PaperSize.Width - info.Margin.Left - info.Margin.Right
             End If
-            e.PageSettings.Landscape = landscape
-            e.PageSettings.Margins = New Margins(info.Margin.Left, info.Margin.Right, info.Margin.Top, info.Margin.Bottom)
+            settings.Landscape = landscape
+            settings.Margins = New Margins(info.Margin.Left, info.Margin.Right, info.Margin.Top, info.Margin.Bottom)
+            AddHandler document.BeginPrint, Sub() rowPages = Nothing
+            AddHandler document.PrintPage, AddressOf PrintPage
         End Sub
 
         ''' <summary>Splits the rows and columns into pages for a body of the given size (in sheet units).</summary>
         Private Sub Plan(bodyWidth As Single, bodyHeight As Single)
-            columnPages = Split(columnList, Function(c) sheet.BodyGrid.ColumnSize(c), bodyWidth)
+            columnPages = Split(columnList, Function(c) columnWidth(c), bodyWidth)
             rowPages = Split(rowList, Function(r) sheet.BodyGrid.RowSize(r), bodyHeight)
         End Sub
 
@@ -225,9 +233,23 @@ Namespace FarPoint.Win.Spread
             Return pages
         End Function
 
+        ''' <summary>Draws the page on a bitmap and the bitmap within the margins: Mono's printer graphics
+        ''' misplace text drawn at a point and clip text drawn in a rectangle.</summary>
         Private Sub PrintPage(sender As Object, e As PrintPageEventArgs)
             Dim bounds As Rectangle = e.MarginBounds
-            Dim g As Graphics = e.Graphics
+            Using picture As New Bitmap(bounds.Width * Dots, bounds.Height * Dots)
+                Using g As Graphics = Graphics.FromImage(picture)
+                    g.Clear(Color.White)
+                    g.ScaleTransform(Dots, Dots)
+                    DrawPage(g, New Rectangle(0, 0, bounds.Width, bounds.Height))
+                End Using
+                e.Graphics.DrawImage(picture, bounds)
+            End Using
+            page += 1
+            e.HasMorePages = page < PageCount AndAlso page < info.PageEnd
+        End Sub
+
+        Private Sub DrawPage(g As Graphics, bounds As Rectangle)
             Dim headerHeight As Integer = HeaderFooter.Measure(g, info.Header, bounds.Width, font)
             Dim footerHeight As Integer = HeaderFooter.Measure(g, info.Footer, bounds.Width, font)
             Dim columnHeaderHeight As Integer = If(PrintsColumnHeader, FpSpread.HeaderHeight(sheet), 0)
@@ -249,13 +271,12 @@ Namespace FarPoint.Win.Spread
             Dim cols As New List(Of FpSpread.Band), rows As New List(Of FpSpread.Band)
             Dim x As Integer = rowHeaderWidth
             For Each c As Integer In columnPages(columnPage)
-                cols.Add(New FpSpread.Band(c, x, CInt(sheet.BodyGrid.ColumnSize(c)))) : x += cols.Last().Size
+                cols.Add(New FpSpread.Band(c, x, columnWidth(c))) : x += columnWidth(c)
             Next
             Dim y As Integer = columnHeaderHeight
             For Each r As Integer In rowPages(rowPage)
                 rows.Add(New FpSpread.Band(r, y, CInt(sheet.BodyGrid.RowSize(r)))) : y += rows.Last().Size
             Next
-            Dim state = g.Save()
             Dim offsetX As Single = bounds.X
             If (info.Centering And Centering.Horizontal) <> 0 Then offsetX += Math.Max(0, (bounds.Width - x * scale) / 2)
             g.TranslateTransform(offsetX, bounds.Y + headerHeight)
@@ -266,9 +287,6 @@ Namespace FarPoint.Win.Spread
                     chart.Paint(g, chart.Rectangle)
                 Next
             End If
-            g.Restore(state)
-            page += 1
-            e.HasMorePages = page < PageCount AndAlso page < info.PageEnd
         End Sub
 
         Private ReadOnly Property PageCount As Integer
@@ -286,13 +304,14 @@ Namespace FarPoint.Win.Spread
             Friend Align As StringAlignment
         End Class
 
-        Private ReadOnly Code As New Regex("^/(fn""([^""]*)""|fz""([^""]*)""|f[biuk][01]|fs\d*|f\d|pc|p|n|l|c|r|/|ww)")
+        Private ReadOnly Code As New Regex("^/(fn(""([^""]*)"")?|fz""([^""]*)""|f[biuk][01]|fs\d+|f\d+|pc|p|n|l|c|r|/)")
 
         ''' <summary>Splits the text into lines of runs, each run with its font and alignment.</summary>
         Private Function Lines(text As String, pageNumber As Integer, pageCount As Integer, baseFont As Font) As List(Of List(Of Run))
             Dim result As New List(Of List(Of Run)) From {New List(Of Run)}
             Dim face As String = baseFont.FontFamily.Name, size As Single = baseFont.Size
             Dim style As FontStyle = FontStyle.Regular, align As StringAlignment = StringAlignment.Near
+            Dim saved As New Dictionary(Of String, Tuple(Of String, Single, FontStyle))
             Dim current As New System.Text.StringBuilder()
             Dim flush As Action = Sub()
                                       If current.Length = 0 Then Return
@@ -311,8 +330,12 @@ Namespace FarPoint.Win.Spread
                     Case token = "n" : flush() : result.Add(New List(Of Run))
                     Case token = "l" OrElse token = "c" OrElse token = "r"
                         flush() : align = If(token = "l", StringAlignment.Near, If(token = "c", StringAlignment.Center, StringAlignment.Far))
-                    Case token.StartsWith("fn") : flush() : face = m.Groups(2).Value
-                    Case token.StartsWith("fz") : flush() : size = CSng(Val(m.Groups(3).Value))
+                    Case token.StartsWith("fn") : flush() : face = If(m.Groups(2).Success, m.Groups(3).Value, baseFont.FontFamily.Name)
+                    Case token.StartsWith("fz") : flush() : size = CSng(Val(m.Groups(4).Value))
+                    Case token.StartsWith("fs") : saved(token.Substring(2)) = Tuple.Create(face, size, style)
+                    Case Char.IsDigit(token(1)) AndAlso saved.ContainsKey(token.Substring(1))
+                        flush()
+                        With saved(token.Substring(1)) : face = .Item1 : size = .Item2 : style = .Item3 : End With
                     Case token.Length = 3 AndAlso token.StartsWith("f") AndAlso "biuk".Contains(token(1))
                         flush()
                         Dim flag As FontStyle = If(token(1) = "b"c, FontStyle.Bold, If(token(1) = "i"c, FontStyle.Italic, If(token(1) = "u"c, FontStyle.Underline, FontStyle.Strikeout)))
