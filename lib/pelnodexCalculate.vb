@@ -64,9 +64,9 @@ Namespace pelnodexCalculate
             Return it
         End Function
 
-        ''' <summary>An insurance period from an ich row; lastRoom is ch_etc13.</summary>
+        ''' <summary>An insurance period from an ich row; lastRoom (임종실) is ch_etc6 and ToyakIlsu (투약일수) ch_etc10, where the admission screen saves them.</summary>
         Public Function ichReadFromRs(row As DataRow) As ichRecord
-            Return ReadRecord(Of ichRecord)(row, "ch_", "lastRoom=ch_etc13")
+            Return ReadRecord(Of ichRecord)(row, "ch_", "lastRoom=ch_etc6", "ToyakIlsu=ch_etc10")
         End Function
 
         ''' <summary>A treatment day from a jr row (with the decrypted jumin as jrjumin when selected so).</summary>

@@ -8,7 +8,7 @@ Partial Public Class frmCodeConv
         Dim fr As Object
         Dim Chart As String
 
-        fr = DllReflection("pelnodexSeek.dll", "clsSeek")
+        fr = DllReflection("cspSeek.dll", "clsSeek")
 
         fr.InjukSearch(WSREC, myCon, seekGubun, sCode)
         If Trim(sCode) <> "" Then
@@ -82,7 +82,7 @@ Partial Public Class frmCodeConv
             Gubun = "H"
         End If
 
-        fr = DllReflection("pelnodexSeek.dll", "clsSeek")
+        fr = DllReflection("cspSeek.dll", "clsSeek")
 
         fr.YsSearch(WSREC, myCon, "명칭", "", Code, Gubun)
         If Trim(Code) <> "" Then
@@ -168,7 +168,7 @@ Partial Public Class frmCodeConv
         Dim hangbang As Boolean = False
         Dim myRet As wysRecord
 
-        fr = DllReflection("pelnodexCalculate.dll", "clsCalculate")
+        fr = DllReflection("cspCalculate.dll", "clsCalculate")
         If optHanbang.Checked Then
             hangbang = True
         End If
@@ -226,7 +226,7 @@ Partial Public Class frmCodeConv
         End If
         Ymd = Format(dtpSymd.Value, "yyyyMMdd")
 
-        fr = DllReflection("pelnodexSeek.dll", "clsSeek")
+        fr = DllReflection("cspSeek.dll", "clsSeek")
 
         fr.skSearch(WSREC, myCon, Gubun, Code, myName, "명칭", Ymd)
 

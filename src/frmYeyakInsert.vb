@@ -594,7 +594,7 @@ Public Class frmYeyakInsert
         If Msg(ykR.Suname & "님을 " & Format(myVal(ykR.ReserveYmd), "0000년 00월 00일") & " " & Format(myVal(Strings.Left(ykR.ykTime, 4)), "00시 00분") & "으로 예약하시겠습니까?", MessageBoxButtons.YesNo, 1, "") = DialogResult.No Then Exit Sub
 
         Dim values = New With {.auto = Val(Me.Job), .chart = ykR.Chart, .yuhyung = Me.Yuhyung & "", .ymd = ykR.ReserveYmd, .time = ykR.ykTime, .suname = ykR.Suname, .jumin = ykR.Jumin,
-            .jinchal = ykR.Jinchal, .gubun = ykR.Gubun & "", .sayucode = ykR.SayuCode & "", .sayu = Me.txtSayu.Text, .rtf = Me.txtSayu.Rtf, .user = ykUsrR.ID & ""}
+            .jinchal = ykR.Jinchal, .gubun = ykR.Gubun & "", .sayucode = ykR.SayuCode & "", .sayu = Me.txtSayu.Text.TrimEnd(), .rtf = Me.txtSayu.Rtf, .user = ykUsrR.ID & ""}
         If Trim(Me.Job) <> "" Then
             DpExecute(myCon, $"REPLACE INTO {WSREC.DBDir}log.yklog SELECT * FROM {WSREC.DBDir}.yk WHERE yk_auto = @auto", values)
             DpExecute(myCon, "UPDATE yk SET yk_ykymd = @ymd, yk_yktime = @time, yk_jinchal = @jinchal, yk_gubun = @gubun, yk_sayucode = @sayucode, yk_sayu = @sayu, yk_rtf = @rtf WHERE yk_auto = @auto", values, WSREC.DBDir)

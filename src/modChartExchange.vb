@@ -188,7 +188,7 @@ Module modChartExchange
         Dim clsCalculate As Object
         ' Members of clsCalculate are resolved at run time, so a renamed reader method fails only
         ' when it is called.
-        clsCalculate = DllReflection("pelnodexCalculate.dll", "clsCalculate")
+        clsCalculate = DllReflection("cspCalculate.dll", "clsCalculate")
 
         ' Deleting first makes this a replacement rather than an addition, so it must stay ahead
         ' of every insert.

@@ -48,6 +48,7 @@ Public Class ConversionTests
         db.Execute("DROP TABLE IF EXISTS cs2002.d91801000")
         db.Execute("DELETE FROM cs2002.doctor WHERE doctor_code IN ('71', '72') AND doctor_myung LIKE '변환%'")
         db.Execute("DELETE FROM cs2002.wj WHERE wj_chart IN (@p0, @p1)", Chart, NewChart)
+        db.Execute("DELETE FROM cs2002.bh WHERE bh_chart = @p0", Chart)
         db.Execute("DELETE FROM cs2002.authnew WHERE auth_user = @p0", user.ID)
         db.Execute("DELETE FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart)
         db.Execute("DELETE FROM cs2002.ys WHERE ys_code = 'ZZ9001'")
@@ -88,6 +89,26 @@ Public Class ConversionTests
         Assert.Equal("2|05|72|2|" & Chart, db.Scalar(Visit))
         Assert.Equal("05|72", db.Scalar("SELECT CONCAT(jy_yuhyung, '|', jy_jinchal) FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
         Assert.Equal("B,C", db.Scalar("SELECT GROUP_CONCAT(dd_gubun ORDER BY dd_dup) FROM cs2002.d91801000 WHERE dd_chart = @p0 AND dd_yuhyung = '05' AND dd_jinchal = '72'", Chart))
+    End Sub
+
+    <Fact>
+    Public Sub YuhyungConvLoad_FetchesThePatientPickedInTheSearch()
+        db.Execute("INSERT INTO cs2002.authnew (auth_promyung, auth_user, auth_select) VALUES ('유형변환', @p0, '1')", user.ID)
+        db.Execute("INSERT INTO cs2002.bh (bh_chart, bh_chymd, bh_yuhyung) VALUES (@p0, '20240101', '04')", Chart)
+        Dim fetched = ""
+        OnScreen(Sub(form)
+                     If form.Name = "frmYuhyungConv" Then
+                         Click(form, "cmdInjuk")
+                         fetched = Find(form, "txtChart").Text & "|" & Find(form, "txtSuname").Text & "|" & Find(form, "cmbYuhyung_B").Text
+                         form.Close()
+                     Else
+                         Find(form, "SeekText").Text = Chart
+                         CType(Find(form, "FieldCombo"), ComboBox).SelectedIndex = 1
+                         Click(form, "PickButton")
+                     End If
+                 End Sub)
+        Assert.True(wonmu.yuhyungConvLoad(user, "1", "", "", "", "", "", "", Ymd))
+        Assert.StartsWith(Chart & "|" & Name & "|04", fetched)
     End Sub
 
     <Fact>

@@ -23,17 +23,15 @@ Public Class PayListTests
         db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('hps1', '01', '01', '20000101', '')")
         db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_tel) VALUES ('95000001', '납입일', '8001011234567', '02-951-0001'), ('95000002', '납입이', '1001013234567', '02-951-0001')")
         db.Execute("INSERT INTO cs2002.bh (bh_chart, bh_chymd, bh_kwange) VALUES ('95000001', '20240101', '1'), ('95000002', '20240101', '3')")
-        If WKSREC.Length < 100 Then ReDim Preserve WKSREC(99)
-        WKSREC(1) = New KwaSuRec With {.SaupNo = "123-45-67890", .Yoyangno = "12345678", .SangHo = "웰바병원", .Daepyo = "김대표", .TelNo = "02-123-4567", .Address = "서울 중구 명동 1"}
     End Sub
 
     Private Sub Clean()
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name = "frmPayList").ToList()
             f.Close()
         Next
-        For Each target In {"doctor.doctor_code", "wj.wj_chart", "bh.bh_chart", "sn2024.sn_chart", "sn2025.sn_chart", "misu.ms_chart"}
-            If CInt(db.Scalar("SELECT COUNT(*) FROM information_schema.TABLES WHERE TABLE_SCHEMA = 'cs2002' AND TABLE_NAME = @p0", target.Split("."c)(0))) = 0 Then Continue For
-            db.Execute($"DELETE FROM cs2002.{target.Split("."c)(0)} WHERE {target.Split("."c)(1)} LIKE '95%' OR {target.Split("."c)(1)} = 'hps1'")
+        For Each target In {"doctor WHERE doctor_code = 'hps1'", "wj WHERE wj_chart LIKE '950000%'", "bh WHERE bh_chart LIKE '950000%'", "sn2024 WHERE sn_chart LIKE '950000%'",
+                            "sn2025 WHERE sn_chart LIKE '950000%'", "programlog WHERE pl_user = 'hps'"}
+            db.Execute("DELETE FROM cs2002." & target)
         Next
     End Sub
 
@@ -42,16 +40,14 @@ Public Class PayListTests
         watcher.Dispose()
     End Sub
 
-    ' A receipt of business 01 for chart on ymd (period fymd~lymd, outpatient "2" unless weibgu says otherwise); its sn_auto.
-    Private Function Receipt(chart As String, ymd As String, chong As Double, bon As Double, cash As Double, card As Double,
-                             Optional weibgu As String = "2", Optional sunapgu As String = "1", Optional fymd As String = "", Optional sets As String = "sn_etc6 = ''") As Long
+    ' A receipt of business 01 for chart on ymd (period fymd~lymd, outpatient "2" unless weibgu says otherwise).
+    Private Sub Receipt(chart As String, ymd As String, chong As Double, bon As Double, cash As Double, card As Double,
+                        Optional weibgu As String = "2", Optional sunapgu As String = "1", Optional fymd As String = "", Optional sets As String = "sn_etc6 = ''")
         db.Execute($"INSERT INTO cs2002.sn{Left(ymd, 4)} (sn_saup, sn_saupno, sn_weibgu, sn_sunapgu, sn_ymd, sn_fymd, sn_lymd, sn_chart, sn_yuhyung, sn_chongkumak, sn_chungkumak, " &
                    "sn_boninkumak, sn_cash, sn_card) VALUES ('01', '123-45-67890', @p0, @p1, @p2, @p3, @p2, @p4, '04', @p5, @p5 - @p6, @p6, @p7, @p8)",
                    weibgu, sunapgu, ymd, If(fymd = "", ymd, fymd), chart, chong, bon, cash, card)
-        Dim auto = CLng(db.Scalar("SELECT LAST_INSERT_ID()"))
-        db.Execute($"UPDATE cs2002.sn{Left(ymd, 4)} SET {sets} WHERE sn_auto = @p0", auto)
-        Return auto
-    End Function
+        db.Execute($"UPDATE cs2002.sn{Left(ymd, 4)} SET {sets} WHERE sn_auto = LAST_INSERT_ID()")
+    End Sub
 
     Private Function C(name As String) As Object
         Return form.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(form)

@@ -25,8 +25,6 @@ Public Class PaySubmitTests
         db.Execute("INSERT INTO cs2002.setup (su_kwamok, su_no, su_value) VALUES ('01', '028', '원무과'), ('01', '029', '홍담당'), ('01', '030', '02-123-4567')")
         db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_csuname, wj_jumin) VALUES ('95000011', '제출일', '제출일', '8001011234560'), ('95000012', '제출이', '제출이', '8001011234567')")
         db.Execute("INSERT INTO cs2002.bh (bh_chart, bh_chymd, bh_yuhyung, bh_jungno) VALUES ('95000011', '20240101', '04', '1234'), ('95000012', '20240101', '05', '')")
-        If WKSREC.Length < 100 Then ReDim Preserve WKSREC(99)
-        WKSREC(1) = New KwaSuRec With {.SaupNo = "123-45-67890", .Yoyangno = "12345678", .SangHo = "웰바병원", .Daepyo = "김대표", .TelNo = "02-123-4567"}
         If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         IO.Directory.CreateDirectory(folder)
     End Sub
@@ -36,8 +34,8 @@ Public Class PaySubmitTests
             f.Close()
         Next
         For Each target In {"paysubmit WHERE ps_yoyangkiho = '12345678' OR ps_pslno IN (SELECT psl_no FROM cs2002.payslist WHERE psl_yoyangkiho = '12345678')",
-                         "payslist WHERE psl_yoyangkiho = '12345678'", "payadded WHERE pa_etc3 = '12345678' OR pa_chart LIKE '95%'", "doctor WHERE doctor_code = 'hps2'",
-                         "setup WHERE su_kwamok = '01' AND su_no IN ('028', '029', '030')", "wj WHERE wj_chart LIKE '95%'", "bh WHERE bh_chart LIKE '95%'", "sn2024 WHERE sn_chart LIKE '95%'", "paysubmitlog WHERE ps_user = 'hps'"}
+                         "payslist WHERE psl_yoyangkiho = '12345678'", "payadded WHERE pa_etc3 = '12345678' OR pa_chart LIKE '950000%'", "doctor WHERE doctor_code = 'hps2'",
+                         "setup WHERE su_kwamok = '01' AND su_no IN ('028', '029', '030')", "wj WHERE wj_chart LIKE '950000%'", "bh WHERE bh_chart LIKE '950000%'", "sn2024 WHERE sn_chart LIKE '950000%'", "paysubmitlog WHERE ps_user = 'hps'", "programlog WHERE pl_user = 'hps'"}
             db.Execute("DELETE FROM cs2002." & target)
         Next
     End Sub

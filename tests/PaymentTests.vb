@@ -154,6 +154,23 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub Ledger_FindsThePatientAndShowsOnlyTheirReceipts()
+        Receipt("93000001", 1, 10000, 0)
+        Receipt("93000002", 2, 0, 5000)
+        Search(0)
+        C("ChkChartFilter").Checked = True
+        watcher.OnDialog = Sub(dlg)
+                               dlg.Controls.Find("SeekText", True).First().Text = "93000002"
+                               dlg.GetType().GetMethod("ListLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dlg, Nothing)
+                               CType(dlg.Controls.Find("PickButton", True).First(), Button).PerformClick()
+                           End Sub
+        C("cmdSearch").PerformClick()
+        Assert.Equal("93000002|환자이", C("txtChart").Text & "|" & C("txtSuname").Text)
+        Assert.Equal({"93000002-04", "5,000", "5,000"}, Column(Search(0), "차트번호"))
+        Assert.Equal({"0/ 0", "5,000/ 1"}, {C("lblChongCash").Text, C("lblChongCard").Text})
+    End Sub
+
+    <Fact>
     Public Sub Ledger_RefusesAnEmptyChartAndAUserWithoutTheViewRight()
         Search(0)
         C("ChkChartFilter").Checked = True
@@ -168,7 +185,8 @@ Public Class PaymentTests
     Public Sub TypeSummary_ShowsEachRoomOfEachTypeWithItsSums()
         Receipt("93000001", 1, 10000, 0)
         Receipt("93000002", 2, 0, 5000)
-        Dim sheet = Search(1, fromDay:=1)
+        Search(1, fromDay:=1)
+        Dim sheet As SheetView = C("ResultSheet").Sheets(1)
         Dim room = Column(sheet, "진료실").ToList().IndexOf("93 수납의사")
         Assert.Equal("2023 03-01~03-02", sheet.Cells(1, 0).Text)
         Assert.Equal("45,000|15,000|10,000|5,000|15,000", Row(sheet, room, 4, 8, 14, 16, 17))

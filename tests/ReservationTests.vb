@@ -80,12 +80,12 @@ Public Class ReservationTests
     End Function
 
     ' Acts on each dialog once its opening is done: the booking form gets the time typed, the note through
-    ' 예약사유 and the patient through 차트조회 when it has none, and is saved; the patient search picks the
-    ' patient; onList acts on another form (else it is closed).
-    Private Shared Function Answer(Optional time As String = Nothing, Optional note As String = Nothing, Optional onList As Action(Of Form) = Nothing) As Action(Of Form)
+    ' 예약사유 and (unless search is off) the patient through 차트조회 when it has none, and is saved; the
+    ' patient search picks the patient; onList acts on another form (else it is closed).
+    Private Shared Function Answer(Optional time As String = Nothing, Optional note As String = Nothing, Optional onList As Action(Of Form) = Nothing, Optional search As Boolean = True) As Action(Of Form)
         Return Sub(dlg) dlg.BeginInvoke(Sub()
                                             If dlg.Name = "frmYeyakInsert" Then
-                                                If Find(dlg, "txtChart").Text = "" Then CType(Find(dlg, "btnChart"), Button).PerformClick()
+                                                If search AndAlso Find(dlg, "txtChart").Text = "" Then CType(Find(dlg, "btnChart"), Button).PerformClick()
                                                 If time IsNot Nothing Then Find(dlg, "cmbTime").Text = time
                                                 If note IsNot Nothing Then GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Find(dlg, "lblSayu"), {EventArgs.Empty})
                                                 CType(Find(dlg, "btnSave"), Button).PerformClick()
@@ -112,21 +112,22 @@ Public Class ReservationTests
             Assert.Equal({"예약환자님을 " & Format(Val(ymd), "0000년 00월 00일") & " 10시 00분으로 예약하시겠습니까?", "예약이 완료되었습니다.!!"}, watcher.Messages)
         End Using
         Assert.Equal($"{ymd}|100000|97|99|91|검사 전 금식|00|0|hyeyak", Yk("yk_ykymd, yk_yktime, yk_jinchal, yk_gubun, yk_sayucode, yk_sayu, yk_yuhyung, yk_chojin, yk_username"))
-        Assert.Contains("검사 전 금식", Yk("yk_rtf"))
+        Assert.Contains("\u-21376?\u-16212? \u-14332?", Yk("yk_rtf")) ' the note's RTF: 검사 전 (U+AC80 U+C0AC U+C804)
     End Sub
 
+    ' A time outside the reservation hours is booked once the question is answered.
     <Theory>
-    <InlineData(Chart, "", 1, "예약시간을 확인하세요!!")>
-    <InlineData(Chart, "0001", 0, "예약일시를 확인하세요.!!!")>
-    <InlineData(Chart, "1900", 1, "예약시간설정에서 벗어난 시간입니다.")>
-    <InlineData(Chart, "1230", 1, "`12:00~12:59`에 예약할 수 없습니다.!!")>
-    <InlineData("", "1000", 1, "차트번호를 확인하세요!")>
-    Public Sub YeyakInsert_RefusesAnEmptyPastOrClosedTimeAndAsksOutsideTheHours(patient As String, time As String, days As Integer, message As String)
-        Using watcher As New DialogWatcher(Answer(time)) With {.Answers = {DialogResult.No, DialogResult.OK}}
+    <InlineData(Chart, "", 1, "예약시간을 확인하세요!!", False)>
+    <InlineData(Chart, "0001", 0, "예약일시를 확인하세요.!!!", False)>
+    <InlineData(Chart, "1230", 1, "`12:00~12:59`에 예약할 수 없습니다.!!", False)>
+    <InlineData("", "1000", 1, "차트번호를 확인하세요!", False)>
+    <InlineData(Chart, "1900", 1, "예약시간설정에서 벗어난 시간입니다.", True)>
+    Public Sub YeyakInsert_RefusesAnEmptyPastOrClosedTimeAndAsksOutsideTheHours(patient As String, time As String, days As Integer, message As String, booked As Boolean)
+        Using watcher As New DialogWatcher(Answer(time, search:=False))
             wonmu.YeyakInsert(WSREC, WKSREC, myCon, patient, "00", Format(Today.AddDays(days), "yyyyMMdd"), "예약환자", "", "97", "99", "1000", tUser:=user)
             Assert.Contains(message, watcher.Messages.First())
         End Using
-        Assert.Equal("", Yk("yk_auto"))
+        Assert.Equal(If(booked, "190000", ""), Yk("yk_yktime"))
     End Sub
 
     <Fact>

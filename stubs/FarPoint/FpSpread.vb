@@ -179,7 +179,7 @@ Namespace FarPoint.Win.Spread
 
         Public Sub New()
             Sheets = New SheetViewCollection(Me)
-            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
+            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.ResizeRedraw Or ControlStyles.Selectable Or ControlStyles.SupportsTransparentBackColor, True)
             BackColor = SystemColors.Window
             Controls.Add(vertical) : Controls.Add(horizontal)
             AddHandler vertical.Bar.ValueChanged, Sub() ScrollTo(vertical.Bar.Value, leftColumn)
