@@ -51,6 +51,7 @@ Partial Public Class PaymentForm
 
         If ChkChartFilter.Checked = True And Trim(txtChart.Text) = "" Then
             Msg("차트번호를 선택하세요.!!!", MessageBoxButtons.OK, 1, "")
+            버튼초기화.Invoke("시작")
             txtChart.Focus()
             Exit Sub
         End If

@@ -54,6 +54,68 @@ Public Class ChungitTests
     End Sub
 
     <Fact>
+    Public Sub Explore2()
+        db.Execute("INSERT INTO bs (bs_dong, bs_sil, bs_bed, bs_symd, bs_eymd) VALUES ('082', '0102', '2', '20000101', '99991231')")
+        db.Execute("INSERT INTO it (it_chart, it_suname, it_ibymd, it_bscode, it_gubun, it_jinchal, it_dc, it_teymd) VALUES ('08200002', '이병상', '20200101', '082010201', '0', '82', '0', '')")
+        Try
+            Using watcher As New DialogWatcher
+                Dim form = Open()
+                Dim chart = C(Of TextBox)(form, "txtChart")
+                chart.Text = "08200001"
+                Key(chart, Keys.Enter)
+                Dim l = C(Of TextBox)(form, "txtLBs"), m = C(Of TextBox)(form, "txtMBs"), sb = C(Of TextBox)(form, "txtSBs")
+                l.Text = "82" : Key(l, Keys.Enter)
+                m.Text = "102" : Key(m, Keys.Enter)
+                Log("boxes " & l.Text & "/" & m.Text)
+                For Each bed In {"1", "3", "2"}
+                    sb.Text = bed
+                    sb.GetType().GetMethod("OnLostFocus", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sb, {EventArgs.Empty})
+                    Application.DoEvents()
+                    Log("bed " & bed & " -> '" & sb.Text & "' msgs " & String.Join(" / ", watcher.Messages))
+                Next
+                Dim seen As New List(Of String)
+                watcher.OnDialog = Sub(dlg)
+                                       seen.Add(dlg.GetType().Name)
+                                       dlg.BeginInvoke(Sub()
+                                                           If dlg.GetType().Name = "FrmBsState" Then
+                                                               Dim spr = CType(dlg.Controls.Find("sprBs", True).First(), FpSpread)
+                                                               Log("bsstate rows " & String.Join(",", Enumerable.Range(0, spr.Sheets(0).RowCount).Select(Function(r) CStr(spr.Sheets(0).Rows(r).Tag))))
+                                                               Dim row = Enumerable.Range(0, spr.Sheets(0).RowCount).First(Function(r) CStr(spr.Sheets(0).Rows(r).Tag) = "082010202")
+                                                               spr.Sheets(0).SetActiveCell(row, 0)
+                                                               CType(dlg.Controls.Find("btnOk", True).First(), Button).PerformClick()
+                                                           Else
+                                                               dlg.Close()
+                                                           End If
+                                                       End Sub)
+                                   End Sub
+                l.Text = "" : m.Text = "" : sb.Text = ""
+                l.GetType().GetMethod("OnDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(l, {EventArgs.Empty})
+                Log("dbl -> " & l.Text & "/" & m.Text & "/" & sb.Text)
+                C(Of Button)(form, "btnSave").PerformClick()
+                Application.DoEvents()
+                Log("saved bscode " & CStr(db.Scalar("SELECT it_bscode FROM it WHERE it_chart='08200001'")) & " bsh " & CStr(db.Scalar("SELECT bsh_bscode FROM bsh WHERE bsh_chart='08200001'")))
+                chart.Text = "08200001"
+                Key(chart, Keys.Enter)
+                Log("loaded " & l.Text & "/" & m.Text & "/" & sb.Text & " ro " & l.ReadOnly & " btnBs " & C(Of Button)(form, "btnBs").Enabled)
+                l.Text = "999" : C(Of ComboBox)(form, "JinCombo").Text = "xx"
+                C(Of Button)(form, "btnBs").PerformClick()
+                Log("btnBs -> " & l.Text & "/" & m.Text & "/" & sb.Text & " jin " & C(Of ComboBox)(form, "JinCombo").Text)
+                C(Of Button)(form, "btnSeparation").PerformClick()
+                Application.DoEvents()
+                Log("dialogs " & String.Join(",", seen))
+                C(Of Button)(form, "btnEtc").PerformClick()
+                Log("grpEtc " & C(Of Control)(form, "grpEtc").Visible)
+                Dim bsl = form.GetType().GetField("_btnBSLoad", BindingFlags.Instance Or BindingFlags.NonPublic)
+                Log("bsl field " & (bsl IsNot Nothing))
+                Log("msgs " & String.Join(" / ", watcher.Messages))
+                Log("etc13 " & CStr(db.Scalar("SELECT CONCAT('[',it_etc13,']') FROM it WHERE it_chart='08200001'")))
+            End Using
+        Finally
+            db.Execute("DELETE FROM bs WHERE bs_dong = '082'")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Explore()
         Using watcher As New DialogWatcher
             Dim form = Open()
@@ -69,6 +131,7 @@ Public Class ChungitTests
             Log("it: " & CStr(db.Scalar("SELECT COUNT(*) FROM it WHERE it_chart='08200001'")))
             Log("ich: " & CStr(db.Scalar("SELECT CONCAT(COUNT(*), ',', MAX(ch_yuhyung), ',', MAX(ch_kwamok), ',', MAX(ch_startymd)) FROM ich WHERE ch_chart='08200001'")))
             Log("bsh: " & CStr(db.Scalar("SELECT COUNT(*) FROM bsh WHERE bsh_chart='08200001'")))
+            chart.Text = "08200001"
             Key(chart, Keys.Enter)
             Log("reload row0: " & String.Join("|", Enumerable.Range(0, 22).Select(Function(c) sheet.GetText(0, c))))
             sheet.Cells(0, 2).Value = today
@@ -81,6 +144,7 @@ Public Class ChungitTests
             Application.DoEvents()
             Log("msgs: " & String.Join(" / ", watcher.Messages))
             Log("ich2: " & CStr(db.Scalar("SELECT GROUP_CONCAT(CONCAT(ch_auto,':',ch_yuhyung,':',ch_endymd,':',ch_gubun) ORDER BY ch_auto) FROM ich WHERE ch_chart='08200001'")))
+            chart.Text = "08200001"
             Key(chart, Keys.Enter)
             Log("rows: " & sheet.GetText(0, 0) & "/" & sheet.GetText(1, 0) & "/" & sheet.GetText(1, 20))
             sheet.SetActiveCell(1, 0)
@@ -90,6 +154,7 @@ Public Class ChungitTests
             Application.DoEvents()
             Log("ich3: " & CStr(db.Scalar("SELECT GROUP_CONCAT(CONCAT(ch_auto,':',ch_yuhyung) ORDER BY ch_auto) FROM ich WHERE ch_chart='08200001'")))
             Log("ichlog: " & CStr(db.Scalar("SELECT GROUP_CONCAT(CONCAT(ch_auto,':',ch_dc,':',ch_dcuser) ORDER BY ch_logauto) FROM ichlog WHERE ch_chart='08200001'")))
+            chart.Text = "08200001"
             Key(chart, Keys.Enter)
             C(Of Button)(form, "btnDelete").PerformClick()
             Application.DoEvents()

@@ -154,11 +154,12 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
-    Public Sub Ledger_FindsThePatientAndShowsOnlyTheirReceipts()
+    Public Sub Ledger_AsksForAChartThenFindsThePatientAndShowsOnlyTheirReceipts()
         Receipt("93000001", 1, 10000, 0)
         Receipt("93000002", 2, 0, 5000)
         Search(0)
         C("ChkChartFilter").Checked = True
+        C("cmdOK").PerformClick()
         watcher.OnDialog = Sub(dlg)
                                dlg.Controls.Find("SeekText", True).First().Text = "93000002"
                                dlg.GetType().GetMethod("ListLoad", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dlg, Nothing)
@@ -168,17 +169,14 @@ Public Class PaymentTests
         Assert.Equal("93000002|환자이", C("txtChart").Text & "|" & C("txtSuname").Text)
         Assert.Equal({"93000002-04", "5,000", "5,000"}, Column(Search(0), "차트번호"))
         Assert.Equal({"0/ 0", "5,000/ 1"}, {C("lblChongCash").Text, C("lblChongCard").Text})
+        Assert.Equal({"차트번호를 선택하세요.!!!"}, watcher.Messages)
     End Sub
 
     <Fact>
-    Public Sub Ledger_RefusesAnEmptyChartAndAUserWithoutTheViewRight()
-        Search(0)
-        C("ChkChartFilter").Checked = True
-        C("cmdOK").PerformClick()
-        form.Close() : form = Nothing
+    Public Sub Ledger_RefusesAUserWithoutTheViewRight()
         user.aSelect = ""
         Search(0)
-        Assert.Equal({"차트번호를 선택하세요.!!!", "해당 사용자(hpay)는 조회 권한이 없습니다." & vbCr & "관리자에게 문의하십시오."}, watcher.Messages)
+        Assert.Equal({"해당 사용자(hpay)는 조회 권한이 없습니다." & vbCr & "관리자에게 문의하십시오."}, watcher.Messages)
     End Sub
 
     <Fact>

@@ -228,7 +228,12 @@ Namespace FarPoint.Win.Spread
 
         Public Property ActiveSheetIndex As Integer
             Get
-                Return If(Sheets.Count = 0, -1, Math.Min(sheetIndex, Sheets.Count - 1))
+                If Sheets.Count = 0 Then Return -1
+                ' A hidden sheet gives way to the next visible one (else the last visible one).
+                Dim i As Integer = Math.Min(sheetIndex, Sheets.Count - 1)
+                If Sheets(i).Visible Then Return i
+                Dim visible = Enumerable.Range(0, Sheets.Count).Where(Function(k) Sheets(k).Visible).ToList()
+                Return If(visible.Count = 0, i, If(visible.Any(Function(k) k > i), visible.First(Function(k) k > i), visible.Last()))
             End Get
             Set(v As Integer)
                 If v = sheetIndex OrElse v < 0 OrElse v >= Sheets.Count Then sheetIndex = Math.Max(0, v) : Return
