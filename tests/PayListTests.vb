@@ -69,7 +69,7 @@ Public Class PayListTests
         Return C("sprPayList").Sheets(0)
     End Function
 
-    ' The rows of a sheet, their cells from column 0 to last joined by "|", the rows by "/".
+    ' The rows of a sheet, their cells from column first to last joined by "|", the rows by "/".
     Private Shared Function Rows(sheet As SheetView, Optional first As Integer = 0, Optional last As Integer = 10) As String
         Return String.Join("/", Enumerable.Range(0, sheet.RowCount).Select(Function(r) String.Join("|", Enumerable.Range(first, last - first + 1).Select(Function(c) sheet.Cells(r, c).Text))))
     End Function

@@ -50,6 +50,10 @@ Public Class PaySubmitTests
         Return owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(owner)
     End Function
 
+    Private Sub Click(name As String, Optional owner As Form = Nothing)
+        CType(C(name, owner), Button).PerformClick()
+    End Sub
+
     Private Function Invoke(name As String, ParamArray args() As Object) As Object
         Return form.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(form, args)
     End Function
@@ -134,11 +138,7 @@ Public Class PaySubmitTests
     End Function
 
     Private Function Added() As String
-        Dim dt As New DataTable
-        Using adapter As New MySqlDataAdapter("SELECT pa_ymd, pa_chart, pa_suname, pa_jiyeok, pa_sunap, pa_bigup, pa_etc4 FROM cs2002.payadded WHERE pa_etc2 = '1234567890' AND pa_etc3 = '12345678' ORDER BY pa_ymd, pa_chart", db.Connection)
-            adapter.Fill(dt)
-        End Using
-        Return String.Join(";", dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
+        Return Table("SELECT pa_ymd, pa_chart, pa_suname, pa_jiyeok, pa_sunap, pa_bigup, pa_etc4 FROM cs2002.payadded WHERE pa_etc3 = '12345678' ORDER BY pa_ymd, pa_chart")
     End Function
 
     <Fact>
@@ -146,17 +146,17 @@ Public Class PaySubmitTests
         Open()
         Tab(1)
         C("dtpYmd").Value = #3/10/2024#
-        C("AddData0").PerformClick()
+        Click("AddData0")
         Enter("sprPaySubmit", 0, 0, "95000011")
         Enter("sprPaySubmit", 0, 4, "30000")
         Enter("sprPaySubmit", 0, 5, "5000")
         Assert.Equal("95000011|제출일|800101/남|○|30,000|5,000", Rows(C("sprPaySubmit").Sheets(0), 0, 5).Split(";"c)(0))
-        CType(C("BtnSave"), Button).PerformClick()
+        Click("BtnSave")
         Assert.Equal("20240310|95000011|제출일|1|30000|5000|", Added())
-        C("nextNext").PerformClick()
-        C("nextTest").PerformClick()
+        Click("nextNext")
+        Click("nextTest")
         Enter("sprPaySubmit", 0, 4, "40000")
-        CType(C("BtnSave"), Button).PerformClick()
+        Click("BtnSave")
         Assert.Equal("20240310|95000011|제출일|1|40000|5000|", Added())
         Assert.Equal({"저장이 완료되었습니다.", "저장이 완료되었습니다."}, watcher.Messages)
     End Sub
@@ -170,17 +170,17 @@ Public Class PaySubmitTests
         C("txtSeekCode").Text = "95000012"
         Invoke("txtSeekCode_KeyDown", C("txtSeekCode"), New KeyEventArgs(Keys.Enter))
         Assert.Equal({"95000012", "제출이", "800101-1234567"}, {C("lblChart").Text, C("txtSuname").Text, C("txtJumin").Text})
-        C("AddData1").PerformClick()
+        Click("AddData1")
         Enter("sprPayYmd", 0, 0, "20240315")
         Enter("sprPayYmd", 0, 2, "12000")
         Enter("sprPayYmd", 0, 3, "3000")
-        CType(C("BtnSave"), Button).PerformClick()
+        Click("BtnSave")
         Assert.Equal("20240315|95000012|제출이|0|12000|3000|1", Added())
         Invoke("SuperTabItem2_Click", Nothing, EventArgs.Empty)
         C("sprChartList").Sheets(0).SetActiveCell(0, 0)
         Invoke("sprChartList_CellDoubleClick", Nothing, Nothing)
         Assert.Equal("2024-03-15||12,000|3,000||", Rows(C("sprPayYmd").Sheets(0), 0, 4) & "|")
-        C("BtnDelete").PerformClick()
+        Click("BtnDelete")
         Assert.Equal("", Added())
         Assert.Equal({"저장이 완료되었습니다.", "차트번호: 95000012번 자료를 삭제하시겠습니까?"}, watcher.Messages)
     End Sub
@@ -196,7 +196,7 @@ Public Class PaySubmitTests
         C("dtpSymd").Value = #1/1/2024#
         C("dtpEymd").Value = #12/31/2024#
         For i = 1 To 2
-            CType(C("cmdButton"), Button).PerformClick()
+            Click("cmdButton")
             Assert.Equal("20240310|95000011|제출일|1|28000|5000|;20240320|95000012|제출이|0|7000|0|1", Added())
         Next
         Assert.Equal(" 수납자료 이동이 완료되었습니다.!!", watcher.Messages(0))
@@ -209,14 +209,14 @@ Public Class PaySubmitTests
         Entry("95000011", "20240310", 28000, 5000, "1")
         Entry("95000012", "20240320", 7000, 0, "0")
         Open()
-        CType(C("BtnDataCount"), Button).PerformClick()
+        Click("BtnDataCount")
         Assert.Equal("2024-03-10|95000011|제출일|800101/남|○|28,000|5,000;2024-03-20|95000012|제출이|800101/남||7,000|", Rows(C("sprPaySubmit1").Sheets(0), 0, 6))
         Assert.Equal({"2", "40,000", "5,000"}, {C("lblGunsu").Text, C("lblSunap").Text, C("lblBigupChong").Text})
-        CType(C("BtnSave"), Button).PerformClick()
+        Click("BtnSave")
         Assert.Equal("2024|1|2|40000|20240310|20240320", Table("SELECT psl_year, psl_chasu, psl_gunsu, psl_sunap, psl_fymd, psl_lymd FROM cs2002.payslist WHERE psl_yoyangkiho = '12345678'"))
         Assert.Equal("1|95000011|제출일|20240310|1|28000|5000;2|95000012|제출이|20240320|0|7000|0",
                      Table("SELECT ps_ilyun, ps_chart, ps_suname, ps_ymd, ps_jiyeok, ps_sunap, ps_bigup FROM cs2002.paysubmit WHERE ps_yoyangkiho = '12345678' ORDER BY ps_ilyun"))
-        CType(C("BtnDataCount"), Button).PerformClick()
+        Click("BtnDataCount")
         Assert.StartsWith("2024년 1차수는 이미 존재합니다.!!", watcher.Messages.Last())
     End Sub
 
@@ -226,7 +226,7 @@ Public Class PaySubmitTests
         Entry("95000012", "20240320", 7000, 0, "0")
         Open()
         ChooseFolder()
-        CType(C("BtnCountMake"), Button).PerformClick()
+        Click("BtnCountMake")
         Dim lines = IO.File.ReadAllLines(IO.Path.Combine(folder, "2024", "G0003_12345678901234567820240310.D001"), Text.Encoding.GetEncoding(949))
         Assert.Equal({300, 100, 100}, lines.Select(Function(l) Text.Encoding.GetEncoding(949).GetByteCount(l)))
         Assert.StartsWith("1234567890웰바병원", lines(0))
@@ -242,16 +242,16 @@ Public Class PaySubmitTests
         Round()
         Open()
         Tab(3)
-        CType(C("BtnSmCreate"), Button).PerformClick()
+        Click("BtnSmCreate")
         Assert.Equal("00000001|12345678|95000011|제출일|800101/남|2024-03-10| 33,000;00000002|12345678|95000012|제출이|800101/남|2024-03-20| 7,000", Rows(C("sprPaySubmit2").Sheets(0), 0, 6))
         Dim made = IO.Path.Combine(Application.StartupPath, "PAYSUB", "2024", "G0003_12345678901234567820240310.D001")
         Assert.Equal(3, IO.File.ReadAllLines(made).Length)
         IO.File.Delete(made)
-        Printed(Sub() CType(C("BtnSmPrint"), Button).PerformClick())
+        Printed(Sub() Click("BtnSmPrint"))
         watcher.OnDialog = Sub(dlg) dlg.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
-        Printed(Sub() CType(C("BtnSmSetup"), Button).PerformClick())
+        Printed(Sub() Click("BtnSmSetup"))
         ChooseFolder()
-        CType(C("BtnSmExcel"), Button).PerformClick()
+        Click("BtnSmExcel")
         Dim lines = IO.File.ReadAllLines(IO.Path.Combine(folder, "[웰바병원] 01 사업자의료비수납내역 2024년 1차.xls"), Text.Encoding.GetEncoding(949))
         Assert.Equal({"123-45-67890", "웰바병원", "12345678"}, lines(1).Split(vbTab).Take(3))
         Assert.Equal("00000002|12345678|95000012|제출이|800101-1******|2024-03-20|7,000", lines(5).Replace(vbTab, "|"))
@@ -263,17 +263,17 @@ Public Class PaySubmitTests
         Entry("95000011", "20240310", 28000, 5000, "1")
         Entry("95000012", "20240320", 7000, 0, "0", "1", "8001011234567")
         Open()
-        CType(C("BtnDataCount"), Button).PerformClick()
+        Click("BtnDataCount")
         Assert.Equal({"1", "1"}, {CStr(C("sprPaySubmit1").Sheets(0).RowCount), C("lblError").Text})
         Assert.StartsWith("오류건수가 1 건 존재합니다.", watcher.Messages.Last())
-        CType(C("comError"), Button).PerformClick()
+        Click("comError")
         Dim errors = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "frmPayError")
         Dim sheet As SheetView = C("sprError", errors).Sheets(0)
         Assert.Equal("2024-03-20|95000012|제출이|8001011234567||7,000|", Rows(sheet, 0, 6))
         sheet.Cells(0, 3).Value = "8001011234560"
-        CType(C("BtnSave", errors), Button).PerformClick()
+        Click("BtnSave", errors)
         Assert.Equal("20240310|95000011|제출일|1|28000|5000|;20240320|95000012|제출이|0|7000|0|", Added())
-        CType(C("BtnClose", errors), Button).PerformClick()
+        Click("BtnClose", errors)
         Assert.Equal({"2", "0", "False"}, {CStr(C("sprPaySubmit1").Sheets(0).RowCount), C("lblError").Text, CStr(errors.Visible)})
         Assert.Equal("저장되었습니다.", watcher.Messages.Last())
     End Sub
@@ -284,15 +284,15 @@ Public Class PaySubmitTests
             Entry("95000012", "2024032" & i, 1000 * i, 0, "0", "1", "8001011234567")
         Next
         Open()
-        CType(C("BtnDataCount"), Button).PerformClick()
-        CType(C("comError"), Button).PerformClick()
+        Click("BtnDataCount")
+        Click("comError")
         Dim errors = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "frmPayError")
         Dim shown As String = ""
         watcher.OnDialog = Sub(dlg)
                                shown = dlg.GetType().Name
                                dlg.Close()
                            End Sub
-        CType(C("BtnPrint", errors), Button).PerformClick()
+        Click("BtnPrint", errors)
         Assert.Equal("PrintPreviewDialog", shown)
         Dim sheet As SheetView = C("sprError", errors).Sheets(0)
         sheet.SetActiveCell(1, 3)
@@ -307,15 +307,15 @@ Public Class PaySubmitTests
     Public Sub Help_ShowsTheMakingAndSendingSheetsPageByPage()
         Open()
         For Each item In {"BtnHelpMake", "BtnHelpSend"}
-            CType(C(item), Button).PerformClick()
+            Click(item)
             Dim help = Application.OpenForms.Cast(Of Form)().Last()
             Dim pages = If(item = "BtnHelpMake", 9, 10)
             For i = 1 To pages
-                CType(C("BtnNext", help), Button).PerformClick()
+                Click("BtnNext", help)
             Next
             Assert.Equal({"False", "True"}, {CStr(C("BtnNext", help).Visible), CStr(C("BtnPrev", help).Visible)})
             For i = 1 To pages
-                CType(C("BtnPrev", help), Button).PerformClick()
+                Click("BtnPrev", help)
             Next
             Assert.Equal({"True", "False"}, {CStr(C("BtnNext", help).Visible), CStr(C("BtnPrev", help).Visible)})
         Next
@@ -327,7 +327,7 @@ Public Class PaySubmitTests
         Open()
         Tab(1)
         C("dtpYmd").Value = #3/10/2024#
-        C("AddData0").PerformClick()
+        Click("AddData0")
         Enter("sprPaySubmit", 0, 0, "95009999")
         Assert.Equal("", C("sprPaySubmit").Sheets(0).Cells(0, 0).Text)
         Enter("sprPaySubmit", 0, 0, "95000011")
@@ -335,11 +335,11 @@ Public Class PaySubmitTests
         Enter("sprPaySubmit", 0, 5, "0")
         Enter("sprPaySubmit", 1, 0, "95000011")
         Enter("sprPaySubmit", 1, 4, "2000")
-        CType(C("BtnSave"), Button).PerformClick()
+        Click("BtnSave")
         Assert.Equal({"", "1 줄과 2 줄의 차트번호가 같습니다. 두 줄의 합계금액을 입력하시기 바랍니다."}, {Added(), watcher.Messages.Last()})
         C("sprPaySubmit").Sheets(0).SetActiveCell(1, 0)
         Invoke("sprPaySubmit_DialogKey", C("sprPaySubmit"), New DialogKeyEventArgs(Keys.Delete))
-        CType(C("BtnSave"), Button).PerformClick()
+        Click("BtnSave")
         Assert.Equal("20240310|95000011|제출일|1|1000|0|", Added())
     End Sub
 
@@ -353,10 +353,10 @@ Public Class PaySubmitTests
         Tab(0)
         C("dtpSymd").Value = #1/1/2024#
         C("optGain").Checked = True
-        CType(C("cmdButton"), Button).PerformClick()
+        Click("cmdButton")
         Assert.Equal("환자를 선택하세요.!!", watcher.Messages.Last())
         C("txtChart").Text = "95000011"
-        CType(C("cmdButton"), Button).PerformClick()
+        Click("cmdButton")
         Assert.Equal("20240310|95000011|제출일|1|10000|0|;20240311|95000011|제출일|1|-4000|0|", Added())
     End Sub
 
@@ -366,11 +366,11 @@ Public Class PaySubmitTests
         Entry("95000012", "20240320", 7000, 0, "0")
         Open()
         C("IncludeRegionalCheck").Checked = False
-        CType(C("BtnDataCount"), Button).PerformClick()
+        Click("BtnDataCount")
         Assert.Equal("2024-03-20|95000012", Rows(C("sprPaySubmit1").Sheets(0), 0, 1))
         C("StartDatePicker").Value = #12/31/2024#
         C("EndDatePicker").Value = #1/1/2024#
-        CType(C("BtnDataCount"), Button).PerformClick()
+        Click("BtnDataCount")
         Assert.StartsWith("지역가입자를 포함하지 않고 집계됩니다.", watcher.Messages(0))
         Assert.Equal("시작일자가 종료일자보다 큽니다.!!", watcher.Messages.Last())
     End Sub
@@ -379,18 +379,18 @@ Public Class PaySubmitTests
     Public Sub CountDetail_ChangesTheAmountsOfAnEntryAndAsksForANewCount()
         Entry("95000011", "20240310", 28000, 5000, "1")
         Open()
-        CType(C("BtnDataCount"), Button).PerformClick()
+        Click("BtnDataCount")
         Dim counted As SheetView = C("sprPaySubmit1").Sheets(0)
         For Each button In {"cmbDCancel", "cmbDInsert"}
             counted.SetActiveCell(0, 0)
             Invoke("sprPaySubmit1_CellDoubleClick", C("sprPaySubmit1"), New CellClickEventArgs(counted, 0, 0, 10, 10, MouseButtons.Left, False, False))
             Assert.Equal("2024-03-10|28000|5000", Rows(C("sprDetail").Sheets(0), 0, 2).Replace(",", ""))
             C("sprDetail").Sheets(0).Cells(0, 1).Value = "30000"
-            CType(C(button), Button).PerformClick()
+            Click(button)
             Assert.False(C("gbDetail").Visible)
         Next
         Assert.Equal({"20240310|95000011|제출일|1|30000|5000|", "30,000", "True", "False"}, {Added(), counted.Cells(0, 5).Text, CStr(C("lblReTotal").Visible), CStr(C("BtnSave").Enabled)})
-        CType(C("BtnCancel"), Button).PerformClick()
+        Click("BtnCancel")
         Assert.Equal({"False", "0"}, {CStr(C("lblReTotal").Visible), CStr(counted.RowCount)})
     End Sub
 

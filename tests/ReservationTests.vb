@@ -175,7 +175,7 @@ Public Class ReservationTests
             Assert.Equal({"예약환자(97000001)님의 예약을 취소하시겠습니까?"}, watcher.Messages)
         End Using
         Assert.Equal($"10:00|내원 전|{Chart}|010-1234-5678|예약의사|예약진료|1| 테스트예약  예약 현황( {Format(Val(ymd), "0000년 00월 00일")} )", shown)
-        Assert.Equal("1||hyeyak", Yk("yk_dc, yk_canceluser") & "|" & db.Scalar("SELECT log_kind FROM cslog WHERE log_condition = @p0", "AND yk_auto = " & Yk("yk_auto")))
+        Assert.Equal("1||취소", Yk("yk_dc, yk_canceluser") & "|" & db.Scalar("SELECT log_kind FROM cslog WHERE log_condition = @p0", "AND yk_auto = " & Yk("yk_auto")))
     End Sub
 
     <Fact>
