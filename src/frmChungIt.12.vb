@@ -311,7 +311,7 @@ Partial Public Class frmChungit
         End With
         dtpWFirstYmd.Text = ""
         If CurrentInpatient.Etc13 <> "" Then
-            Format(Val(CurrentInpatient.Etc13), "0000-00-00")
+            dtpWFirstYmd.Text = Format(Val(CurrentInpatient.Etc13), "0000-00-00")
         End If
         txtWYoyangkiho.Text = Trim(CurrentInpatient.Etc14)
 

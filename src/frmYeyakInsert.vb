@@ -585,7 +585,7 @@ Public Class frmYeyakInsert
             Exit Sub
         End If
         If Not modWonmu.IsPossibleReservation(ykR.Gubun, ykR.SayuCode, ykR.ykTime) Then Exit Sub
-        ' A checkup-only reason is booked in the checkup reservation, which clsWonmu opens when _isClose is set.
+        ' A checkup-only reason is not booked here: the form closes with _isClose, on which clsWonmu hands over to the host.
         If BaseListR.검진실.검진사용 AndAlso IsLabsubCode() Then
             _isClose = True
             Me.Close()

@@ -493,7 +493,8 @@ Reload:
                 CsLog.Save(WSREC.DBDir, "yk", SaveLogKind.Insert, ykUsrR.ID, String.Format("AND yk_auto = {0}", autoCur))
 
                 Call Msg("예약이 완료되었습니다.!!", MessageBoxButtons.OK, 1, "")
-                Me.Dispose()
+                ' Close ends the dialog; under Mono a Dispose here leaves a dialog shown under this one hanging.
+                Me.Close()
 
             End If
         End If

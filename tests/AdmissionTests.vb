@@ -14,12 +14,17 @@ Public Class AdmissionTests
     Private ReadOnly today As String = Format(Now, "yyyyMMdd")
     Private ReadOnly db As DatabaseFixture
     Private ReadOnly user As New userRecord With {.ID = "hadm", .Name = "입원담당", .Part = "9"}
-    Private ReadOnly watcher As New DialogWatcher
+    Private ReadOnly watcher As DialogWatcher
     Private form As AdmissionForm
+    Shared DebugTimer As Threading.Timer
 
     Public Sub New(fixture As DatabaseFixture)
         db = fixture
-        Dispose()
+        ' Under Mono a timer started before the thread's first window never ticks.
+        Using first As New Form : first.Show() : End Using
+        watcher = New DialogWatcher
+        DebugTimer = New Threading.Timer(Sub() Try : IO.File.AppendAllText("/tmp/adm-forms.log", Now.ToString("HH:mm:ss") & " " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & "/" & f.GetType().Name & "/" & f.Text & "/" & f.Modal)) & " msgs=" & String.Join(";", watcher.Messages) & vbLf) : Catch : End Try, Nothing, 3000, 3000)
+        Cleanup()
         db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_myung, doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('81', '입원의사', '01', '71', '20000101', '')")
         db.Execute("INSERT INTO cs2002.kt (kt_code, kt_myung) VALUES ('1671', '입원내과')")
         db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin, wj_jinchal, wj_tel) VALUES (@p0, '입원환자', '8001011234567', '81', '010-1234-5678')", Chart)
@@ -28,6 +33,11 @@ Public Class AdmissionTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Cleanup()
+        watcher.Dispose()
+    End Sub
+
+    Private Sub Cleanup()
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Assembly Is GetType(clsWonmu).Assembly).ToList()
             f.Dispose()
         Next
@@ -38,7 +48,6 @@ Public Class AdmissionTests
             db.Execute($"DELETE FROM cs2002.{target.Split("."c)(0)} WHERE {target.Split("."c)(1)}_chart LIKE '0810%'")
         Next
         BaseListR.공통항목.프로그램권한체크 = False
-        watcher.Dispose()
     End Sub
 
     ' Opens the screen as the host does, on chart.

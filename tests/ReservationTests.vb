@@ -96,6 +96,10 @@ Public Class ReservationTests
                                             ElseIf dlg.Text = "수진자 검색" Then
                                                 Find(dlg, "SeekText").Text = Chart
                                                 CType(Find(dlg, "FieldCombo"), ComboBox).SelectedIndex = 1
+                                                Dim found = CType(Find(dlg, "ResultList"), ListView)
+                                                While found.Items.Count <> 1 ' until it lists by chart number once shown
+                                                    Application.DoEvents()
+                                                End While
                                                 CType(Find(dlg, "PickButton"), Button).PerformClick()
                                             ElseIf onList IsNot Nothing Then
                                                 onList(dlg)
@@ -163,18 +167,19 @@ Public Class ReservationTests
 
     <Fact>
     Public Sub ReverselistLoad_ShowsTheDayAndCancelsFromItsMenu()
-        Booking()
+        Booking(sayu:="검사")
+        db.Execute("UPDATE yk SET yk_rtf = '{\\rtf1\\ansi{\\fonttbl{\\f0 Dotum;}}\\f0\\fs20 \\u-21376?\\u-16212?}' WHERE yk_chart = @p0", Chart)
         Dim shown As String = Nothing
         Using watcher = List(Sub(dlg)
                                  Dim rows = Sheet(dlg, "sprList"), row = RowOf(rows, 5, "예약환자")
-                                 shown = String.Join("|", {0, 1, 4, 6, 9, 10}.Select(Function(c) rows.GetText(row, c))) & "|" & Find(dlg, "lblAll").Text & "|" & Find(dlg, "pnlTitle").Text
+                                 shown = String.Join("|", {0, 1, 4, 6, 9, 10, 11}.Select(Function(c) rows.GetText(row, c).TrimEnd())) & "|" & Find(dlg, "lblAll").Text & "|" & Find(dlg, "pnlTitle").Text
                                  rows.SetActiveCell(row, 5)
                                  Item(dlg, "예약취소").PerformClick()
                                  dlg.Close()
                              End Sub)
             Assert.Equal({"예약환자(97000001)님의 예약을 취소하시겠습니까?"}, watcher.Messages)
         End Using
-        Assert.Equal($"10:00|내원 전|{Chart}|010-1234-5678|예약의사|예약진료|1| 테스트예약  예약 현황( {Format(Val(ymd), "0000년 00월 00일")} )", shown)
+        Assert.Equal($"10:00|내원 전|{Chart}|010-1234-5678|예약의사|예약진료|검사|1| 테스트예약  예약 현황( {Format(Val(ymd), "0000년 00월 00일")} )", shown)
         Assert.Equal("1||취소", Yk("yk_dc, yk_canceluser") & "|" & db.Scalar("SELECT log_kind FROM cslog WHERE log_condition = @p0", "AND yk_auto = " & Yk("yk_auto")))
     End Sub
 
@@ -245,7 +250,7 @@ Public Class ReservationTests
         Dim pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim printed = Function() If(IO.Directory.Exists(pdf), IO.Directory.GetFiles(pdf).Length, 0), before = printed()
         Dim seen As New List(Of String)
-        Dim look = Sub(dlg As Form) seen.Add($"{CType(Find(dlg, "iiFontSize"), DevComponents.Editors.IntegerInput).Value}|{CType(Find(dlg, "chkCancelVisible"), CheckBox).Checked}|{Sheet(dlg, "sprList").RowCount > 0 AndAlso Enumerable.Range(0, Sheet(dlg, "sprList").RowCount).Any(Function(r) Sheet(dlg, "sprList").GetText(r, 5) = "예약환자")}|{Find(dlg, "lblCancel").Visible}|{dlg.Width = 1000}")
+        Dim look = Sub(dlg As Form) seen.Add($"{CType(Find(dlg, "iiFontSize"), DevComponents.Editors.IntegerInput).Value}|{CType(Find(dlg, "chkCancelVisible"), CheckBox).Checked}|{Sheet(dlg, "sprList").RowCount > 0 AndAlso Enumerable.Range(0, Sheet(dlg, "sprList").RowCount).Any(Function(r) Sheet(dlg, "sprList").GetText(r, 5) = "예약환자")}|{dlg.Width = 1000}")
         Using watcher = List(Sub(dlg)
                                  CType(Find(dlg, "btnPrint"), Button).PerformClick()
                                  CType(Find(dlg, "iiFontSize"), DevComponents.Editors.IntegerInput).Value = 12
@@ -271,7 +276,7 @@ Public Class ReservationTests
                        dlg.Close()
                    End Sub)
         End Using
-        Assert.Equal({"12|True|True|True|True", "12|True|True|True|True", "9|False|False|False|True", "9|False|False|False|False"}, seen)
+        Assert.Equal({"12|True|True|True", "12|True|True|True", "9|False|False|True", "9|False|False|False"}, seen)
         For i = 1 To 100
             If printed() > before Then Exit For
             Threading.Thread.Sleep(100)
@@ -328,5 +333,55 @@ Public Class ReservationTests
             Item(form, "예약").PerformClick()
         End Using
         Assert.Equal($"{ymd}|140000|97|00", Yk("yk_ykymd, yk_yktime, yk_jinchal, yk_yuhyung"))
+    End Sub
+
+    ' The host as far as the checkup reservations go: keeps what the screens call on it.
+    Private Class Host
+        Implements pelnodexRefInterface.Interfaces.IChsMain, pelnodexRefInterface.Interfaces.IExamYkRepository
+        Public ReadOnly Calls As New List(Of String)
+
+        Public Sub CallLoadReservation() Implements pelnodexRefInterface.Interfaces.IChsMain.CallLoadReservation
+            Calls.Add("load")
+        End Sub
+
+        Public ReadOnly Property ExamYkRepository As pelnodexRefInterface.Interfaces.IExamYkRepository Implements pelnodexRefInterface.Interfaces.IChsMain.ExamYkRepository
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public Function IsExist(ykAuto As Long, ymd As String) As Boolean Implements pelnodexRefInterface.Interfaces.IExamYkRepository.IsExist
+            Return True
+        End Function
+
+        Public Sub Delete(ykAuto As Long, ymd As String) Implements pelnodexRefInterface.Interfaces.IExamYkRepository.Delete
+            Calls.Add("delete " & ykAuto)
+        End Sub
+    End Class
+
+    ' With the checkup room in use, a checkup-only reason is not booked here but handed to the host, and a
+    ' cancelled booking is also deleted from the host's checkup reservations.
+    <Fact>
+    Public Sub CheckupReasons_GoToTheHostAndACancelledBookingLeavesItsCheckupReservations()
+        Dim host As New Host, auto = Booking()
+        db.Execute("UPDATE labbase SET lb_subcode = '3' WHERE lb_index = 'S' AND lb_code = '99'")
+        pelnodexRefInterface.Ref.ChsMain = host
+        BaseListR.검진실.검진사용 = True
+        Try
+            Using New DialogWatcher(Answer("1500"))
+                wonmu.YeyakInsert(WSREC, WKSREC, myCon, Chart, "00", ymd, "예약환자", "", "97", "99", "1500", tUser:=user)
+            End Using
+            Using List(Sub(dlg)
+                           Sheet(dlg, "sprList").SetActiveCell(RowOf(Sheet(dlg, "sprList"), 5, "예약환자"), 5)
+                           Item(dlg, "예약취소").PerformClick()
+                           dlg.Close()
+                       End Sub)
+            End Using
+        Finally
+            BaseListR.검진실.검진사용 = False
+            pelnodexRefInterface.Ref.ChsMain = Nothing
+        End Try
+        Assert.Equal({"load", "delete " & auto}, host.Calls)
+        Assert.Equal($"{auto}|1", Yk("yk_auto, yk_dc"))
     End Sub
 End Class

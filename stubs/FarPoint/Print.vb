@@ -206,11 +206,14 @@ Namespace FarPoint.Win.Spread
         ''' page size from them when the document starts) and joins the page handlers.</summary>
         Friend Sub Attach(document As PrintDocument)
             Dim settings As PageSettings = document.DefaultPageSettings
+            Dim paper As PaperSize = settings.PaperSize
             Dim landscape As Boolean = info.Orientation = PrintOrientation.Landscape
             If info.UseSmartPrint AndAlso info.SmartPrintRules.OfType(Of LandscapeRule).Any() Then
-                landscape = landscape OrElse ContentWidth() > settings.PaperSize.Width - info.Margin.Left - info.Margin.Right
+                landscape = landscape OrElse ContentWidth() > paper.Width - info.Margin.Left - info.Margin.Right
             End If
-            settings.Landscape = landscape
+            ' Landscape as a paper of swapped sides: Mono hands a landscape page setting on to CUPS, which
+            ' then turns every page after the first.
+            If landscape AndAlso paper.Height > paper.Width Then settings.PaperSize = New PaperSize(paper.PaperName, paper.Height, paper.Width)
             settings.Margins = New Margins(info.Margin.Left, info.Margin.Right, info.Margin.Top, info.Margin.Bottom)
             AddHandler document.BeginPrint, Sub() rowPages = Nothing
             AddHandler document.PrintPage, AddressOf PrintPage

@@ -800,9 +800,10 @@ Friend Class ReserveListController
     End Function
 
     ''' <summary>
-    ''' A single hidden RichTextBox is reused for every conversion and released in Dispose.
+    ''' A single hidden RichTextBox is reused for every conversion and released in Dispose. It is the
+    ''' RichTextBoxEx, whose RTF keeps Korean text under Mono.
     ''' </summary>
-    Private rTxt As New RichTextBox
+    Private rTxt As New DevComponents.DotNetBar.Controls.RichTextBoxEx
 
     Public Sub Dispose()
         rTxt.Dispose()
