@@ -173,7 +173,9 @@ Namespace DevComponents.Editors.DateTimeAdv
 
         Public Overrides Property Text As String
             Get
-                Return If(_empty, "", MyBase.Text)
+                ' Formatted from the value, as the box shows it (Mono's own Text is "" until the box has a window).
+                If _empty Then Return ""
+                Return MyBase.Value.ToString(If(_format = eDateTimePickerFormat.Custom AndAlso Not String.IsNullOrEmpty(_customFormat), _customFormat, "d"))
             End Get
             Set(value As String)
                 If String.IsNullOrEmpty(value) Then
