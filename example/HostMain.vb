@@ -35,7 +35,7 @@ Public Class HostMain
                                     End Sub)
         entries.Add("YeyakInsert", Sub(v) wonmu.YeyakInsert(WSREC, WKSREC, myCon, a(v, 0), a(v, 1), If(a(v, 2) = "", today, a(v, 2)), a(v, 3), a(v, 4), a(v, 5), tUser:=user))
         entries.Add("YeyakInsertChoJin", Sub(v) wonmu.YeyakInsertChoJin(WSREC, WKSREC, myCon, If(a(v, 0) = "", today, a(v, 0)), a(v, 1), a(v, 2)))
-        entries.Add("ReverselistLoad", Sub(v) wonmu.ReverselistLoad(True, If(a(v, 0) = "", today, a(v, 0)), a(v, 1), a(v, 2)))
+        entries.Add("ReverselistLoad", Sub(v) wonmu.ReverselistLoad(True, If(a(v, 0) = "", today, a(v, 0)), a(v, 1), a(v, 2), If(a(v, 3) = "", "09:00", a(v, 3)), If(a(v, 4) = "", "18:00", a(v, 4))))
         entries.Add("ReserveLoad", Sub(v) wonmu.ReserveLoad(WSREC, WKSREC, myCon, user, a(v, 0), a(v, 1), a(v, 2), a(v, 3), a(v, 4), If(a(v, 5) = "", today, a(v, 5))))
         entries.Add("yuhyungConvLoad", Sub(v) wonmu.yuhyungConvLoad(user, a(v, 0), a(v, 1), a(v, 2), a(v, 3), a(v, 4), a(v, 5), a(v, 6), If(a(v, 7) = "", today, a(v, 7))))
         entries.Add("jinchalExchange", Sub(v) Show("jinchalExchange", wonmu.jinchalExchange(a(v, 0), a(v, 1), a(v, 2), a(v, 3), a(v, 4), a(v, 5), a(v, 6), a(v, 7), a(v, 8), a(v, 9), tUsrR:=user)))

@@ -328,7 +328,7 @@ Namespace pelnodexModCommon
     Public Class BhData
         ''' <summary>The insurance entry (bh) of chart in force on ymd.</summary>
         Public Shared Function GetModel_LastYmd(chart As String, ymd As String) As BhModel
-            Return ReadModel(Of BhModel)("bh", "*", String.Format("AND bh_chart = '{0}' AND bh_ymd <= '{1}' ORDER BY bh_ymd DESC", MySqlHelper.EscapeString(chart & ""), MySqlHelper.EscapeString(ymd & "")))
+            Return ReadModel(Of BhModel)("bh", "*", String.Format("AND bh_chart = '{0}' AND bh_chymd <= '{1}' ORDER BY bh_chymd DESC", MySqlHelper.EscapeString(chart & ""), MySqlHelper.EscapeString(ymd & "")))
         End Function
     End Class
 

@@ -590,7 +590,7 @@ Namespace pelnodexModCommon
         Public Function getDate(ymd As Object, Optional defaultValue As Date = Nothing) As Date
             Dim text = Trim(ymd & "")
             Dim result As Date
-            If Date.TryParseExact(text, {"yyyyMMdd", "yyyyMMddHHmmss", "yyyyMMddHHmm", "yyyy-MM-dd"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, result) Then Return result
+            If Date.TryParseExact(text, {"yyyyMMdd", "yyyyMMddHHmmss", "yyyyMMddHHmm", "yyyy-MM-dd", "HHmm", "HHmmss"}, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, result) Then Return result
             If Date.TryParse(text, result) Then Return result
             Return defaultValue
         End Function

@@ -23,7 +23,12 @@ Public Class AdmissionTests
         ' Under Mono a timer started before the thread's first window never ticks.
         Using first As New Form : first.Show() : End Using
         watcher = New DialogWatcher
-        DebugTimer = New Threading.Timer(Sub() Try : IO.File.AppendAllText("/tmp/adm-forms.log", Now.ToString("HH:mm:ss") & " " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & "/" & f.GetType().Name & "/" & f.Text & "/" & f.Modal)) & " msgs=" & String.Join(";", watcher.Messages) & vbLf) : Catch : End Try, Nothing, 3000, 3000)
+        DebugTimer = New Threading.Timer(Sub()
+                                             Try
+                                                 IO.File.AppendAllText("/tmp/adm-forms.log", Now.ToString("HH:mm:ss") & " " & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & "/" & f.GetType().Name & "/" & f.Text & "/" & f.Modal)) & " msgs=" & String.Join(";", watcher.Messages) & vbLf)
+                                             Catch
+                                             End Try
+                                         End Sub, Nothing, 3000, 3000)
         Cleanup()
         db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_myung, doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('81', '입원의사', '01', '71', '20000101', '')")
         db.Execute("INSERT INTO cs2002.kt (kt_code, kt_myung) VALUES ('1671', '입원내과')")
@@ -80,7 +85,7 @@ Public Class AdmissionTests
         Open()
         C(Of Button)("cmdSave").PerformClick()
         Application.DoEvents()
-        Assert.Equal(Nothing, String.Join(" / ", watcher.Messages))
+        Assert.Empty(watcher.Messages)
         Dim auto = db.Scalar("SELECT it_auto FROM cs2002.it WHERE it_chart = @p0 AND it_ibymd = @p1", Chart, today)
         Assert.NotNull(auto)
         Assert.Equal("04", db.Scalar("SELECT ch_yuhyung FROM cs2002.ich WHERE ch_itauto = @p0", auto))

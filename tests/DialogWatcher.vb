@@ -24,7 +24,8 @@ Public Class DialogWatcher
             If form.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)))
                 Dim buttons = form.Controls.OfType(Of Button)().ToList()
-                Dim chosen = buttons.FirstOrDefault(Function(b) Answers.Contains(b.DialogResult))
+                ' Mono's Yes and No buttons carry no DialogResult of their own: their text tells them apart.
+                Dim chosen = buttons.FirstOrDefault(Function(b) Answers.Contains(b.DialogResult) OrElse Answers.Any(Function(a) a.ToString() = b.Text.Replace("&", "")))
                 If chosen Is Nothing Then chosen = buttons.First()
                 chosen.PerformClick()
             ElseIf OnDialog IsNot Nothing Then

@@ -286,6 +286,16 @@ Namespace DevComponents.DotNetBar.Controls
         Inherits RichTextBox
 
         Public ReadOnly Property BackgroundStyle As New ElementStyle
+
+        ' The RTF, with the 16-bit characters that Mono writes as \'XXXX written as \uN? so that they read back.
+        Public Shadows Property Rtf As String
+            Get
+                Return System.Text.RegularExpressions.Regex.Replace(MyBase.Rtf, "\\'([0-9A-F]{4})", Function(m) "\u" & CShort(Convert.ToInt32(m.Groups(1).Value, 16) - If(Convert.ToInt32(m.Groups(1).Value, 16) > 32767, 65536, 0)) & "?")
+            End Get
+            Set(value As String)
+                MyBase.Rtf = value
+            End Set
+        End Property
     End Class
 
     ''' <summary>Shows its Content control in a borderless window under TargetControl when that is

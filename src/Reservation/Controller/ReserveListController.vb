@@ -713,7 +713,7 @@ Friend Class ReserveListController
             Msg("환자를 선택해주세요.")
             Return False
         End If
-        Dim ykR As YkModel = YkData.GetModel("*", String.Format("AND yk_auto = {0}", Val(auto)))
+        Dim ykR As YkModel = DpQueryFirst(Of YkModel)(myCon, "SELECT * FROM yk WHERE yk_auto = @auto", New With {.auto = Val(auto)}, WSREC.DBDir)
         If Msg($"{ykR.suname}({ykR.chart})님의 예약을 변경하시겠습니까?", MessageBoxButtons.YesNo) = DialogResult.No Then Return False
         If ykR.chojin = "1" Then
             Call New clsWonmu().YeyakInsertChoJin(WSREC, WKSREC, myCon, ykR.ykymd, ykR.yktime, ykR.jinchal, ykR.suname, ykR.hpTel, auto, ykR.sayu, True)
