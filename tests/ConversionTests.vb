@@ -18,10 +18,6 @@ Public Class ConversionTests
 
     Public Sub New(fixture As DatabaseFixture)
         db = fixture
-        myCon = New MySqlConnection(DatabaseFixture.ConnectionText)
-        myCon.Open()
-        WSREC = New SuRec With {.DBDir = "cs2002", .JinryoDir = "jinryo", .MisDir = "han"}
-        WKSREC = Enumerable.Repeat(New KwaSuRec, 100).ToArray()
         Cleanup()
         For Each table In {"jr", "js", "jc", "jy", "jn", "kb"}
             db.Execute("CREATE TABLE IF NOT EXISTS jinryo01." & table & "202401 LIKE tabletemplate.jinryo_" & table)

@@ -22,8 +22,6 @@ Public Class RenraTiaTests
 
     Public Sub New(fixture As DatabaseFixture)
         db = fixture
-        ' The screens index WKSREC by business number (WKSREC(92) here).
-        WKSREC = Enumerable.Repeat(New KwaSuRec, 100).ToArray()
         Cleanup()
         db.Execute("INSERT INTO cs2002.doctor (doctor_code, doctor_myung, doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('92', '명부의사', '92', '03', '20000101', '')")
         db.Execute("INSERT INTO cs2002.bsbase (bsb_index, bsb_station, bsb_stationname, bsb_ward) VALUES ('0', '921', '명부병동', '921')")

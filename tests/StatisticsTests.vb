@@ -379,6 +379,7 @@ Public Class StatisticsTests
 
     <Fact>
     Public Sub Mycolor_AddsItsButtonColoursOnce()
+        DevComponents.DotNetBar.Rendering.GlobalManager.Renderer = New DevComponents.DotNetBar.Rendering.Office2007Renderer()
         wonmu.mycolor()
         wonmu.mycolor()
         Dim renderer = CType(DevComponents.DotNetBar.Rendering.GlobalManager.Renderer, DevComponents.DotNetBar.Rendering.Office2007Renderer)
