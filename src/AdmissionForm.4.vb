@@ -14,7 +14,7 @@ Partial Public Class AdmissionForm
     '청구관리체크
     Private Function chungListCheck(ByRef titR As itRecord,
                                     ByVal nDate As String,
-                                    ByVal sDate As String,
+                                    ByRef sDate As String,
                                     ByRef sYuhyung As String,
                                     Optional ByRef itSaup As String = "") As Boolean
         Dim strYuhyung2 As String = ""

@@ -16,6 +16,7 @@ Public Class AdmissionTests
     Private ReadOnly user As New userRecord With {.ID = "hadm", .Name = "입원담당", .Part = "9"}
     Private ReadOnly watcher As DialogWatcher
     Private form As AdmissionForm
+    Private ReadOnly settings As SuRec = WSREC, business As KwaSuRec = WKSREC(1)
 
     Private Shared Function D(daysAgo As Integer) As String
         Return Format(Today.AddDays(-daysAgo), "yyyyMMdd")
@@ -53,12 +54,15 @@ Public Class AdmissionTests
             db.Execute($"DELETE FROM cs2002.{target.Split("."c)(0)} WHERE {target.Split("."c)(1)}_chart LIKE '0810%'")
         Next
         If db.Scalar($"SHOW TABLES FROM cs2002 LIKE 'sn{Today.Year}'") IsNot Nothing Then db.Execute($"DELETE FROM cs2002.sn{Today.Year} WHERE sn_chart LIKE '0810%'")
+        db.Execute("DELETE FROM cs2002.memessage WHERE mm_text LIKE '%(0810%'")
+        db.Execute("DELETE FROM cs2002.programlog WHERE pl_user = @p0", user.ID)
         BaseListR.공통항목.프로그램권한체크 = False
-        WKSREC(1).kSetup10 = ""
+        WSREC = settings
+        WKSREC(1) = business
     End Sub
 
-    ' A stay of the patient from ibymd (discharged on teymd when given, at 10:00) in bed 081-0101-01 with its
-    ' period of insurance type yuhyung; the period's columns get sets; the stay's it_auto.
+    ' A stay of the patient from ibymd (discharged on teymd when given, at 10:00) in bed 081-0101-01 with one
+    ' insured period (04, department 71) whose columns get sets; the stay's it_auto.
     Private Function Stay(ibymd As String, Optional teymd As String = "", Optional sets As String = "ch_dc = '0'") As Long
         db.Execute("INSERT INTO cs2002.it (it_chart, it_suname, it_jumin, it_ibymd, it_fymd, it_ibtime, it_teymd, it_tetime, it_gubun, it_jinchal, it_saup, it_bscode, it_chojae, it_ing) " &
                    "VALUES (@p0, '입원환자', '8001011234567', @p1, @p1, '0900', @p2, IF(@p2 = '', '', '1000'), IF(@p2 = '', '0', '2'), '81', '01', '081010101', '1', '0')", Chart, ibymd, teymd)
@@ -147,6 +151,17 @@ Public Class AdmissionTests
     End Sub
 
     <Fact>
+    Public Sub Save_WithTheNoticesOnTellsEveryComputerOfTheAdmissionAndItsSpecialPeriod()
+        WSREC.Setup153 = "Y" : WSREC.Setup174 = "1" : WSREC.Setup104 = "Y"
+        Open()
+        Sheet("sprChung").Cells(0, 9).Value = "3 특정기간"
+        Click("cmdSave")
+        Assert.Empty(watcher.Messages)
+        Assert.Equal($"입원환자({Chart})님을 {Format(Today, "yyyy년 MM월 dd일")}로 입원등록하셨습니다.!!{vbCrLf}입원환자({Chart})님을 {Format(Today, "yyyy년 MM월 dd일")}로 특정기간(폐렴,패혈증)으로 등록하셨습니다.!!",
+                     Value("SELECT mm_text FROM cs2002.memessage WHERE mm_tocomputer = @p0 AND mm_text LIKE @p1", COMNAME, $"%({Chart})%"))
+    End Sub
+
+    <Fact>
     Public Sub Delete_RemovesTheStayAndMarksItsLog()
         Dim auto = Stay(D(2))
         db.Execute("INSERT INTO cs2002.itlog (it_auto, it_chart, it_ibymd, it_dc) VALUES (@p0, @p1, @p2, '0')", auto, Chart, D(2))
@@ -200,7 +215,8 @@ Public Class AdmissionTests
         db.Execute("INSERT INTO cs2002.stayoverlist (sol_chart, sol_ibymd, sol_symd, sol_check, sol_dc) VALUES (@p0, @p1, @p2, '0', '0')", Chart, D(5), D(3))
         form = New clsWonmu().ItLoad(myCon, WSREC, WKSREC, Chart, user, D(5))
         Click("btn퇴원환자데이터정리")
-        Assert.Equal(2, watcher.Messages.Count)
+        Assert.Equal({"완료되지 않은 PRN오더나 인슐린처방이 존재합니다.!!" & vbCrLf & vbCrLf & "PRN오더나 인슐린처방을 완료하시겠습니까?",
+                      "미완료된 외출/외박 리스트가 존재합니다. 퇴원처리 하시겠습니까?"}, watcher.Messages)
         Assert.Equal($"{D(1)}|hadm가 퇴원", Value("SELECT CONCAT_WS('|', or_eymd, or_etc1) FROM cs2002.odr WHERE or_chart = @p0", Chart))
         Assert.Equal($"2|{D(1)}|100000", Value("SELECT CONCAT_WS('|', sol_check, sol_rymd, sol_rtime) FROM cs2002.stayoverlist WHERE sol_chart = @p0", Chart))
     End Sub
@@ -319,7 +335,7 @@ Public Class AdmissionTests
         C(Of ToolStripMenuItem)("줄삭제").PerformClick()
         Assert.False(Sheet("sprChung").Rows(1).Visible)
         Click("cmdSave")
-        Assert.Equal("해당자료를 삭제하시겠습니까?", watcher.Messages(0))
+        Assert.Equal({"해당자료를 삭제하시겠습니까?", "계속으로 등록된 데이터가 없습니다.!!" & vbCrLf & "그래도, 계속하시겠습니까?"}, watcher.Messages)
         Assert.Equal(D(6), Value("SELECT GROUP_CONCAT(ch_startymd) FROM cs2002.ich WHERE ch_itauto = @p0", auto))
         Assert.Equal("1", Value("SELECT ch_dc FROM cs2002.ichlog WHERE ch_chart = @p0", Chart))
     End Sub

@@ -22,6 +22,8 @@ Public Class DatabaseFixture
     End Sub
 
     Public Function Execute(sql As String, ParamArray values() As Object) As Integer
+        ' The screens leave the shared connection in whichever database they used last.
+        If Connection.Database <> "cs2002" Then Connection.ChangeDatabase("cs2002")
         Using command As New MySqlCommand(sql, Connection)
             For i = 0 To values.Length - 1
                 command.Parameters.AddWithValue("@p" & i, values(i))
@@ -31,6 +33,7 @@ Public Class DatabaseFixture
     End Function
 
     Public Function Scalar(sql As String, ParamArray values() As Object) As Object
+        If Connection.Database <> "cs2002" Then Connection.ChangeDatabase("cs2002")
         Using command As New MySqlCommand(sql, Connection)
             For i = 0 To values.Length - 1
                 command.Parameters.AddWithValue("@p" & i, values(i))
