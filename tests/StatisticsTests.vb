@@ -35,7 +35,7 @@ Public Class StatisticsTests
             db.Execute($"DELETE FROM {table} WHERE {prefix}_chart LIKE '961%'")
         Next
         db.Execute("DELETE FROM groupbase WHERE gb_gubun = '96'")
-        db.Execute("DELETE FROM doctor WHERE doctor_code = '94' AND doctor_myung = '대기의사'")
+        db.Execute("DELETE FROM doctor WHERE doctor_code IN ('94', 'W1', 'W2', 'W3') AND doctor_myung = '대기의사'")
     End Sub
 
     Private Shared Function Opened(name As String) As Form
@@ -332,7 +332,8 @@ Public Class StatisticsTests
 
     <Fact>
     Public Sub ShowJdWaitList_ShowsTheDaysWaitingPatientsOfTheChosenRoom()
-        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('94', '대기의사', '20000101', '')")
+        ' The screen shows four rooms side by side.
+        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('94', '대기의사', '20000101', ''), ('W1', '대기의사', '20000101', ''), ('W2', '대기의사', '20000101', ''), ('W3', '대기의사', '20000101', '')")
         db.Execute("INSERT INTO jd (jd_chart, jd_ymd, jd_jinchal, jd_check, jd_time, jd_boryu, jd_yuhyung, jd_suname, jd_nai, jd_sayu) VALUES ('96100001', @p0, '94', '0', '093000', '0', '04', '통계환자일', '045', '재진'), ('96100002', @p0, '94', '1', '091000', '0', '04', '통계환자이', '035', '')", d0)
         wonmu.ShowJdWaitList(user)
         Dim form = Opened("frmJdWaitlist"), rooms = Find(Of DevExpress.XtraEditors.ComboBoxEdit)(form, "ArrivalTimeCombo1")
