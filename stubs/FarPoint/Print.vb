@@ -260,6 +260,8 @@ Namespace FarPoint.Win.Spread
             If rowPages Is Nothing Then
                 scale = 1
                 Dim rule As ScaleRule = If(info.UseSmartPrint, info.SmartPrintRules.OfType(Of ScaleRule).FirstOrDefault(), Nothing)
+                ' smart print without rules (the statistics sheet with its approval boxes) shrinks to the page width
+                If info.UseSmartPrint AndAlso info.SmartPrintRules.Count = 0 Then rule = New ScaleRule(ResetOption.None, 1, 0.3F, 0.01F)
                 If rule IsNot Nothing Then
                     Dim fit As Single = CSng(bounds.Width * Math.Max(1, info.SmartPrintPagesWide) / Math.Max(1, ContentWidth()))
                     scale = Math.Max(rule.EndFactor, Math.Min(rule.StartFactor, fit))
