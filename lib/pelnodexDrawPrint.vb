@@ -64,24 +64,28 @@ Namespace pelnodexDrawPrint
             Dim cell = Area(column1, row1, column2, row2)
             cell = New RectangleF(cell.X + indentX, cell.Y + indentY, Math.Max(cell.Width - 2 * indentX, 1), cell.Height)
             Dim scaleX As Single = If(condense AndAlso condenseRatio > 0, condenseRatio, 1.0F)
-            Dim drawFont = CurrentFont
-            If fitMode = 0 Then
-                Do While drawFont.Size > 4 AndAlso Graphics.MeasureString(text, drawFont).Width * scaleX > cell.Width
-                    drawFont = New Font(drawFont.FontFamily, drawFont.Size - 0.5F, drawFont.Style, drawFont.Unit)
-                Loop
-            End If
             Dim layout As New StringFormat With {
                 .LineAlignment = StringAlignment.Center,
                 .FormatFlags = StringFormatFlags.NoWrap,
                 .Alignment = If(UCase(align) = "C", StringAlignment.Center, If(UCase(align) = "R", StringAlignment.Far, StringAlignment.Near))}
             Dim ink As Color = If(TypeOf textColor Is Color AndAlso Not CType(textColor, Color).IsEmpty, CType(textColor, Color), Color.Black)
-            Dim state = Graphics.Save()
-            Graphics.TranslateTransform(cell.X, cell.Y)
-            Graphics.ScaleTransform(scaleX, 1)
-            Using brush As New SolidBrush(ink)
-                Graphics.DrawString(text, drawFont, brush, New RectangleF(0, 0, cell.Width / scaleX, cell.Height), layout)
+            ' The text goes on a 300-dpi bitmap of the cell and the bitmap on the page: Mono's printer
+            ' graphics draw text too big and misplaced, and clip text drawn in a rectangle.
+            Using picture As New Bitmap(Math.Max(CInt(cell.Width * 3), 1), Math.Max(CInt(cell.Height * 3), 1))
+                Using g = System.Drawing.Graphics.FromImage(picture), brush As New SolidBrush(ink)
+                    ' Bitmap graphics count 96 dpi: the font goes in page units (1/100 inch) and is scaled with them.
+                    g.ScaleTransform(3, 3)
+                    Dim drawFont As New Font(CurrentFont.FontFamily, CurrentFont.SizeInPoints * 100 / 72, CurrentFont.Style, GraphicsUnit.World)
+                    If fitMode = 0 Then
+                        Do While drawFont.Size > 4 AndAlso g.MeasureString(text, drawFont).Width * scaleX > cell.Width
+                            drawFont = New Font(drawFont.FontFamily, drawFont.Size - 0.5F, drawFont.Style, drawFont.Unit)
+                        Loop
+                    End If
+                    g.ScaleTransform(scaleX, 1)
+                    g.DrawString(text, drawFont, brush, New RectangleF(0, 0, cell.Width / scaleX, cell.Height), layout)
+                End Using
+                Graphics.DrawImage(picture, cell)
             End Using
-            Graphics.Restore(state)
         End Sub
 
         ''' <summary>
