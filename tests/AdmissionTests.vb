@@ -102,10 +102,6 @@ Public Class AdmissionTests
         Return String.Join("|", labels.Select(Function(l) Sheet(name).GetText(r, Sheet(name).Columns(l).Index)))
     End Function
 
-    Private Shared Function Find(Of T As Control)(owner As Control, name As String) As T
-        Return CType(owner.Controls.Find(name, True).First(), T)
-    End Function
-
     ' Acts on the next dialog after the watcher's tick, so that the watcher answers the messages the action raises.
     Private Sub OnDialog(act As Action(Of Form))
         watcher.OnDialog = Sub(dlg) dlg.BeginInvoke(Sub() act(dlg))

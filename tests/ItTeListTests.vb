@@ -47,15 +47,6 @@ Public Class ItTeListTests
         db.Execute("DELETE FROM programlog WHERE pl_user = 'hitte'")
     End Sub
 
-    Private Shared Function Find(Of T As Control)(form As Control, name As String) As T
-        Return CType(form.Controls.Find(name, True).First(), T)
-    End Function
-
-    Private Shared Sub Click(form As Control, name As String)
-        Find(Of Button)(form, name).PerformClick()
-        Application.DoEvents()
-    End Sub
-
     Private Shared Function Sheet(form As Form, spread As String) As SheetView
         Return Find(Of FpSpread)(form, spread).Sheets(0)
     End Function

@@ -38,20 +38,6 @@ Public Class StatisticsTests
         db.Execute("DELETE FROM doctor WHERE doctor_code IN ('94', 'W1', 'W2', 'W3') AND doctor_myung = '대기의사'")
     End Sub
 
-    Private Shared Function Opened(name As String) As Form
-        Application.DoEvents()
-        Return Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = name)
-    End Function
-
-    Private Shared Function Find(Of T As Control)(form As Control, name As String) As T
-        Return CType(form.Controls.Find(name, True).First(), T)
-    End Function
-
-    Private Shared Sub Click(form As Control, name As String)
-        Find(Of Button)(form, name).PerformClick()
-        Application.DoEvents()
-    End Sub
-
     ' The rows of a sheet as "cell|cell|…" over the given columns.
     Private Shared Function Rows(sheet As SheetView, ParamArray columns() As Integer) As String()
         Return Enumerable.Range(0, sheet.RowCount).Select(Function(r) String.Join("|", columns.Select(Function(c) sheet.GetText(r, c)))).ToArray()

@@ -1,0 +1,16 @@
+' Finding and clicking the controls of the screens that a test opened.
+Public Module Screens
+    Public Function Find(Of T As Control)(owner As Control, name As String) As T
+        Return CType(owner.Controls.Find(name, True).First(), T)
+    End Function
+
+    Public Sub Click(form As Control, name As String)
+        Find(Of Button)(form, name).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Public Function Opened(name As String) As Form
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = name)
+    End Function
+End Module
