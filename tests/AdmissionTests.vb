@@ -304,7 +304,7 @@ Public Class AdmissionTests
         db.Execute($"INSERT INTO cs2002.sn{Today.Year} (sn_weibgu, sn_chart, sn_ymd, sn_fymd, sn_lymd, sn_yuhyung, sn_sunapgu, sn_cash, sn_jinchal) VALUES ('1', @p0, @p1, @p1, @p1, '04', '4', 10000, '81')", Chart, D(0))
         Dim receipt = Value($"SELECT sn_auto FROM cs2002.sn{Today.Year} WHERE sn_chart = @p0", Chart)
         Dim basePathBefore = BasePath
-        BasePath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) ' where the loader stand-in is
+        BasePath = IO.Path.GetDirectoryName(Me.GetType().Assembly.Location) ' where the loader stand-in is
         Dim log = IO.Path.Combine(BasePath, "prjLoading.log")
         IO.File.Delete(log)
         Try

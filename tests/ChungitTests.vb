@@ -175,7 +175,7 @@ Public Class ChungitTests
         db.Execute($"INSERT INTO {sn} (sn_weibgu, sn_chart, sn_fymd, sn_lymd, sn_ymd, sn_yuhyung, sn_sunapgu, sn_cash, sn_card, sn_jinchal, sn_username) VALUES ('1', '08200001', @p0, @p0, @p0, '04', '1', 10000, 5000, '82', '수납82')", today)
         Dim receipt = Value($"SELECT MAX(sn_auto) FROM {sn} WHERE sn_chart = '08200001'")
         Dim basePathBefore = BasePath, pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        BasePath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) ' where the loader stand-in is built
+        BasePath = IO.Path.GetDirectoryName(Me.GetType().Assembly.Location) ' where the loader stand-in is built
         Dim log = IO.Path.Combine(BasePath, "prjLoading.log")
         IO.File.Delete(log)
         Try
