@@ -267,10 +267,7 @@ Public Class AdmissionTests
     Public Sub NameBandAndBedState_PrintTheBandAndShowTheBeds()
         Stay(D(1))
         Open()
-        Dim pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before = IO.Directory.GetFiles(pdf).Length
-        Click("stiNamebandPrint")
-        Assert.True(Threading.SpinWait.SpinUntil(Function() IO.Directory.GetFiles(pdf).Length > before, 15000), "no PDF printed")
+        Printed(Sub() Click("stiNamebandPrint"), 15)
         Dim shown As String = ""
         watcher.OnDialog = Sub(dlg)
                                shown = dlg.Name

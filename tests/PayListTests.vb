@@ -12,7 +12,6 @@ Public Class PayListTests
 
     Private ReadOnly db As DatabaseFixture
     Private ReadOnly watcher As New DialogWatcher
-    Private ReadOnly pdf As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
     Private form As Form
 
     Public Sub New(fixture As DatabaseFixture)
@@ -73,17 +72,6 @@ Public Class PayListTests
     Private Shared Function Rows(sheet As SheetView, Optional first As Integer = 0, Optional last As Integer = 10) As String
         Return String.Join("/", Enumerable.Range(0, sheet.RowCount).Select(Function(r) String.Join("|", Enumerable.Range(first, last - first + 1).Select(Function(c) sheet.Cells(r, c).Text))))
     End Function
-
-    ' Runs a print and waits for the PDF printer's new file.
-    Private Sub Printed(print As Action)
-        Dim before = IO.Directory.GetFiles(pdf).Length
-        print()
-        For i = 1 To 100
-            If IO.Directory.GetFiles(pdf).Length > before Then Return
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.Fail("no PDF printed")
-    End Sub
 
     <Fact>
     Public Sub JinapLoad_ListsThePatientsPaymentsOfThePeriodWithTheirTotal()

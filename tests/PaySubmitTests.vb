@@ -117,18 +117,6 @@ Public Class PaySubmitTests
                            End Sub
     End Sub
 
-    ' Runs a print and waits for the PDF printer's new file.
-    Private Sub Printed(print As Action)
-        Dim pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before = IO.Directory.GetFiles(pdf).Length
-        print()
-        For i = 1 To 100
-            If IO.Directory.GetFiles(pdf).Length > before Then Return
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.Fail("no PDF printed")
-    End Sub
-
     Private Function Table(sql As String) As String
         Dim dt As New DataTable
         Using adapter As New MySqlDataAdapter(sql, db.Connection)

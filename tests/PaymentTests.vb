@@ -14,7 +14,6 @@ Public Class PaymentTests
     Private ReadOnly wonmu As New clsWonmu
     Private user As New userRecord With {.ID = "hpay", .Name = "수납담당", .aSelect = "1", .aPrint = "1"}
     Private watcher As DialogWatcher
-    Private ReadOnly pdf As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
     Private form As Form
 
     Public Sub New(fixture As DatabaseFixture)
@@ -109,17 +108,6 @@ Public Class PaymentTests
         Dim spread As FpSpread = C("ResultSheet")
         form.GetType().GetMethod("SprSn_CellClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, {spread, New CellClickEventArgs(spread.ActiveSheet, r, 0, 0, 0, MouseButtons.Right, False, False)})
         spread.ContextMenuStrip?.Items(0).PerformClick()
-    End Sub
-
-    ' Runs a print and waits for the PDF printer's new file.
-    Private Sub Printed(print As Action)
-        Dim before = IO.Directory.GetFiles(pdf).Length
-        print()
-        For i = 1 To 300
-            If IO.Directory.GetFiles(pdf).Length > before Then Return
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.Fail("no PDF printed")
     End Sub
 
     ' Answers the next save dialog with path, or presses OK on the next print dialog.
@@ -248,9 +236,9 @@ Public Class PaymentTests
     Public Sub Ledger_PrintsSavesToExcelAndKeepsTheScreenLayout()
         Receipt("93000001", 1, 10000, 0)
         Search(0)
-        Printed(Sub() C("cmdPrint").PerformClick())
+        Printed(Sub() C("cmdPrint").PerformClick(), 30)
         Answer()
-        Printed(Sub() C("cmdPrinter").PerformClick())
+        Printed(Sub() C("cmdPrinter").PerformClick(), 30)
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "hpay_ledger.xlsx")
         IO.File.Delete(path)
         Answer(path)
@@ -289,9 +277,9 @@ Public Class PaymentTests
         Next
         CType(B("cmdSearch"), Button).PerformClick()
         Assert.Equal({"93B|4,000", "|4,000"}, {0, 3}.Select(Function(r) Row(sheet, r, 6, 15)))
-        Printed(Sub() CType(B("cmdPrint"), Button).PerformClick())
+        Printed(Sub() CType(B("cmdPrint"), Button).PerformClick(), 30)
         Answer()
-        Printed(Sub() CType(B("cmdPrintSet"), Button).PerformClick())
+        Printed(Sub() CType(B("cmdPrintSet"), Button).PerformClick(), 30)
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "hpay_codes.xlsx")
         IO.File.Delete(path)
         Answer(path)

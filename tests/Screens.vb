@@ -13,4 +13,12 @@ Public Module Screens
         Application.DoEvents()
         Return Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = name)
     End Function
+
+    ' Runs a print and waits up to the given seconds for the PDF printer's new file.
+    Public Sub Printed(print As Action, Optional seconds As Integer = 10)
+        Dim pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim before = IO.Directory.GetFiles(pdf).Length
+        print()
+        Assert.True(Threading.SpinWait.SpinUntil(Function() IO.Directory.GetFiles(pdf).Length > before, seconds * 1000), "no PDF printed")
+    End Sub
 End Module
