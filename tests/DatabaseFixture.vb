@@ -1,11 +1,12 @@
-Imports pelnodexModCommon.modCommon
+﻿Imports pelnodexModCommon.modCommon
 Imports pelnodexVarSetup.clsVarSetup
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Opens the test database as the host does and hands the screens what the host hands them (myCon, WSREC, WKSREC).
 Public Class DatabaseFixture
-    Public Const ConnectionText As String = "Server=127.0.0.1;Port=3306;Uid=welva;Pwd=welva;Database=cs2002;CharSet=utf8mb4;SslMode=None;AllowPublicKeyRetrieval=true"
+    ' WELVA_DB_PORT points the tests at another MariaDB on this machine (3306 by default).
+    Public Shared ReadOnly ConnectionText As String = "Server=127.0.0.1;Port=" & If(Environment.GetEnvironmentVariable("WELVA_DB_PORT"), "3306") & ";Uid=welva;Pwd=welva;Database=cs2002;CharSet=utf8mb4;SslMode=None;AllowPublicKeyRetrieval=true"
 
     Public ReadOnly Connection As MySqlConnection
 
