@@ -112,9 +112,21 @@ Public Class HostMain
         myCon = New MySqlConnection(ConfigurationManager.ConnectionStrings("welva").ConnectionString)
         myCon.Open()
         myCon.ChangeDatabase(settings("DBDir"))
-        WSREC = New SuRec With {.DBDir = settings("DBDir"), .JinryoDir = settings("JinryoDir"), .MisDir = settings("MisDir"), .DBEtc = settings("DBEtc")}
+        ' The site's settings by the field's name: WSREC's (DBDir, PassYn, Setup104 …), business 01's (SaupNo …) and BaseListR's groups (접수실.예약인원 …).
+        Dim site As ValueType = New SuRec, business As ValueType = New KwaSuRec
+        For Each key As String In settings.Keys
+            For Each record As ValueType In {site, business}
+                Dim field = record.GetType().GetField(key)
+                If field IsNot Nothing Then field.SetValue(record, Convert.ChangeType(settings(key), field.FieldType))
+            Next
+            Dim names = key.Split("."c)
+            Dim group = If(names.Length = 2, BaseListR.GetType().GetField(names(0))?.GetValue(BaseListR), Nothing)
+            Dim groupField = group?.GetType().GetField(names(1))
+            If groupField IsNot Nothing Then groupField.SetValue(group, Convert.ChangeType(settings(key), groupField.FieldType))
+        Next
+        WSREC = CType(site, SuRec)
         WKSREC = New KwaSuRec(99) {}
-        WKSREC(1) = New KwaSuRec With {.SaupNo = settings("SaupNo"), .Yoyangno = settings("Yoyangno"), .SangHo = settings("SangHo")}
+        WKSREC(1) = CType(business, KwaSuRec)
         Application.EnableVisualStyles()
         Dim main As New HostMain(ReadUser(userId))
         Ref.ChsMain = main
