@@ -578,6 +578,11 @@ Public Class frmYeyakInsert
             Me.cmbJinchal.Focus()
             Exit Sub
         End If
+        If Trim(ykR.SayuCode) = "" Then
+            Msg("사유코드를 확인하세요.!!!", MessageBoxButtons.OK, 1, "")
+            Me.cmbSayuCode.Focus()
+            Exit Sub
+        End If
         ' "9:30" and "0930" become "093000"; an empty time stays empty, so that CheckTime refuses it.
         ykR.ykTime = If(Trim(Me.cmbTime.Text) = "", "", Format(Val(Replace(Me.cmbTime.Text, ":", "")), "0000") & "00")
         If Not YeyakLib.CheckTime(ykR.ReserveYmd, ykR.ykTime) Then

@@ -134,6 +134,17 @@ Public Class ReservationTests
         Assert.Equal(If(booked, "190000", ""), Yk("yk_yktime"))
     End Sub
 
+    ' With a second reason under the kind the form leaves the reason unpicked.
+    <Fact>
+    Public Sub YeyakInsert_RefusesABookingWithNoReason()
+        db.Execute("INSERT INTO labbase (lb_index, lb_gubun, lb_code, lb_subcode, lb_myung, lb_enable) VALUES ('T', '99', '92', '', '예약검사', '0')")
+        Using watcher As New DialogWatcher(Answer("1000"))
+            wonmu.YeyakInsert(WSREC, WKSREC, myCon, Chart, "00", ymd, "예약환자", "", "97", "99", "1000", tUser:=user)
+            Assert.Equal({"사유코드를 확인하세요.!!!"}, watcher.Messages)
+        End Using
+        Assert.Equal("", Yk("yk_auto"))
+    End Sub
+
     <Fact>
     Public Sub YeyakInsert_WithAJobChangesThatBookingAndKeepsItsFormerValuesInYklog()
         Dim auto = Booking(sayu:="처음 사유"), changed As String = ""
