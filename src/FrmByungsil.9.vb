@@ -18,6 +18,13 @@ Partial Public Class FrmByungsil
         Public Property sayu As String = ""
     End Class
 
+    ''' <summary>A room (bs row) with its number of beds.</summary>
+    Private Class BsRoom
+        Public Property dong As String = ""
+        Public Property sil As String = ""
+        Public Property bed As String = ""
+    End Class
+
     ''' <summary>
     ''' A plain modal dialog: each caption with its field on a line, then 저장 and 취소. 저장 runs save,
     ''' which shows its own message and returns False to keep the dialog open.
@@ -40,8 +47,8 @@ Partial Public Class FrmByungsil
     End Function
 
     ''' <summary>
-    ''' 병실변경하기 and 진료실변경하기: moves the patient of the chosen row to another bed (one of the
-    ''' board's empty beds) and/or doctor from a day on. The move is a bed-history (bsh) row that keeps
+    ''' 병실변경하기 and 진료실변경하기: moves the patient of the chosen row to another bed (one that no
+    ''' current stay holds) and/or doctor from a day on. The move is a bed-history (bsh) row that keeps
     ''' the bed and doctor left behind (frombscode, fromjinchal, which the transfer lists read); a row of
     ''' the same day is changed in place, since the board takes the newest row by day. The admission
     ''' (it) then carries the bed and doctor of the newest row, as the admission form does.
@@ -51,15 +58,20 @@ Partial Public Class FrmByungsil
         If Trim(ib.Chart) = "" Then Exit Sub
 
         Dim cboBed As New ComboBox With {.Name = "cboBed", .DropDownStyle = ComboBoxStyle.DropDownList}
-        With ResultSheet.ActiveSheet
-            For r = 0 To .RowCount - 1
-                Dim code As String = .Cells(r, .Columns("병실코드").Index).Text
-                If Replace(code, "-", "") = ib.bsCode OrElse Trim(.Cells(r, .Columns("차트번호").Index).Text) = "" Then
-                    cboBed.Items.Add(code & " " & .Cells(r, .Columns("병실").Index).Text)
-                    If Replace(code, "-", "") = ib.bsCode Then cboBed.SelectedIndex = cboBed.Items.Count - 1
+        ' The beds of the rooms in use today less those of today's stays (as the board reads them:
+        ' the latest bsh row, else it_bscode), whatever the board's filters show.
+        Dim q = New With {.Ymd = Format(Now, "yyyyMMdd")}
+        Dim taken = DpQuery(Of String)(myCon, "SELECT IFNULL((SELECT bsh_bscode FROM bsh WHERE bsh_chart = it_chart AND bsh_ibymd = it_ibymd AND bsh_ymd <= @Ymd ORDER BY bsh_ymd DESC LIMIT 1), it_bscode)
+                                               FROM it WHERE (it_gubun <> '2' OR (it_gubun = '2' AND it_teymd > @Ymd))", q, WSREC.DBDir)
+        For Each room In DpQuery(Of BsRoom)(myCon, "SELECT bs_dong, bs_sil, bs_bed FROM bs WHERE bs_symd <= @Ymd AND bs_eymd >= @Ymd ORDER BY bs_dong ASC, bs_sil ASC", q, WSREC.DBDir)
+            For i = 1 To Val(room.bed)
+                Dim code As String = Format(myVal(room.dong), "000") & Format(myVal(room.sil), "0000") & Format(i, "00")
+                If code = ib.bsCode OrElse Not taken.Contains(code) Then
+                    cboBed.Items.Add(Format(myVal(code), "000-0000-00") & " " & bsBaseNameSeek("0", room.dong) & "-" & Format(myVal(room.sil), "0000") & "-" & Format(i, "00"))
+                    If code = ib.bsCode Then cboBed.SelectedIndex = cboBed.Items.Count - 1
                 End If
             Next
-        End With
+        Next
 
         FormLoadchk = False
         jinchalComboSet()

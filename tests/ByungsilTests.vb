@@ -11,6 +11,7 @@ Public Class ByungsilTests
     Implements IDisposable
 
     Private Const Chart As String = "95100001"
+    Private Const Other As String = "95100002"
     Private ReadOnly admitted As String = Format(Today.AddDays(-1), "yyyyMMdd")
     Private ReadOnly db As DatabaseFixture
     Private ReadOnly wonmu As New clsWonmu
@@ -37,7 +38,7 @@ Public Class ByungsilTests
         db.Execute("DELETE FROM cs2002.doctor WHERE doctor_code IN ('95', '96') AND doctor_myung LIKE '%의사'")
         For Each table In {"it", "ich", "bsh", "stayoverlist"}
             Dim prefix = If(table = "ich", "ch", If(table = "stayoverlist", "sol", table))
-            db.Execute($"DELETE FROM cs2002.{table} WHERE {prefix}_chart = @p0", Chart)
+            db.Execute($"DELETE FROM cs2002.{table} WHERE {prefix}_chart IN (@p0, @p1)", Chart, Other)
         Next
         db.Execute("DELETE FROM cs2002.authnew WHERE auth_user = @p0", user.ID)
     End Sub
@@ -136,6 +137,26 @@ Public Class ByungsilTests
         Assert.Equal(Chart, sheet.GetText(BedRow(form, "951-0102-01"), sheet.Columns("차트번호").Index))
         Assert.Equal("96", sheet.GetText(BedRow(form, "951-0102-01"), sheet.Columns("진찰").Index))
         Assert.Equal("", sheet.GetText(BedRow(form, "951-0101-01"), sheet.Columns("차트번호").Index))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeMenus_OfferNoBedOfAPatientTheDoctorFilterHides()
+        db.Execute("INSERT INTO cs2002.it (it_chart, it_ibymd, it_suname, it_jumin, it_bscode, it_jinchal, it_gubun) VALUES (@p0, @p1, '다른환자', '8001012000000', '951010102', '96', '0')", Other, admitted)
+        db.Execute("INSERT INTO cs2002.ich (ch_chart, ch_ibymd, ch_jabo, ch_yuhyung, ch_saup, ch_startymd, ch_endymd) VALUES (@p0, @p1, '0', '04', '01', @p1, '')", Other, admitted)
+        db.Execute("INSERT INTO cs2002.bsh (bsh_chart, bsh_ibymd, bsh_ymd, bsh_bscode, bsh_jinchal) VALUES (@p0, @p1, @p1, '951010102', '96')", Other, admitted)
+        Dim form = OpenBoard()
+        Dim doctor = CType(Find(form, "cmbJinchal"), ComboBox)
+        doctor.Focus()
+        doctor.SelectedIndex = doctor.FindString("95")
+        Dim offered As New List(Of String)
+        Using watcher As New DialogWatcher(Later(Sub(dlg)
+                                               offered.AddRange(CType(Find(dlg, "cboBed"), ComboBox).Items.Cast(Of String)())
+                                               Choose(dlg, "cboBed", "951-0102-01")
+                                           End Sub))
+            MenuOnBed(form, "951-0101-01", "병실변경하기")
+        End Using
+        Assert.DoesNotContain(offered, Function(bed) bed.StartsWith("951-0101-02"))
+        Assert.Equal("951010201|95", db.Scalar("SELECT CONCAT_WS('|', it_bscode, it_jinchal) FROM cs2002.it WHERE it_chart = @p0", Chart))
     End Sub
 
     <Fact>
