@@ -310,7 +310,7 @@ Partial Public Class frmYuhyungConv
                 Next
 
                 'jn
-                jnTableConv(jrR)
+                jnTableConv(jr2)
             End If
 
             If Trim(_beforeRecord.DataGubun) = "1" And UCase(WSREC.Setup153) = "Y" And Trim(_afterRecord.Weibgu) = "1" Then

@@ -79,11 +79,13 @@ Public Class ConversionTests
     <Fact>
     Public Sub YuhyungConvLoad_ConvertsTheVisitWithItsOrdersAndHistory()
         db.Execute("INSERT INTO cs2002.authnew (auth_promyung, auth_user, auth_insert, auth_update) VALUES ('유형변환', @p0, '1', '1')", user.ID)
+        db.Execute("INSERT INTO jinryo01.jn202401 (jn_saup, jn_weibgu, jn_chart, jn_yuhyung, jn_jinchal) VALUES ('01', '2', @p0, '04', '71')", Chart)
         OnScreen(Sub(form) Convert(form, "05 의료급여", "72 변환2"))
         Assert.True(wonmu.yuhyungConvLoad(user, "1", "01", "2", Chart, "04", "71", Name, Ymd))
         Assert.Contains("유형변환이 완료되었습니다.!!", watcher.Messages)
         Assert.Equal("2|05|72|2|" & Chart, db.Scalar(Visit))
         Assert.Equal("05|72", db.Scalar("SELECT CONCAT(jy_yuhyung, '|', jy_jinchal) FROM jinryo01.jy202401 WHERE jy_chart = @p0", Chart))
+        Assert.Equal("05", db.Scalar("SELECT jn_yuhyung FROM jinryo01.jn202401 WHERE jn_chart = @p0", Chart))
         Assert.Equal("B,C", db.Scalar("SELECT GROUP_CONCAT(dd_gubun ORDER BY dd_dup) FROM cs2002.d91801000 WHERE dd_chart = @p0 AND dd_yuhyung = '05' AND dd_jinchal = '72'", Chart))
     End Sub
 
