@@ -70,6 +70,7 @@ Partial Public Class AdmissionForm
         Dim esGrade As String = "", patStatus As String = ""
         If newAdmission Then
             Call New clsWonmu().NameBandSend(itR.Chart, esGrade, patStatus)
+            itR.Age = NaiGaesan(itR.Ibymd, itR.Jumin)
         Else
             Dim where As String = " AND sjc_chart = '" & MySqlHelper.EscapeString(itR.Chart) & "' AND sjc_index = "
             esGrade = SjcData.GetModel("sjc_jc", where & "'2'").jc & ""

@@ -73,7 +73,7 @@ Public Class FrmPatStatus
 
         ' okClicked, esGrade and patStatus are set only here; closing with 종료 leaves them unset.
         okClicked = True
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -112,7 +112,7 @@ Public Class FrmPatStatus
 
 
     Private Sub cmdExit_Click(sender As Object, e As EventArgs) Handles cmdExit.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub cmdWhakin_Click(sender As Object, e As EventArgs) Handles cmdWhakin.Click

@@ -1211,7 +1211,7 @@ nextMonth:
 
     Private Sub cmdExit_Click(sender As Object, e As EventArgs) Handles cmdExit.Click
 
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 

@@ -135,8 +135,10 @@ Public Class AdmissionTests
         Assert.Equal(" ☆ 미 입원중인 환자입니다.!!", C(Of Control)("lblIb").Text)
         Assert.Equal($"04 보험|{D(0)}|71 입원내과|01", Row("sprChung", 0, "유형", "진료시작", "과목", "사업"))
         C(Of Control)("txtLBs").Text = "081" : C(Of Control)("txtMBs").Text = "0101" : C(Of Control)("txtSBs").Text = "01"
+        OnDialog(Sub(dlg) Find(Of Button)(dlg, "cmdWhakin").PerformClick()) ' the name band's grade and status
         Click("cmdSave")
         Assert.Empty(watcher.Messages)
+        Assert.True(form.Enabled) ' the screen takes the next load and save
         Dim auto = Value("SELECT it_auto FROM cs2002.it WHERE it_chart = @p0 AND it_ibymd = @p1 AND it_jinchal = '81' AND it_bscode = '081010101' AND it_gubun = '0'", Chart, D(0))
         Assert.NotEqual("", auto)
         Assert.Equal($"04|{D(0)}|71|01", Value("SELECT CONCAT_WS('|', ch_yuhyung, ch_startymd, ch_kwamok, ch_saup) FROM cs2002.ich WHERE ch_itauto = @p0", auto))
@@ -239,10 +241,11 @@ Public Class AdmissionTests
         OnDialog(Sub(dlg)
                      Find(Of TextBox)(dlg, "txtYear").Text = "2001" : Find(Of TextBox)(dlg, "txtMonth").Text = "01" : Find(Of TextBox)(dlg, "txtDay").Text = "31"
                      Find(Of Button)(dlg, "cmdSepStart").PerformClick()
-                     dlg.Close()
+                     Find(Of Button)(dlg, "cmdExit").PerformClick()
                  End Sub)
         Click("cmdSeparation")
         Assert.Equal({"2001년 01월 분리 작업을 시작하시겠습니까?", "2001년 01월 분리작업이 완료되었습니다.!!!"}, watcher.Messages)
+        Assert.True(form.Enabled)
         Assert.Equal("20010101-20010131-1|20010201--0", Value("SELECT GROUP_CONCAT(CONCAT_WS('-', ch_startymd, ch_endymd, ch_gubun) ORDER BY ch_startymd SEPARATOR '|') FROM cs2002.ich WHERE ch_itauto = @p0", auto))
     End Sub
 
