@@ -136,9 +136,12 @@ Public Class AdmissionTests
         Assert.Equal($"04 보험|{D(0)}|71 입원내과|01", Row("sprChung", 0, "유형", "진료시작", "과목", "사업"))
         C(Of Control)("txtLBs").Text = "081" : C(Of Control)("txtMBs").Text = "0101" : C(Of Control)("txtSBs").Text = "01"
         OnDialog(Sub(dlg) Find(Of Button)(dlg, "cmdWhakin").PerformClick()) ' the name band's grade and status
-        Click("cmdSave")
+        Printed(Sub() Click("cmdSave"), 15)
         Assert.Empty(watcher.Messages)
         Assert.True(form.Enabled) ' the screen takes the next load and save
+        Dim band = New IO.DirectoryInfo(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).GetFiles().OrderBy(Function(f) f.LastWriteTime).Last().FullName
+        Dim bandText = Function() Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", $"""{band}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Assert.True(Threading.SpinWait.SpinUntil(Function() bandText().Contains($"(M/{Today.Year - 1980})"), 10000), "the band has no age") ' born 1980-01-01
         Dim auto = Value("SELECT it_auto FROM cs2002.it WHERE it_chart = @p0 AND it_ibymd = @p1 AND it_jinchal = '81' AND it_bscode = '081010101' AND it_gubun = '0'", Chart, D(0))
         Assert.NotEqual("", auto)
         Assert.Equal($"04|{D(0)}|71|01", Value("SELECT CONCAT_WS('|', ch_yuhyung, ch_startymd, ch_kwamok, ch_saup) FROM cs2002.ich WHERE ch_itauto = @p0", auto))
