@@ -69,12 +69,11 @@ Public Class StatisticsTests
         Assert.Equal({d2 & "|961|3|1|33.33%", d1 & "|961|3|2|66.67%", d0 & "|961|3|1|33.33%"}, Rows(Sheet(form, "sprBs", 1), 1, 2, 3, 4, 5))
         Assert.Equal(1, Find(Of FpSpread)(form, "sprBs").ActiveSheetIndex)
     End Sub
-    ' Hands each print preview's document to the printer (the PDF printer here) and counts the pages drawn.
-    Private Shared Function Printing(pages As List(Of Integer)) As DialogWatcher
+    ' Presses the print button of each print preview (to the PDF printer here) and closes the preview.
+    Private Shared Function Printing() As DialogWatcher
         Return New DialogWatcher(Sub(dlg)
-                                     Dim document = CType(dlg, PrintPreviewDialog).Document
-                                     AddHandler document.PrintPage, Sub() pages.Add(1)
-                                     document.Print()
+                                     Dim bar = dlg.Controls.OfType(Of ToolBar)().First()
+                                     GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, {New ToolBarButtonClickEventArgs(bar.Buttons(0))})
                                      dlg.Close()
                                  End Sub)
     End Function
@@ -93,21 +92,18 @@ Public Class StatisticsTests
         Dim graph = Opened("frmBsrGraph"), wards = Sheet(graph, "sprBST", 1)
         Assert.Equal("961", wards.Columns(2).Label)
         Assert.Equal({"33.33", "66.67", "33.33"}, Enumerable.Range(0, 3).Select(Function(r) Format(wards.Cells(r, 2).Value, "0.00")))
-        Assert.True(wards.Charts.Count > 0)
-        Dim pages As New List(Of Integer)
-        Using Printing(pages)
-            Click(graph, "btnPrint")
+        Assert.Equal({d2, d1, d0}.Select(Function(d) d.Substring(6)), wards.Charts.Last().Model.PlotAreas(0).Series(0).CategoryNames.Select(Function(v) CStr(v)))
+        Using Printing()
+            Printed(Sub() Click(graph, "btnPrint"))
         End Using
-        Assert.NotEmpty(pages)
     End Sub
 
     <Fact>
     Public Sub BsOpRate_PrintsTheSheetAndSavesItAsAWorkbook()
-        Dim form = SearchRates(1, 0, "961"), pages As New List(Of Integer), path = IO.Path.Combine(IO.Path.GetTempPath(), "hstat_rates.xlsx")
-        Using Printing(pages)
-            Click(form, "btnPrint")
+        Dim form = SearchRates(1, 0, "961"), path = IO.Path.Combine(IO.Path.GetTempPath(), "hstat_rates.xlsx")
+        Using Printing()
+            Printed(Sub() Click(form, "btnPrint"))
         End Using
-        Assert.NotEmpty(pages)
         IO.File.Delete(path)
         Using watcher = Saving(path)
             Click(form, "btnExcel")

@@ -13,10 +13,20 @@ Namespace FarPoint.Win.Chart
         End Sub
     End Class
 
-    ''' <summary>Values of a series: given by a data source (a SeriesDataField) or added one by one.</summary>
+    ''' <summary>Values of a series: given by a data source (a SeriesDataField) or added one by one; setting
+    ''' the data source starts the collection anew.</summary>
     Public Class DataCollection
         Inherits List(Of Object)
+        Private source As Object
+
         Public Property DataSource As Object
+            Get
+                Return source
+            End Get
+            Set(value As Object)
+                Clear() : source = value
+            End Set
+        End Property
 
         Friend Function Resolve() As List(Of Object)
             Dim field As FarPoint.Win.Spread.Chart.SeriesDataField = TryCast(DataSource, FarPoint.Win.Spread.Chart.SeriesDataField)
