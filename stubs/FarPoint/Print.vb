@@ -145,8 +145,9 @@ Namespace FarPoint.Win.Spread
                 End If
                 If sheet.PrintInfo.Preview Then
                     Using preview As New PrintPreviewDialog With {.Document = document}
-                        ' Mono's preview leaves its print button (the first, tagged 0) undone: it prints here
-                        AddHandler preview.Controls.OfType(Of ToolBar)().First().ButtonClick, Sub(s, e) If Equals(e.Button.Tag, 0) Then document.Print()
+                        ' Mono's preview leaves its print button (the first, tagged 0) undone and keeps its own
+                        ' controller on the document: the button prints here through the standard one
+                        AddHandler preview.Controls.OfType(Of ToolBar)().First().ButtonClick, Sub(s, e) If Equals(e.Button.Tag, 0) Then document.PrintController = New StandardPrintController() : document.Print()
                         If RaisePreviewShowing(preview) Then preview.ShowDialog(FindForm())
                     End Using
                 Else
