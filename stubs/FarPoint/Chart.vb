@@ -165,9 +165,11 @@ Namespace FarPoint.Win.Spread.Chart
                 End If
             Next
             ' category labels and titles
-            Dim every As Integer = Math.Max(1, CInt(Math.Ceiling(count * 40 / area.Width)))
+            ' every how many slots a label stands: each label gets the room of its slots, centred on its point
+            Dim labelWidth As Integer = Math.Max(40, categories.Select(Function(c) TextRenderer.MeasureText(c, font).Width).DefaultIfEmpty().Max())
+            Dim every As Integer = Math.Max(1, CInt(Math.Ceiling(count * labelWidth / area.Width)))
             For k As Integer = 0 To categories.Count - 1 Step every
-                TextRenderer.DrawText(g, categories(k), font, New Rectangle(CInt(area.Left + slot * k - 20 + slot / 2), area.Bottom + 3, 40 * every, 16), Color.Black, TextFormatFlags.Left)
+                TextRenderer.DrawText(g, categories(k), font, New Rectangle(CInt(area.Left + slot * (k + 0.5F) - slot * every / 2), area.Bottom + 3, CInt(slot * every), 16), Color.Black, TextFormatFlags.HorizontalCenter)
             Next
             TextRenderer.DrawText(g, plot.XAxis.Title.Trim(), font, New Rectangle(area.Left, area.Bottom + 22, area.Width, 34), Color.Black, TextFormatFlags.HorizontalCenter Or TextFormatFlags.WordBreak)
             Dim state = g.Save()
