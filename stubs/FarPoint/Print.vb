@@ -232,7 +232,8 @@ Namespace FarPoint.Win.Spread
             Dim pages As New List(Of List(Of Integer)) From {New List(Of Integer)}
             Dim used As Single = 0
             For Each i As Integer In items
-                If used + size(i) > room AndAlso pages.Last().Count > 0 Then pages.Add(New List(Of Integer)) : used = 0
+                ' half a unit of tolerance: the room worked out from the fitted scale is off by its rounding
+                If used + size(i) > room + 0.5F AndAlso pages.Last().Count > 0 Then pages.Add(New List(Of Integer)) : used = 0
                 pages.Last().Add(i)
                 used += size(i)
             Next
