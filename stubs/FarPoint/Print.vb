@@ -145,6 +145,9 @@ Namespace FarPoint.Win.Spread
                 End If
                 If sheet.PrintInfo.Preview Then
                     Using preview As New PrintPreviewDialog With {.Document = document}
+                        ' Mono's preview leaves its print button (the first, tagged 0) undone and keeps its own
+                        ' controller on the document: the button prints here through the standard one
+                        AddHandler preview.Controls.OfType(Of ToolBar)().First().ButtonClick, Sub(s, e) If Equals(e.Button.Tag, 0) Then document.PrintController = New StandardPrintController() : document.Print()
                         If RaisePreviewShowing(preview) Then preview.ShowDialog(FindForm())
                     End Using
                 Else
@@ -229,7 +232,8 @@ Namespace FarPoint.Win.Spread
             Dim pages As New List(Of List(Of Integer)) From {New List(Of Integer)}
             Dim used As Single = 0
             For Each i As Integer In items
-                If used + size(i) > room AndAlso pages.Last().Count > 0 Then pages.Add(New List(Of Integer)) : used = 0
+                ' half a unit of tolerance: the room worked out from the fitted scale is off by its rounding
+                If used + size(i) > room + 0.5F AndAlso pages.Last().Count > 0 Then pages.Add(New List(Of Integer)) : used = 0
                 pages.Last().Add(i)
                 used += size(i)
             Next
