@@ -53,9 +53,10 @@ Namespace pelnodexModCommon
             Return If(CurrentTransaction IsNot Nothing AndAlso CurrentTransaction.Connection Is con, CurrentTransaction, Nothing)
         End Function
 
-        ''' <summary>Runs a SELECT in database db and returns its rows. A failure reaches the caller.</summary>
+        ''' <summary>Runs a SELECT in database db and returns its rows; an empty statement gives no rows. A failure reaches the caller.</summary>
         Public Function My_SELECT(con As MySqlConnection, sql As String, Optional db As String = "") As DataTable
             Dim dt As New DataTable
+            If Trim(sql & "") = "" Then Return dt
             Using cmd = NewCommand(con, sql, db), adapter As New MySqlDataAdapter(cmd)
                 adapter.Fill(dt)
             End Using
@@ -638,10 +639,10 @@ Namespace pelnodexModCommon
 #Region "Code and name look-ups"
         Private Const DoctorOnDay As String = " FROM doctor WHERE doctor_code = @p0 AND doctor_ymd <= @p1 AND (doctor_jungji = '' OR doctor_jungji >= @p1) "
 
-        ''' <summary>The name of the 진료실 (doctor) valid on ymd; memo takes the same name.</summary>
+        ''' <summary>The name of the 진료실 (doctor) valid on ymd; memo takes its department.</summary>
         Public Function jinchalMyungSeek(jinchal As String, ymd As String, Optional ByRef memo As String = "") As String
-            memo = SeekValue("SELECT doctor_myung" & DoctorOnDay & "ORDER BY doctor_ymd DESC LIMIT 1", WSREC.DBDir, Trim(jinchal & ""), ymd)
-            Return memo
+            memo = KwamokSeek(myCon, jinchal, ymd)
+            Return SeekValue("SELECT doctor_myung" & DoctorOnDay & "ORDER BY doctor_ymd DESC LIMIT 1", WSREC.DBDir, Trim(jinchal & ""), ymd)
         End Function
 
         ''' <summary>
@@ -680,7 +681,7 @@ Namespace pelnodexModCommon
         Public Function yuhyungCategorySeek(yuhyung As String, jongbl As String, gongsang As String, saupKiho As String, mode As Integer) As String
             Dim name = CodeMyungSeek("유형", yuhyung)
             If Trim(yuhyung) = "05" AndAlso Trim(jongbl & "") <> "" Then name &= CodeMyungSeek("종별", jongbl)
-            If Trim(gongsang & "") <> "" Then name &= "(" & CodeMyungSeek("공상", gongsang, False, gongsang) & ")"
+            If Trim(gongsang & "") <> "" AndAlso Trim(gongsang & "") <> "0" Then name &= "(" & CodeMyungSeek("공상", gongsang, False, gongsang) & ")"
             If (Trim(yuhyung) = "07" OrElse Trim(yuhyung) = "08") AndAlso Trim(saupKiho & "") <> "" Then name &= " " & Trim(saupKiho)
             Return If(mode = 1, Trim(yuhyung) & " " & name, name)
         End Function

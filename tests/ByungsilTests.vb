@@ -103,6 +103,7 @@ Public Class ByungsilTests
 
     <Fact>
     Public Sub Byungsil_ShowsTheBedsWithTheirInpatientAndCounts()
+        db.Execute("UPDATE cs2002.doctor SET doctor_kwamok = '01' WHERE doctor_code = '95'")
         Dim form = OpenBoard()
         Dim sheet = Board(form)
         Dim row = BedRow(form, "951-0101-01")
@@ -111,6 +112,7 @@ Public Class ByungsilTests
         Assert.Equal("병실환자", sheet.GetText(row, sheet.Columns("수진자").Index))
         Assert.Equal("M", sheet.GetText(row, sheet.Columns("성").Index))
         Assert.Equal("2", sheet.GetText(row, sheet.Columns("HD").Index))
+        Assert.Equal("01", sheet.GetText(row, sheet.Columns("과목").Index))
         Assert.Equal(Color.FromArgb(219, 238, 253), sheet.Cells(BedRow(form, "951-0102-01"), 0).BackColor)
         Assert.Equal("", sheet.GetText(BedRow(form, "951-0101-02"), sheet.Columns("차트번호").Index))
         Assert.Equal("* 재원환자수 : 1 / 3", Find(form, "lblNum").Text)

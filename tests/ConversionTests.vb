@@ -208,15 +208,22 @@ Public Class ConversionTests
 
     <Fact>
     Public Sub ChartExchange_MovesTheDataToTheNewChartAndLogsIt()
+        ' Room 72 in business 02, which has no jr tables.
+        db.Execute("UPDATE cs2002.doctor SET doctor_saup = '02' WHERE doctor_code = '72' AND doctor_myung = '변환2'")
         OnScreen(Sub(form)
-                     MoveTo(form, NewChart)
-                     form.Close()
+                     watcher.OnDialog = Nothing
+                     Try
+                         MoveTo(form, NewChart)
+                     Finally
+                         form.Close()
+                     End Try
                  End Sub)
         wonmu.chartExchange(user, Chart, "01")
         Assert.Contains("차트번호 이동작업이 완료되었습니다.!!", watcher.Messages)
         Assert.Equal("2|04|71|2|" & NewChart, db.Scalar(Visit))
         Assert.Equal(NewChart, db.Scalar("SELECT jy_chart FROM jinryo01.jy202401 WHERE jy_yscode = 'ZZ9001' AND jy_chart IN (@p0, @p1)", Chart, NewChart))
         Assert.Equal(NewChart, db.Scalar("SELECT cml_nchart FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart))
+        Assert.Contains("cs2002.ich", CStr(db.Scalar("SELECT cml_loginfo FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart)))
     End Sub
 
     <Fact>

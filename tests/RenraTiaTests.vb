@@ -111,6 +111,7 @@ Public Class RenraTiaTests
 
     <Fact>
     Public Sub InpatientListShowsEachStayOfThePeriodWithItsDaysAndTheCountsPerType()
+        db.Execute("UPDATE cs2002.it SET it_gongsang = '0' WHERE it_chart = '92100001'")
         Dim form = Open(False)
         Assert.Equal("", Search(form, 0))
         Dim list = Sheet(form, "sprList")
@@ -119,6 +120,8 @@ Public Class RenraTiaTests
                       $"92100002|명부환자이|F|{Val(AgeCalculate(D(0), "19800101"))}|921-0101-02|{Dtrim(D(5))}| |6|6",
                       $"92100003|명부환자삼|M|{Val(AgeCalculate(D(3), "19800101"))}|921-0101-01|{Dtrim(D(20))}|{Dtrim(D(3))}|5|18"},
                      Enumerable.Range(0, 3).Select(Function(r) Row(list, r, 0, 2, 3, 4, 7, 10, 11, 14, 16)))
+        ' 유형 04 has no name here, and 공상 "0" adds no "(0)" to it.
+        Assert.Equal("", list.GetText(0, 1))
         Assert.Equal("     합 계 ==============>|19|155", Row(list, 3, 9, 14, 16))
         Assert.Equal("☞ #의급(1종:1   2종:0  행려: 0  2장애:0 )", list.GetText(6, 9))
         Assert.Equal({"1", "1", "1", "3"}, {"lblBohum", "lblBoho", "lblIlban", "lblNum"}.Select(Function(n) C(Of Control)(form, n).Text))
