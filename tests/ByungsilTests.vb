@@ -255,6 +255,20 @@ Public Class ByungsilTests
         Assert.True(Field(Of CheckBox)(form, "chkPG_chkAll").Checked)
     End Sub
 
+    ' The 병실별 tab draws the spacer column between the rooms (G) under a header left empty, not its letter.
+    <Fact>
+    Public Sub ByRoom_LeavesTheSpacerColumnsHeaderEmpty()
+        Dim form = OpenBoard()
+        Field(Of DevComponents.DotNetBar.TabControl)(form, "tabList").SelectedTabIndex = 2
+        Dim spread = CType(Find(form, "sprShort3"), FarPoint.Win.Spread.FpSpread), sheet = spread.ActiveSheet
+        Dim left = CInt(sheet.RowHeader.Columns(0).Width + Enumerable.Range(0, 6).Sum(Function(c) sheet.Columns(c).Width))
+        Using shot As New Bitmap(spread.Width, spread.Height), g = Graphics.FromImage(shot)
+            GetType(Control).GetMethod("OnPaint", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(spread, {New PaintEventArgs(g, spread.ClientRectangle)})
+            Assert.Equal("나 이|", sheet.ColumnHeader.Cells(0, 5).Text & "|" & sheet.ColumnHeader.Cells(0, 6).Text)
+            Assert.Equal(0, (From x In Enumerable.Range(left + 2, CInt(sheet.Columns(6).Width) - 4) From y In Enumerable.Range(2, CInt(sheet.ColumnHeader.Rows(0).Height) - 4) Where shot.GetPixel(x, y).GetBrightness() < 0.4).Count()) ' no letter drawn
+        End Using
+    End Sub
+
     <Fact>
     Public Sub BsOpRate_OpensTheOccupancyScreen()
         Click(OpenBoard(), "btnBsOpRate")

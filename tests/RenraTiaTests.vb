@@ -228,6 +228,7 @@ Public Class RenraTiaTests
         Dim ward = Opened("FrmRenraTia").Controls.Find("FrmBDList", True).First()
         Dim days = Sheet(ward, "sprList1")
         Assert.Equal("명부병동", Sheet(ward, "sprList0").GetText(2, 2))
+        Assert.Equal(Sheet(ward, "sprList0").GetText(2, 3), Sheet(ward, "sprList0").GetText(3, 3)) ' 소계's 계 sums its row as the ward's does
         DoubleClick(ward, "sprList1", 2, 1)
         Dim dayList = Opened("FrmDayBDLIst")
         Assert.Equal(days.GetText(2, 1), Format(C(Of DateTimePicker)(dayList, "dtpYmd").Value, "yyyy-MM-dd"))

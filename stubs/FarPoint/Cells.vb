@@ -54,9 +54,7 @@ Namespace FarPoint.Win.Spread
                 Return Grid.Sheet.ValueOf(Grid, Row1, Column1)
             End Get
             Set(v As Object)
-                Apply(Sub(d)
-                          d.Value = v : d.Formula = Nothing
-                      End Sub)
+                Apply(Sub(d) d.Value = v)
             End Set
         End Property
 

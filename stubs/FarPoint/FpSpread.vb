@@ -524,7 +524,7 @@ Namespace FarPoint.Win.Spread
                     End Using
                     Dim value As Object = sheet.ValueOf(grid, rb.Index, cb.Index)
                     Dim text As String = sheet.TextOf(grid, rb.Index, cb.Index)
-                    If header AndAlso text = "" Then
+                    If header AndAlso value Is Nothing Then
                         If grid Is sheet.ColumnHeaderGrid AndAlso rb.Index = lastHeaderRow Then
                             text = If(grid.ColumnList(cb.Index).Label, FormulaEngine.ColumnLetters(cb.Index))
                         ElseIf grid Is sheet.RowHeaderGrid AndAlso cb.Index = lastHeaderColumn Then
