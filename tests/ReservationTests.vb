@@ -243,6 +243,47 @@ Public Class ReservationTests
         Assert.Equal("150000|99", Yk("yk_yktime, yk_gubun"))
     End Sub
 
+    ' Picking the kind in the 예약분류 combo of an empty slot asks and books that kind at the slot's time.
+    <Fact>
+    Public Sub ReverselistLoad_BooksTheKindPickedInTheComboOfAnEmptySlot()
+        Using watcher = List(Sub(dlg)
+                                 Dim spread = CType(Find(dlg, "sprList"), FarPoint.Win.Spread.FpSpread)
+                                 spread.Sheets(0).SetActiveCell(RowOf(spread.Sheets(0), -1, "15:00"), 3)
+                                 GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(spread, {New KeyEventArgs(Keys.F2)})
+                                 Dim combo = spread.Controls.OfType(Of ComboBox)().Single()
+                                 combo.SelectedIndex = combo.FindStringExact("테스트예약")
+                                 GetType(ComboBox).GetMethod("OnDropDownClosed", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(combo, {EventArgs.Empty})
+                                 For i = 1 To 100
+                                     If Yk("yk_auto") <> "" Then Exit For
+                                     Application.DoEvents() : Threading.Thread.Sleep(50)
+                                 Next
+                                 dlg.Close()
+                             End Sub, "1500")
+            Assert.Contains("예약하시겠습니까?", watcher.Messages)
+        End Using
+        Assert.Equal("150000|99", Yk("yk_yktime, yk_gubun"))
+    End Sub
+
+    ' A note edited twice in the list's 사유상세 cell is saved as RTF each time, its text gaining no blank lines.
+    <Fact>
+    Public Sub ReverselistLoad_SavesTheNoteEditedInTheListAsRtf()
+        Booking(sayu:="검사")
+        Using List(Sub(dlg)
+                       Dim spread = CType(Find(dlg, "sprList"), FarPoint.Win.Spread.FpSpread)
+                       For Each typed In {" 전", " 금식"}
+                           spread.Sheets(0).SetActiveCell(RowOf(spread.Sheets(0), 5, "예약환자"), 11)
+                           GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(spread, {New KeyEventArgs(Keys.F2)})
+                           Dim box = spread.Controls.OfType(Of TextBoxBase)().Single()
+                           box.SelectedText = typed
+                           GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+                       Next
+                       dlg.Close()
+                   End Sub)
+        End Using
+        Assert.Equal("검사 전 금식", Yk("yk_sayu"))
+        Assert.StartsWith("{\rtf", Yk("yk_rtf"))
+    End Sub
+
     <Fact>
     Public Sub ReverselistLoad_PrintsAndKeepsFontSizeCancelledRowsAndScreenSize()
         Booking() : Booking("110000", chojin:=True)

@@ -1,8 +1,8 @@
 ' Stand-in for FarPoint Spread, namespace FarPoint.Win.Spread.CellType: the cell types. Each one turns
 ' a cell's value into the text it shows (Format) and typed text back into a value (Parse), paints the
-' cell and gives the editor used to change it: text, general, currency, number, percent, mask and
-' rich-text cells edit in a TextBox, combo cells in an FpCombo; check-box and button cells act on a
-' click. The header renderers only carry the colours the designers give them.
+' cell and gives the editor used to change it: text, general, currency, number, percent and mask cells
+' edit in a TextBox, rich-text cells in a RichTextBox, combo cells in an FpCombo; check-box and button
+' cells act on a click. The header renderers only carry the colours the designers give them.
 
 Namespace FarPoint.Win.Spread.CellType
 
@@ -201,8 +201,8 @@ Namespace FarPoint.Win.Spread.CellType
         Friend Overrides Function Format(value As Object) As String
             Dim text As String = MyBase.Format(value)
             If Not text.StartsWith("{\rtf") Then Return text
-            Using box As New RichTextBox()
-                box.Rtf = text
+            Using box As New RichTextEditor()
+                box.Value = text
                 Return box.Text
             End Using
         End Function
@@ -211,6 +211,29 @@ Namespace FarPoint.Win.Spread.CellType
             Get
                 Return WordWrap OrElse Multiline
             End Get
+        End Property
+
+        Friend Overrides Function CreateEditor() As Control
+            Return New RichTextEditor With {.BorderStyle = BorderStyle.None, .Multiline = True, .WordWrap = WrapsText}
+        End Function
+    End Class
+
+    ''' <summary>The rich-text cell's editor; Value is its RTF. Mono reads every \par, the last one too, as a line
+    ''' break, and writes the 16-bit characters as \'XXXX, which it cannot read back: the line breaks so left at the
+    ''' end are dropped, and those characters are written as \uN?.</summary>
+    Friend Class RichTextEditor
+        Inherits RichTextBox
+
+        Friend Property Value As String
+            Get
+                Return System.Text.RegularExpressions.Regex.Replace(Rtf, "\\'([0-9A-F]{4})", Function(m) "\u" & CShort(Convert.ToInt32(m.Groups(1).Value, 16) - If(Convert.ToInt32(m.Groups(1).Value, 16) > 32767, 65536, 0)) & "?")
+            End Get
+            Set(v As String)
+                Rtf = v
+                While Text.EndsWith(vbLf)
+                    [Select](TextLength - 1, 1) : SelectedText = ""
+                End While
+            End Set
         End Property
     End Class
 

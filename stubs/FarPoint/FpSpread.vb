@@ -818,6 +818,8 @@ Namespace FarPoint.Win.Spread
             box.BackColor = If(style.BackColor.IsEmpty, Color.White, style.BackColor)
             box.Bounds = Rectangle.Inflate(bounds, -1, -1)
             box.Text = If(typed, editStartText)
+            Dim rich As CellType.RichTextEditor = TryCast(box, CellType.RichTextEditor)
+            If rich IsNot Nothing AndAlso typed Is Nothing AndAlso CStr(sheet.GetValue(row, column) & "").StartsWith("{\rtf") Then rich.Value = CStr(sheet.GetValue(row, column))
             If TypeOf box Is ComboBox AndAlso typed Is Nothing Then CType(box, ComboBox).SelectedItem = CType(box, ComboBox).Items.Cast(Of Object).FirstOrDefault(Function(i) CStr(i) = editStartText)
             AddHandler box.PreviewKeyDown, AddressOf EditorPreviewKeyDown
             AddHandler box.KeyDown, AddressOf EditorKeyDown
@@ -831,7 +833,7 @@ Namespace FarPoint.Win.Spread
             If typed IsNot Nothing Then RaiseEvent EditChange(Me, New EditorNotifyEventArgs(sheet, box, row, column))
         End Sub
 
-        ''' <summary>Takes the editor away; with commit the typed text becomes the cell's, raising Change when it differs.</summary>
+        ''' <summary>Takes the editor away; with commit the typed text (a rich-text editor's RTF) becomes the cell's, raising Change when it differs.</summary>
         Private Sub EndEdit(commit As Boolean)
             Dim box As Control = editor
             If box Is Nothing Then Return
@@ -842,7 +844,11 @@ Namespace FarPoint.Win.Spread
             Controls.Remove(box)
             If hadFocus Then Focus()
             Dim changed As Boolean = commit AndAlso text <> editStartText
-            If changed Then editSheet.SetText(editRow, editColumn, text)
+            If changed AndAlso TypeOf box Is CellType.RichTextEditor Then
+                editSheet.SetValue(editRow, editColumn, CType(box, CellType.RichTextEditor).Value)
+            ElseIf changed Then
+                editSheet.SetText(editRow, editColumn, text)
+            End If
             If changed Then RaiseEvent Change(Me, New ChangeEventArgs(editSheet, editRow, editColumn))
             RaiseEvent EditModeOff(Me, EventArgs.Empty)
             Invalidate()
@@ -900,13 +906,16 @@ Namespace FarPoint.Win.Spread
             If editor Is sender Then BeginInvoke(New Action(Sub() If editor Is sender AndAlso Not CType(sender, Control).ContainsFocus Then FinishEdit()))
         End Sub
 
-        ''' <summary>A closed combo list sets the cell to the chosen entry, ends the edit and raises ComboCloseUp.</summary>
+        ''' <summary>A closed combo list sets the cell to the chosen entry, raising Change when it differs, and raises
+        ''' ComboCloseUp; the edit goes on until the editor is left.</summary>
         Private Sub EditorDropDownClosed(sender As Object, e As EventArgs)
             If editor IsNot sender Then Return
             Dim combo As ComboBox = CType(sender, ComboBox)
-            Dim sheet As SheetView = editSheet, row As Integer = editRow, column As Integer = editColumn
-            EndEdit(combo.SelectedIndex >= 0 OrElse combo.DropDownStyle = ComboBoxStyle.DropDown)
-            RaiseEvent ComboCloseUp(Me, New EditorNotifyEventArgs(sheet, combo, row, column))
+            If (combo.SelectedIndex >= 0 OrElse combo.DropDownStyle = ComboBoxStyle.DropDown) AndAlso combo.Text <> editStartText Then
+                editSheet.SetText(editRow, editColumn, combo.Text) : editStartText = combo.Text
+                RaiseEvent Change(Me, New ChangeEventArgs(editSheet, editRow, editColumn))
+            End If
+            RaiseEvent ComboCloseUp(Me, New EditorNotifyEventArgs(editSheet, combo, editRow, editColumn))
         End Sub
 
         ' ---- printing and saving (see Print.vb and Excel.vb) ----
