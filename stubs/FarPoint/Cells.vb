@@ -451,6 +451,9 @@ Namespace FarPoint.Win.Spread
             For Each area As Grid In {sheet.BodyGrid, sheet.ColumnHeaderGrid}
                 For r As Integer = 0 To area.RowList.Count - 1
                     If area.RowList(r).Cells Is Nothing Then Continue For
+                    ' a cell spanning several columns (a group's header) is no measure of its first one
+                    Dim own As CellData = area.GetCell(r, First, False)
+                    If own IsNot Nothing AndAlso own.ColumnSpan > 1 Then Continue For
                     Dim text As String = sheet.TextOf(area, r, First)
                     If text <> "" Then widest = Math.Max(widest, TextRenderer.MeasureText(text, If(area.Resolve(r, First).Font, sheet.DefaultFont)).Width)
                 Next
