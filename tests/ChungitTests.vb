@@ -61,11 +61,6 @@ Public Class ChungitTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Sub Key(control As Control, k As Keys)
-        control.GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {New KeyEventArgs(k)})
-        Application.DoEvents()
-    End Sub
-
     ' Types a chart number and Enter, as the user loads an inpatient.
     Private Sub Load(Optional chart As String = "08200001")
         C(Of TextBox)("txtChart").Text = chart

@@ -233,15 +233,18 @@ Public Class ReservationTests
         Assert.Equal($"{done}|100000|1,{done + 1}|100000|0,{done + 2}|140000|0", Yk("yk_auto, yk_yktime, yk_check"))
     End Sub
 
+    ' Picking the kind in the 예약분류 combo of an empty slot asks and books that kind at the slot's time; a closed slot is locked.
     <Fact>
     Public Sub ReverselistLoad_BooksTheKindChosenInTheSheetAndRefusesAClosedSlot()
         Dim closedRow As Boolean
         Using watcher = List(Sub(dlg)
-                                 Dim rows = Sheet(dlg, "sprList"), row = RowOf(rows, -1, "15:00")
+                                 Dim spread = CType(Find(dlg, "sprList"), FarPoint.Win.Spread.FpSpread), rows = spread.Sheets(0)
                                  closedRow = rows.Rows(RowOf(rows, -1, "12:00")).Locked
-                                 rows.SetActiveCell(row, 3)
-                                 rows.Cells(row, 3).Value = "99"
-                                 Raise(dlg, "sprList_ComboCloseUp", New FarPoint.Win.Spread.EditorNotifyEventArgs(rows, Nothing, row, 3))
+                                 rows.SetActiveCell(RowOf(rows, -1, "15:00"), 3)
+                                 Key(spread, Keys.F2)
+                                 Dim combo = spread.Controls.OfType(Of ComboBox)().Single()
+                                 combo.SelectedIndex = combo.FindStringExact("테스트예약")
+                                 GetType(ComboBox).GetMethod("OnDropDownClosed", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(combo, {EventArgs.Empty})
                                  For i = 1 To 100
                                      If Yk("yk_auto") <> "" Then Exit For
                                      Application.DoEvents() : Threading.Thread.Sleep(50)
@@ -254,27 +257,6 @@ Public Class ReservationTests
         Assert.Equal("150000|99", Yk("yk_yktime, yk_gubun"))
     End Sub
 
-    ' Picking the kind in the 예약분류 combo of an empty slot asks and books that kind at the slot's time.
-    <Fact>
-    Public Sub ReverselistLoad_BooksTheKindPickedInTheComboOfAnEmptySlot()
-        Using watcher = List(Sub(dlg)
-                                 Dim spread = CType(Find(dlg, "sprList"), FarPoint.Win.Spread.FpSpread)
-                                 spread.Sheets(0).SetActiveCell(RowOf(spread.Sheets(0), -1, "15:00"), 3)
-                                 GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(spread, {New KeyEventArgs(Keys.F2)})
-                                 Dim combo = spread.Controls.OfType(Of ComboBox)().Single()
-                                 combo.SelectedIndex = combo.FindStringExact("테스트예약")
-                                 GetType(ComboBox).GetMethod("OnDropDownClosed", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(combo, {EventArgs.Empty})
-                                 For i = 1 To 100
-                                     If Yk("yk_auto") <> "" Then Exit For
-                                     Application.DoEvents() : Threading.Thread.Sleep(50)
-                                 Next
-                                 dlg.Close()
-                             End Sub, "1500")
-            Assert.Contains("예약하시겠습니까?", watcher.Messages)
-        End Using
-        Assert.Equal("150000|99", Yk("yk_yktime, yk_gubun"))
-    End Sub
-
     ' A note edited twice in the list's 사유상세 cell is saved as RTF each time, its text gaining no blank lines.
     <Fact>
     Public Sub ReverselistLoad_SavesTheNoteEditedInTheListAsRtf()
@@ -283,10 +265,10 @@ Public Class ReservationTests
                        Dim spread = CType(Find(dlg, "sprList"), FarPoint.Win.Spread.FpSpread)
                        For Each typed In {" 전", " 금식"}
                            spread.Sheets(0).SetActiveCell(RowOf(spread.Sheets(0), 5, "예약환자"), 11)
-                           GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(spread, {New KeyEventArgs(Keys.F2)})
+                           Key(spread, Keys.F2)
                            Dim box = spread.Controls.OfType(Of TextBoxBase)().Single()
                            box.SelectedText = typed
-                           GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+                           Key(box, Keys.Enter)
                        Next
                        dlg.Close()
                    End Sub)

@@ -14,6 +14,12 @@ Public Module Screens
         Return Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = name)
     End Function
 
+    ' Presses a key on the control, as its KeyDown takes it.
+    Public Sub Key(control As Control, k As Keys)
+        control.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, {New KeyEventArgs(k)})
+        Application.DoEvents()
+    End Sub
+
     ' Runs a print and waits up to the given seconds for the PDF printer's new file.
     Public Sub Printed(print As Action, Optional seconds As Integer = 10)
         Dim pdf = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
