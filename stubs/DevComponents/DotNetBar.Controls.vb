@@ -290,7 +290,7 @@ Namespace DevComponents.DotNetBar.Controls
         ' The RTF, with the 16-bit characters that Mono writes as \'XXXX written as \uN? so that they read back.
         Public Shadows Property Rtf As String
             Get
-                Return System.Text.RegularExpressions.Regex.Replace(MyBase.Rtf, "\\'([0-9A-F]{4})", Function(m) "\u" & CShort(Convert.ToInt32(m.Groups(1).Value, 16) - If(Convert.ToInt32(m.Groups(1).Value, 16) > 32767, 65536, 0)) & "?")
+                Return System.Text.RegularExpressions.Regex.Replace(MyBase.Rtf, "\\'([0-9A-F]{4})", Function(m) "\u" & Convert.ToInt16(m.Groups(1).Value, 16) & "?")
             End Get
             Set(value As String)
                 MyBase.Rtf = value

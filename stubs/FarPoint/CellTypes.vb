@@ -226,7 +226,7 @@ Namespace FarPoint.Win.Spread.CellType
 
         Friend Property Value As String
             Get
-                Return System.Text.RegularExpressions.Regex.Replace(Rtf, "\\'([0-9A-F]{4})", Function(m) "\u" & CShort(Convert.ToInt32(m.Groups(1).Value, 16) - If(Convert.ToInt32(m.Groups(1).Value, 16) > 32767, 65536, 0)) & "?")
+                Return System.Text.RegularExpressions.Regex.Replace(Rtf, "\\'([0-9A-F]{4})", Function(m) "\u" & Convert.ToInt16(m.Groups(1).Value, 16) & "?")
             End Get
             Set(v As String)
                 Rtf = v
