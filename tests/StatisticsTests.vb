@@ -35,7 +35,7 @@ Public Class StatisticsTests
             db.Execute($"DELETE FROM {table} WHERE {prefix}_chart LIKE '961%'")
         Next
         db.Execute("DELETE FROM groupbase WHERE gb_gubun = '96'")
-        db.Execute("DELETE FROM doctor WHERE doctor_code IN ('94', 'W1', 'W2', 'W3') AND doctor_myung = '대기의사'")
+        db.Execute("DELETE FROM doctor WHERE doctor_code IN ('94', 'W1') AND doctor_myung = '대기의사'")
     End Sub
 
     ' The rows of a sheet as "cell|cell|…" over the given columns.
@@ -314,14 +314,15 @@ Public Class StatisticsTests
 
     <Fact>
     Public Sub ShowJdWaitList_ShowsTheDaysWaitingPatientsOfTheChosenRoom()
-        ' The screen shows four rooms side by side.
-        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('94', '대기의사', '20000101', ''), ('W1', '대기의사', '20000101', ''), ('W2', '대기의사', '20000101', ''), ('W3', '대기의사', '20000101', '')")
+        ' Two rooms valid today: the first two of the four combos start on them, the other two on none.
+        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('94', '대기의사', '20000101', ''), ('W1', '대기의사', '20000101', '')")
         db.Execute("INSERT INTO jd (jd_chart, jd_ymd, jd_jinchal, jd_check, jd_time, jd_boryu, jd_yuhyung, jd_suname, jd_nai, jd_sayu) VALUES ('96100001', @p0, '94', '0', '093000', '0', '04', '통계환자일', '045', '재진'), ('96100002', @p0, '94', '1', '091000', '0', '04', '통계환자이', '035', '')", d0)
         wonmu.ShowJdWaitList(user)
-        Dim form = Opened("frmJdWaitlist"), rooms = Find(Of DevExpress.XtraEditors.ComboBoxEdit)(form, "ArrivalTimeCombo1")
-        rooms.SelectedIndex = rooms.Properties.Items.Cast(Of Object).ToList().FindIndex(Function(i) i.ToString().StartsWith("94 "))
+        Dim form = Opened("frmJdWaitlist"), rooms = Enumerable.Range(1, 4).Select(Function(i) Find(Of DevExpress.XtraEditors.ComboBoxEdit)(form, "ArrivalTimeCombo" & i)).ToList()
+        Assert.Equal({"94 대기의사", "W1 대기의사", "", ""}, rooms.Select(Function(c) c.Text))
+        rooms(2).SelectedIndex = 0
         Application.DoEvents()
-        Dim list = Sheet(form, "PatientSpread1", 0)
+        Dim list = Sheet(form, "PatientSpread3", 0)
         Assert.Equal({"96100001|통계환자일|45세|09:30|재진"}, Rows(list, list.Columns("차트번호").Index, list.Columns("수진자명").Index, list.Columns("나이").Index, list.Columns("시간").Index, list.Columns("내원사유").Index))
         Assert.Equal("진료대기현황[hstat]", form.Text)
     End Sub

@@ -157,6 +157,20 @@ Namespace DevExpress.XtraEditors
             Properties = New RepositoryItemComboBox(Me)
         End Sub
         Public ReadOnly Property Properties As RepositoryItemComboBox
+        ''' <summary>An index outside the items selects none and empties the box instead of throwing.</summary>
+        Public Overrides Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(value As Integer)
+                If value >= 0 AndAlso value < Items.Count Then
+                    MyBase.SelectedIndex = value
+                Else
+                    MyBase.SelectedIndex = -1
+                    Text = ""
+                End If
+            End Set
+        End Property
         Public Property EditValue As Object
             Get
                 If SelectedIndex >= 0 Then Return SelectedItem
