@@ -86,6 +86,7 @@ Namespace DevComponents.DotNetBar
 
         Public Sub New()
             SubItems = New SubItemsCollection(AddressOf Invalidate)
+            TextImageRelation = TextImageRelation.ImageBeforeText
         End Sub
 
         Public Property TextColor As Color
