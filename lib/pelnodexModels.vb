@@ -142,8 +142,10 @@ Namespace pelnodexModCommon
         Public Property jinchal As String
     End Class
 
-    ''' <summary>A room (table bs): bed is the number of its beds.</summary>
+    ''' <summary>A room (table bs): ward, room and the number of its beds.</summary>
     Public Class BsModel
+        Public Property dong As String
+        Public Property sil As String
         Public Property bed As String
     End Class
 

@@ -18,13 +18,6 @@ Partial Public Class FrmByungsil
         Public Property sayu As String = ""
     End Class
 
-    ''' <summary>A room (bs row) with its number of beds.</summary>
-    Private Class BsRoom
-        Public Property dong As String = ""
-        Public Property sil As String = ""
-        Public Property bed As String = ""
-    End Class
-
     ''' <summary>
     ''' A plain modal dialog: each caption with its field on a line, then 저장 and 취소. 저장 runs save,
     ''' which shows its own message and returns False to keep the dialog open.
@@ -63,7 +56,7 @@ Partial Public Class FrmByungsil
         Dim q = New With {.Ymd = Format(Now, "yyyyMMdd")}
         Dim taken = DpQuery(Of String)(myCon, "SELECT IFNULL((SELECT bsh_bscode FROM bsh WHERE bsh_chart = it_chart AND bsh_ibymd = it_ibymd AND bsh_ymd <= @Ymd ORDER BY bsh_ymd DESC LIMIT 1), it_bscode)
                                                FROM it WHERE (it_gubun <> '2' OR (it_gubun = '2' AND it_teymd > @Ymd))", q, WSREC.DBDir)
-        For Each room In DpQuery(Of BsRoom)(myCon, "SELECT bs_dong, bs_sil, bs_bed FROM bs WHERE bs_symd <= @Ymd AND bs_eymd >= @Ymd ORDER BY bs_dong ASC, bs_sil ASC", q, WSREC.DBDir)
+        For Each room In DpQuery(Of pelnodexModCommon.BsModel)(myCon, "SELECT bs_dong, bs_sil, bs_bed FROM bs WHERE bs_symd <= @Ymd AND bs_eymd >= @Ymd ORDER BY bs_dong ASC, bs_sil ASC", q, WSREC.DBDir)
             For i = 1 To Val(room.bed)
                 Dim code As String = Format(myVal(room.dong), "000") & Format(myVal(room.sil), "0000") & Format(i, "00")
                 If code = ib.bsCode OrElse Not taken.Contains(code) Then
