@@ -457,7 +457,7 @@ Partial Public Class frmChungit
                 ' A future end date needs the user's confirmation. Answering No blocks the save.
                 If Trim(sToDate) > Trim(sNowDate) Then
                     If Msg(i & "번째 줄의 진료마감일자(" & Format(Val(sToDate), "0000-00-00") & ")가 현재일자(" & Format(Val(sNowDate), "0000-00-00") & ")보다 큽니다. 저장하시겠습니까?", MessageBoxButtons.YesNo, 1, "") = DialogResult.No Then
-                        sView.SetActiveCell(i, 4)
+                        sView.SetActiveCell(i, 2)
                         Me.Focus()
                         Return False
                     End If
@@ -467,7 +467,7 @@ Partial Public Class frmChungit
 
             ' Rows with line type 0 pass their type code back through sYuhyung, and the last such
             ' row wins.
-            If Trim(sLineYuhyung) < "1" Then
+            If sView.Rows(i).Visible = True And Trim(sLineYuhyung) < "1" Then
                 sYuhyung = sCode
             End If
 
