@@ -40,8 +40,8 @@ Partial Public Class AdmissionForm
                     .Chk = "0",
                     .Time = Format(Date.Now, "HHmm"),
                     .Chart = oitR.Chart,
-                    .Yuhyung = Trim(ichData.Yuhyung),
-                    .Jongbl = Trim(ichData.Etc2),
+                    .Yuhyung = Trim(ichData?.Yuhyung),
+                    .Jongbl = Trim(ichData?.Etc2),
                     .Jinchal = oitR.Jinchal,
                     .Suname = oitR.Suname,
                     .Jumin = "",
@@ -50,7 +50,7 @@ Partial Public Class AdmissionForm
                     .Etc1 = "",
                     .Etc2 = "",
                     .Etc3 = "",
-                    .Kwamok = ichData.Kwamok
+                    .Kwamok = If(ichData?.Kwamok, "")
                 }
 
                 Query = "
@@ -174,7 +174,7 @@ Partial Public Class AdmissionForm
 
         jinDt.Dispose()
         jinDt = Nothing
-        If Trim(cmbJin.Text) = "" Then cmbJin.SelectedIndex = 0
+        If Trim(cmbJin.Text) = "" AndAlso cmbJin.Items.Count > 0 Then cmbJin.SelectedIndex = 0
 
     End Sub
 
