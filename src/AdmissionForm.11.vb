@@ -245,7 +245,7 @@ Partial Public Class AdmissionForm
         End With
     End Sub
 
-    Private Sub TeTimeQuery(Chart As String, Ibymd As String, TeTime As String)
+    Private Sub TeTimeQuery(Chart As String, Ibymd As String, ByRef TeTime As String)
         Dim Rs As DataTable = Nothing
         Dim SQL As String = ""
 
