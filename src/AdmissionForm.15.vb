@@ -480,6 +480,7 @@ Partial Public Class AdmissionForm
                 End If
             End If
         End With
+        ds_prev.Dispose()
         ds_prev = Nothing
     End Sub
 
