@@ -247,9 +247,9 @@ Partial Public Class AdmissionForm
                     bGubun = True
                 End If
 
-                ' Only rows with 협진 "0" reach here. The last such row sets sYuhyung and the 구분
+                ' Only visible rows with 협진 "0" pass this test. The last such row sets sYuhyung and the 구분
                 ' that decides the final prompt.
-                If Trim(strYuhyung2) < "1" Then
+                If .Rows(i).Visible AndAlso Trim(strYuhyung2) < "1" Then
                     sYuhyung = strJong
                     strLastGubun = chungGubun
                 End If
