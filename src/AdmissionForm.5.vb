@@ -232,7 +232,7 @@ Partial Public Class AdmissionForm
 
     End Sub
 
-    Public Function IbIngChk(Optional ByVal Ibymd As String = "") As Boolean
+    Public Function IbIngChk(Optional ByRef Ibymd As String = "") As Boolean
 
         Dim myDt As DataTable = Nothing
         Dim mySql As String = ""
