@@ -141,7 +141,7 @@ Exit_ingComboAdd:
                 Dt = Nothing
             End With
         End If
-        Return False
+        Return True
     End Function
     Private Function injukSeek_It(ByVal Chart As String,
                                   ByVal Ymd As String) As Boolean
