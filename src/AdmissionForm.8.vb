@@ -364,10 +364,12 @@ Partial Public Class AdmissionForm
 
         ' Returning False tells the caller the required 2- or 3-bed room reason was not confirmed.
         If f.okClicked = False Then
+            f.Dispose()
             MsgBox("자동차보험환자가 2019년 7월 1일부터 2,3인실에 입원하는 경우 2,3인실 입원 사유를 선택하여야합니다.!!", vbInformation, "한 빛 시 스 템 (주)")
             Return False
         End If
 
+        f.Dispose()
         f = Nothing
 
         Return True
@@ -375,7 +377,7 @@ Partial Public Class AdmissionForm
     End Function
 
     Friend Sub JsdLogSave(ByVal Gubun As String, ByVal UserId As String, ByVal Where_Query As String)
-        Call DllReflection("pelnodexExchange.dll", "clsJsdLog").Save("D", UserId, "welvaVik", Where_Query)
+        Call DllReflection("pelnodexExchange.dll", "clsJsdLog").Save(Gubun, UserId, "welvaVik", Where_Query)
     End Sub
 
 
