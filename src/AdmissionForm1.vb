@@ -179,7 +179,8 @@ Partial Public Class AdmissionForm
                 Exit Sub
             End If
             If FormActing("FrmItPrevKumak") Then
-                pKumakForm.Close()
+                Dim openPrevKumak As Form = Application.OpenForms("FrmItPrevKumak")
+                If openPrevKumak IsNot Nothing Then openPrevKumak.Close()
             End If
             With pKumakForm
                 .prevKumak = 0
@@ -192,6 +193,7 @@ Partial Public Class AdmissionForm
                     End If
                 End If
             End With
+            pKumakForm.Dispose()
             pKumakForm = Nothing
         End With
     End Sub
@@ -234,7 +236,7 @@ Partial Public Class AdmissionForm
             sql += ControlChars.Lf & " WHERE or_chart = '" & EscapeSqlText(Chart) & "' "
             sql += ControlChars.Lf & " AND or_ibymd = '" & EscapeSqlText(Ibymd) & "' "
             sql += ControlChars.Lf & " AND or_ymd >= '" & EscapeSqlText(Ibymd) & "' "
-            sql += ControlChars.Lf & " AND or_eymd >= '" & EscapeSqlText(Teymd) & "' "
+            sql += ControlChars.Lf & " AND or_eymd > '" & EscapeSqlText(Teymd) & "' "
             sql += ControlChars.Lf & " AND or_dc <> '1' "
             My_EXECUTE(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
