@@ -19,12 +19,17 @@ Public Class DayRangeToColor
     End Sub
     Private Sub AddControl()
         _dcs = DayColorRepository.GetModels()
+        Dim oldControls(Me.stPnl.Controls.Count - 1) As Control
+        Me.stPnl.Controls.CopyTo(oldControls, 0)
         Me.stPnl.Controls.Clear()
+        For Each oldControl In oldControls
+            oldControl.Dispose()
+        Next
         Dim w = 0
         For Each dc In _dcs
             Dim tb As New DayRangeTextBox(dc)
             w += tb.WidthIncludingMargins()
-            Me.stPnl.Controls.Add(New DayRangeTextBox(dc))
+            Me.stPnl.Controls.Add(tb)
         Next
         ' The extra 35 leaves room for the settings button and the panel borders. For example,
         ' three boxes at 82 each including margins give 35 + 246 = 281.
