@@ -16,14 +16,14 @@ Public Class DoctorRepository
               & " FROM doctor " & vbCrLf _
               & "    WHERE (( doctor_jungji = '' AND doctor_ymd <= @Ymd )" & vbCrLf _
               & "    OR (doctor_jungji <> '' AND doctor_ymd <= @Ymd AND doctor_jungji >= @Ymd )) " & vbCrLf _
-              & "    ORDER BY doctor_code ASC, doctor_ymd DESC "
+              & "    ORDER BY doctor_code ASC, doctor_ymd ASC "
 
         Dim doctors = pelnodexModCommon.modCommon.DpQuery(Of Doctor) _
         (pelnodexModCommon.modCommon.myCon, strSql, New With {.Ymd = Ymd}, "cs2002").ToList
 
         results = New Dictionary(Of String, String)
-        ' Rows come newest first within each code, so the indexer overwrites and keeps the
-        ' earliest valid name.
+        ' Rows come oldest first within each code, so the indexer overwrites and keeps the
+        ' latest valid name.
         doctors?.ForEach(Sub(doc) results(doc?.Code) = doc?.Myung)
         Return results
     End Function
