@@ -37,12 +37,13 @@ Partial Public Class FrmBDList
             ' example, 0420 falls in 0315–0614, so the headers show months 01–03. Each window
             ' starts on the 15th to match the "전월 15일 ~ 당월 14일" period in the headers.
             If Strings.Right(nowYear, 4) <= "0314" Or Strings.Right(nowYear, 4) >= "1215" Then
-                lbSub1.Text = "▶ " + Strings.Left(nowYear, 4) + "년 10월 기재일수(월별)"
-                lbSUb2.Text = "▶ " + Strings.Left(nowYear, 4) + "년 11월 기재일수(월별)"
-                lbSub3.Text = "▶ " + Strings.Left(nowYear, 4) + "년 12월 기재일수(월별)"
-                .Cells(0, .Columns("건강보험1").Index).Value = Strings.Left(nowYear, 4) + "년 10월" + Chr(10) + "(전월 15일 ~ 당월 14일)"
-                .Cells(0, .Columns("건강보험2").Index).Value = Strings.Left(nowYear, 4) + "년 11월" + Chr(10) + "(전월 15일 ~ 당월 14일)"
-                .Cells(0, .Columns("건강보험3").Index).Value = Strings.Left(nowYear, 4) + "년 12월" + Chr(10) + "(전월 15일 ~ 당월 14일)"
+                Dim qYear As String = If(Strings.Right(nowYear, 4) <= "0314", (CInt(Strings.Left(nowYear, 4)) - 1).ToString(), Strings.Left(nowYear, 4))
+                lbSub1.Text = "▶ " + qYear + "년 10월 기재일수(월별)"
+                lbSUb2.Text = "▶ " + qYear + "년 11월 기재일수(월별)"
+                lbSub3.Text = "▶ " + qYear + "년 12월 기재일수(월별)"
+                .Cells(0, .Columns("건강보험1").Index).Value = qYear + "년 10월" + Chr(10) + "(전월 15일 ~ 당월 14일)"
+                .Cells(0, .Columns("건강보험2").Index).Value = qYear + "년 11월" + Chr(10) + "(전월 15일 ~ 당월 14일)"
+                .Cells(0, .Columns("건강보험3").Index).Value = qYear + "년 12월" + Chr(10) + "(전월 15일 ~ 당월 14일)"
             ElseIf Strings.Right(nowYear, 4) >= "0315" And Strings.Right(nowYear, 4) <= "0614" Then
                 lbSub1.Text = "▶ " + Strings.Left(nowYear, 4) + "년 01월 기재일수(월별)"
                 lbSUb2.Text = "▶ " + Strings.Left(nowYear, 4) + "년 02월 기재일수(월별)"
@@ -174,7 +175,7 @@ Partial Public Class FrmBDList
         ' The table name carries the computer name so workstations never share one. It is dropped
         ' first because the CREATE ... IF NOT EXISTS below would otherwise keep the previous
         ' quarter's rows.
-        Sql = " DROP TABLE IF EXISTS tempDBlist" + CName + " "
+        Sql = " DROP TABLE IF EXISTS `tempDBlist" + CName + "` "
         My_EXECUTE(myCon, Sql, "test")
 
         Dim reedSymd As String
@@ -261,7 +262,7 @@ Partial Public Class FrmBDList
         My_EXECUTE(myCon, Sql, "test")
 
 
-        Sql = " SELECT * FROM tempDBlist" & CName & " "
+        Sql = " SELECT * FROM `tempDBlist" & CName & "` "
         DR = My_SELECT(myCon, Sql, "test")
 
         ' When the snapshot is empty, the tree, buttons and lists keep their previous contents.
