@@ -106,11 +106,17 @@ ORDER BY ymd ASC "
                     Dim edCell = .GetCellFromTag(Nothing, ymd(1))
 
                     ' A month whose end day has no row gets no total. A missing start day makes
-                    ' the sum begin at row 0.
+                    ' the sum begin at the first dated row of the slice.
                     If edCell Is Nothing Then Continue For
 
-                    SRow = If(stCell Is Nothing, 0, stCell.Row.Index)
                     ERow = edCell.Row.Index
+                    SRow = If(stCell Is Nothing, ERow, stCell.Row.Index)
+                    If stCell Is Nothing Then
+                        Dim dateCol As Integer = .Columns("날짜").Index
+                        While SRow > 0 AndAlso String.CompareOrdinal(TryCast(.Cells(SRow - 1, dateCol).Tag, String), ymd(0)) > 0
+                            SRow -= 1
+                        End While
+                    End If
 
                     Dim nR = ERow + 1
                     .AddRows(nR, 1)
@@ -270,9 +276,12 @@ WHERE ( ( it_ibymd <= ymd AND (it_teymd = '' OR it_teymd > ymd )) Or ( it_ibymd 
         sqlText += " ) tt_a "
 
         ' 전체 groups by the 3-character ward, anything else by the 7-character room under the
-        ' chosen prefix.
+        ' chosen prefix, or with an empty code for 미등록.
         If Trim(BsCode) = "전체" Then
             sqlText += " GROUP BY LEFT(tt_a.bsh_bscode, 3)"
+        ElseIf Trim(BsCode) = "미등록" Then
+            sqlText += " WHERE tt_a.bsh_bscode = ''"
+            sqlText += " GROUP BY LEFT(tt_a.bsh_bscode, 7)"
         Else
             sqlText += " WHERE tt_a.bsh_bscode LIKE '" & MySqlHelper.EscapeString(Mid(BsCode, 2)) & "%'"
             sqlText += " GROUP BY LEFT(tt_a.bsh_bscode, 7)"
@@ -315,6 +324,7 @@ WHERE ( ( it_ibymd <= ymd AND (it_teymd = '' OR it_teymd > ymd )) Or ( it_ibymd 
             For Each dr As DataRow In dt.Rows
 
                 Dim rowValue = Function(ByVal mStr As String) As Object
+                                   If Not dr.Table.Columns.Contains(mStr) Then Return 0
                                    Return dr(mStr & "")
                                End Function
 
