@@ -57,6 +57,8 @@ Partial Public Class FrmBDList
 
         If prtDialog = True Then
             pIF.ShowPrintDialog = True
+        Else
+            pIF.ShowPrintDialog = False
         End If
         spr.PrintSheet(0)
 
