@@ -286,12 +286,12 @@ Partial Public Class FrmByungsil
         sql &= " GROUP BY it_chart "
         sql &= " HAVING 1=1 "
         If Jinchal <> "" Then
-            sql &= " AND SUBSTRING(BscodeJinchal, 10, 2) = '" & Jinchal & "' "
+            sql &= " AND COALESCE(SUBSTRING(BscodeJinchal, 10, 2), TRIM(it_jinchal)) = '" & Jinchal & "' "
         End If
         If subSql <> "" Then
             ' The same ward list is used for the bs_dong filter above. Ward codes must therefore
             ' be in their 3-digit form to match LEFT(BscodeJinchal, 3) here.
-            sql &= " AND LEFT(BscodeJinchal, 3) IN ( " & subSql & " ) "
+            sql &= " AND COALESCE(LEFT(BscodeJinchal, 3), LEFT(TRIM(it_bscode), 3)) IN ( " & subSql & " ) "
         End If
         sql &= " ORDER BY LEFT(BscodeJinchal, 9) ASC, it_chart ASC, it_ibymd DESC "
         R = My_SELECT(myCon, sql, WSREC.DBDir)
@@ -349,7 +349,7 @@ Partial Public Class FrmByungsil
                         If ibwonRec.opDate <> "" Then
                             .Cells(idx, .Columns("수술일자").Index).Text = Format(myVal(ibwonRec.opDate), "0000-00-00")
                         End If
-                        .Cells(idx, .Columns("POD").Index).Value = Format(myVal(CStr(ibwonRec.POD)), "#,###")
+                        .Cells(idx, .Columns("POD").Index).Value = Format(myVal(CStr(ibwonRec.POD)), If(Trim(ibwonRec.opDate) <> "", "#,##0", "#,###"))
                         If Trim(ibwonRec.opDate) <> "" And ibwonRec.POD = 0 Then
                             .Cells(idx, .Columns("POD").Index).ForeColor = Color.Red
                         End If
