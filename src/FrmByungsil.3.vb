@@ -30,12 +30,12 @@ Partial Public Class FrmByungsil
         cmbWard.Enabled = False
         cmbJinchal.Enabled = False
 
-        If Not spreadBedSetting3(Ymd, subSql, columnNumber) Then Return
+        If Not spreadBedSetting3(Ymd, subSql, columnNumber) Then GoTo exitSub
 
         moSql = " SELECT bs_dong FROM bs WHERE bs_symd <= '" & Ymd & "' AND bs_eymd >= '" & Ymd & "' GROUP BY bs_dong ORDER BY bs_dong "
         rsDong = My_SELECT(myCon, moSql, WSREC.DBDir)
 
-        If rsDong.Rows.Count = 0 Then Return
+        If rsDong.Rows.Count = 0 Then GoTo exitSub
         ReDim BsDone(rsDong.Rows.Count - 1)
         For i = 0 To rsDong.Rows.Count - 1
             BsDone(i) = rsDong.Rows(i).Item("bs_dong")
@@ -75,9 +75,10 @@ Partial Public Class FrmByungsil
             Try
                 For Each rs As DataRow In rsIt.Rows
                     teCount = teCount + 1
-                    bsB = Strings.Left(rs.Item("it_bscode"), 3)
-                    bsS = Mid(rs.Item("it_bscode"), 4, 4)
-                    bsJjinchal = Strings.Right(rs.Item("it_bscode"), 2)
+                    Dim bedCode As String = If(Trim(rs.Item("BscodeJinchal") & "") = "", rs.Item("it_bscode") & "", rs.Item("BscodeJinchal") & "")
+                    bsB = Strings.Left(bedCode, 3)
+                    bsS = Mid(bedCode, 4, 4)
+                    bsJjinchal = Trim(Mid(bedCode, 8, 2))
 
                     If (bsB = "" Or bsS = "" Or bsJjinchal = "") Then GoTo nextIt
                     sprC = 1
@@ -151,12 +152,12 @@ exitSub:
         cmbWard.Enabled = False
         cmbJinchal.Enabled = False
 
-        If Not spreadBedSetting2(Ymd, subSql) Then Return
+        If Not spreadBedSetting2(Ymd, subSql) Then GoTo exitSub
 
         linkSql = " SELECT bs_dong FROM bs WHERE bs_symd <= '" & Ymd & "' AND bs_eymd >= '" & Ymd & "' GROUP BY bs_dong ORDER BY bs_dong "
         slData = My_SELECT(myCon, linkSql, WSREC.DBDir)
 
-        If slData.Rows.Count = 0 Then Return
+        If slData.Rows.Count = 0 Then GoTo exitSub
         ReDim BsDone(slData.Rows.Count - 1)
         For i = 0 To slData.Rows.Count - 1
             BsDone(i) = slData.Rows(i).Item("bs_dong")
@@ -328,8 +329,8 @@ exitSub:
                 Next
 
                 myBSBed = BsBedNumber * 3 + 1
-                .AddSpanCell(myRow, myBSBed, 1, .ColumnCount - 1)
                 If myBSBed < .ColumnCount Then
+                    .AddSpanCell(myRow, myBSBed, 1, .ColumnCount - myBSBed)
                     .Cells(myRow, myBSBed - 1).Border = borderLeft
                     .Cells(myRow, myBSBed, myRow, .ColumnCount - 1).BackColor = Color.FromArgb(224, 224, 224)
                 End If
