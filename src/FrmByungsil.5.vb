@@ -284,7 +284,7 @@ NextDong:
 
 			' Drops the trailing blank row. For a single ward with 4 beds, SRow is 5 and rows 0 to
 			' 3 are kept.
-			.RowCount = SRow - 1
+			.RowCount = Math.Max(SRow - 1, 0)
 
 		End With
 
