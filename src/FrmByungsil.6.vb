@@ -276,7 +276,7 @@ Partial Public Class FrmByungsil
                 curRow = tRow
             Next I0
 
-            clsSheet.RowCount = curRow - 1
+            clsSheet.RowCount = Math.Max(curRow - 1, 0)
 
             clsSheet = Nothing
             Me.sprShort3.ResumeLayout()
