@@ -259,7 +259,7 @@ Partial Public Class FrmByungsil
                 s = s & " VALUES ( "
                 s = s & " '" & ibwonRec.Chart & "', '" & ibwonRec.Ibymd & "', '" & ibwonRec.Inymd & "', '" & jebyung & "', "
                 s = s & " '" & EscapeSql(susulymd) & "', '" & EscapeSql(remark) & "', '" & EscapeSql(suMyung) & "', '" & CurrentUser.ID & "', '', "
-                s = s & " DATE_FORMAT(now(),'%Y%m%d%H%h%i'), '', '" & EscapeSql(biGo) & "', '', '' ) "
+                s = s & " DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '', '" & EscapeSql(biGo) & "', '', '' ) "
                 My_EXECUTE(myCon, s, WSREC.DBDir)
 
             Else
@@ -269,7 +269,7 @@ Partial Public Class FrmByungsil
                 s = s & " po_operation = '" & EscapeSql(suMyung) & "', "
                 s = s & " po_etc1 = '" & EscapeSql(biGo) & "', "
                 s = s & " po_upuser = '" & CurrentUser.ID & "', "
-                s = s & " po_update = DATE_FORMAT(now(),'%Y%m%d%H%h%i') "
+                s = s & " po_update = DATE_FORMAT(now(),'%Y%m%d%H%i%s') "
                 s = s & " WHERE po_chart = '" & ibwonRec.Chart & "' "
                 s = s & " AND po_ibymd = '" & ibwonRec.Ibymd & "' "
                 s = s & " AND po_ymd = '" & ibwonRec.Inymd & "' "
