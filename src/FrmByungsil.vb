@@ -268,6 +268,10 @@ Partial Public Class FrmByungsil
                     ' The search starts in the column after the active cell. Once a row's last
                     ' column is passed, the next rows start from column 0.
                     ii = .ActiveColumnIndex + 1
+                    If ii > .GetLastNonEmptyColumn(NonEmptyItemFlag.Data) Then
+                        ii = 0
+                        i1 = i1 + 1
+                    End If
 
                     If i1 = .RowCount Then i1 = 0
 
