@@ -80,9 +80,9 @@ Partial Public Class frmCodeConv
 
         Catch ex As YuhyungConvException
 
+        Finally
+            Call buttonEnabled(True)
         End Try
-
-        Call buttonEnabled(True)
 
     End Sub
 
