@@ -77,12 +77,12 @@ Public Class FrmDayBDLIst
                  LEFT OUTER JOIN ich ON it_auto = ch_itauto AND it_chart = ch_chart
                  WHERE it_ibymd <= '" & ymd & "' AND ( it_teymd = '' OR it_teymd >= '" & ymd & "' )
                  AND ch_jabo < '1' AND ( ch_startymd <= '" & ymd & "' AND ( ch_endymd = '' OR ch_endymd >= '" & ymd & "' ))
-                 AND ch_etc4 = '0' AND bsh_bscode <> '' "
+                 AND ch_etc4 = '0' " & If(BS = "미등록", "", "AND bsh_bscode <> '' ")
 
         '병동
         If BS <> "전체" Then
             If BS = "미등록" Then
-                SQL = SQL & " AND bsh_bscode = '' "
+                SQL = SQL & " AND IFNULL(bsh_bscode, '') = '' "
             ElseIf Strings.Left(BS, 1) = "W" Then
                 ' The tag is "W" plus a 3-digit ward code, e.g. "W101" matches codes starting with
                 ' "101". Backslashes and quotes are escaped because the value is placed inside a
