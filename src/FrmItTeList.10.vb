@@ -307,7 +307,7 @@ Partial Public Class FrmItTeList
             ymdRecord.teTime = Trim(dRw("it_tetime") & "")
             ymdRecord.teGubun = Trim(dRw("it_gubun") & "")
             ymdRecord.teResult = Trim(dRw("it_etc15") & "")
-            ymdRecord.ibGubun = Trim(dRw("it_etc10"))
+            ymdRecord.ibGubun = Trim(dRw("it_etc10") & "")
 
             ymdRecord.Symd = ymdRecord.Ibymd
             ' A stay that began before this month is counted from day 1.
@@ -348,8 +348,9 @@ Partial Public Class FrmItTeList
         End With
 
         ' Patients carried over from the last month are day 1's in-care count less day 1's
-        ' admissions plus day 1's discharges, e.g. 40 - 3 + 2 = 39.
-        jh.prevInCount = jh.icsR(1).inCount - jh.icsR(1).IbCount + jh.icsR(1).teCount
+        ' admissions plus day 1's discharges when those are not already in the in-care count,
+        ' e.g. 40 - 3 + 2 = 39.
+        jh.prevInCount = jh.icsR(1).inCount - jh.icsR(1).IbCount + If(chk퇴원일수포함.Checked, 0.0, jh.icsR(1).teCount)
         jh.ibCount = jh.ticsR.IbCount
         jh.teCount = jh.ticsR.teCount
         jh.teNormalCount = jh.ticsR.teNormalCount
