@@ -203,8 +203,8 @@ sk3:
                         IBYmd = dr("it_ibymd") & ""
                         SheetI.Cells(JaeSpRow, 0).Value = ChartNo
                         bsName = IIf(IsDBNull(dr("it_ibymd")), "", Format(myVal(dr("it_ibymd")), "0000-00-00"))
-                        Suname = IIf(IsDBNull(Trim(dr("it_suname"))), "", Trim(dr("it_suname")))
-                        TeYmd = IIf(IsDBNull(dr("it_teymd")), "", IIf(dr("it_teymd") = "", "", Format(myVal(dr("it_teymd")), "0000-00-00")))
+                        Suname = If(IsDBNull(dr("it_suname")), "", Trim(dr("it_suname")))
+                        TeYmd = If(IsDBNull(dr("it_teymd")), "", If(dr("it_teymd") = "", "", Format(myVal(dr("it_teymd")), "0000-00-00")))
                         YuhYung = Trim(dr("ch_yuhyung") & "")
                         StrJuminno = Trim(dr("ch_etc2") & "")
                         Jongbl = Trim(dr("it_birthday") & "")
