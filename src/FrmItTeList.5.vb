@@ -13,6 +13,8 @@ Imports MySql.Data.MySqlClient
 Partial Public Class FrmItTeList
     Inherits DevComponents.DotNetBar.OfficeForm
 
+    Private bsitSaved As Boolean
+
     ''' <summary>
     ''' Checking rebuilds the ward counts from the rows currently shown in the three lists, not from
     ''' a fresh query, so the lists must be loaded first. Unchecking only hides the panel.
@@ -27,7 +29,11 @@ Partial Public Class FrmItTeList
             ' then counted per ward.
             BsitCreate(testTbl)
             BsitSave(testTbl)
-            BsJipgae(testTbl)
+            If bsitSaved Then
+                BsJipgae(testTbl)
+            ElseIf sprBs.ActiveSheet.RowCount > 0 Then
+                sprBs.ActiveSheet.RemoveRows(0, sprBs.ActiveSheet.RowCount)
+            End If
         Else
             BsPan.Visible = False
         End If
@@ -70,6 +76,7 @@ Partial Public Class FrmItTeList
     ''' '1' is admitted, matching the codes counted in BsJipgae.
     ''' </summary>
     Private Sub BsitSave(testTbl As String)
+        bsitSaved = True
         Dim sql As String = ""
 
         Dim I As Integer, lastRow As Integer, chart As String, sCS As String, eCS As String, tDate As String
@@ -109,8 +116,9 @@ Partial Public Class FrmItTeList
                         Catch ex As Exception
                             ErrLog2(sql, False)
                             ' A failed insert ends the whole save, so sheets after this one
-                            ' (staying, then admission) are not copied and the counts are built
-                            ' from a partial table.
+                            ' (staying, then admission) are not copied and the ward counts are
+                            ' not built.
+                            bsitSaved = False
                             Exit Sub
                         End Try
                     End If
@@ -144,6 +152,7 @@ Partial Public Class FrmItTeList
 
                         Catch ex As Exception
                             ErrLog2(sql, False)
+                            bsitSaved = False
                             Exit Sub
                         End Try
                     End If
@@ -175,6 +184,7 @@ Partial Public Class FrmItTeList
 
                         Catch ex As Exception
                             ErrLog2(sql, False)
+                            bsitSaved = False
                             Exit Sub
                         End Try
                     End If
@@ -481,8 +491,8 @@ Partial Public Class FrmItTeList
             Exit Sub
         End If
 
-        ' Nothing prints when the last data row is 0.
-        If sprBs.ActiveSheet.GetLastNonEmptyRow(NonEmptyItemFlag.Data) = 0 Then Exit Sub
+        ' Nothing prints when the last data row is 0 or the sheet is empty.
+        If sprBs.ActiveSheet.GetLastNonEmptyRow(NonEmptyItemFlag.Data) <= 0 Then Exit Sub
 
         ' 2 is the value of DialogResult.Cancel.
         If Msg("출력하시겠습니까?", MessageBoxButtons.OKCancel, 1, "") = 2 Then Exit Sub
