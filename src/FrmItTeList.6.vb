@@ -59,6 +59,7 @@ Partial Public Class FrmItTeList
 
         With sprSum.Sheets(0)
             If .RowCount > 0 Then .ClearRange(0, 0, .RowCount, .ColumnCount, True) '창션영역지우기
+            .RowCount = 0
             ' 100 rows gives JaeQuery room; DataSum later trims the sheet to the last filled row
             ' plus one.
             .RowCount = 100
