@@ -295,9 +295,8 @@ Partial Public Class FrmItTeList
                             ChRecordSet = My_SELECT(myCon, strChSQL, WSREC.DBDir)
                         Catch ex As Exception
                             ErrLog2(strChSQL, False)
-                            ' Leaves without trimming the sheets, summing the totals or hiding the
-                            ' bar. The function result is the True set before the loop.
-                            Exit Function
+                            ' The patient is skipped and the loop continues with the next one.
+                            GoTo SkipCharts
                         End Try
 
                         If ChRecordSet.Rows.Count > 0 Then
@@ -312,10 +311,10 @@ Partial Public Class FrmItTeList
                                 strChojae = tR.Item("it_chojae")
                                 strJinchal = tR.Item("it_jinchal")
 
-                                ' The clinic is checked again here, this time against it_jinchal
-                                ' from the it row rather than the bsh value. A mismatch skips the
+                                ' The clinic is checked again here, against the same bsh value
+                                ' used by the first clinic filter. A mismatch skips the
                                 ' whole patient.
-                                If Trim(IpJinryo) <> "00" And Trim(IpJinryo) <> Trim(strJinchal) Then
+                                If Trim(IpJinryo) <> "00" And Trim(IpJinryo) <> Trim(bshItem.jinchal) Then
                                     GoTo NextRecord
                                 End If
 
