@@ -180,7 +180,7 @@ Partial Public Class FrmItTeList
     Dim sGubun, SelectGubun, Gubun, dGubun, Index, Yuhyung As String
     Dim Amount As Long
     Dim SpreadJulsu, Col, Row, sumResult As Long
-    Dim TRow, indexRow As Integer
+    Dim TRow, indexRow, GroupRow As Integer
 
     SqlErr = ""
 
@@ -242,8 +242,8 @@ Partial Public Class FrmItTeList
 
         If Trim(sGubun) <> Trim(Gubun) Then
           ' Closes the previous group with its subtotal row before the header of the next group.
-          ' The subtotal is skipped while TRow is still 0.
-          If TRow > 0 Then
+          ' The subtotal is skipped before the first group.
+          If TRow >= 0 Then
             TRow += 1
             .Rows.Get(TRow).Height = 29
             .RowHeader.Cells(TRow, 0).Value = " "
@@ -258,6 +258,7 @@ Partial Public Class FrmItTeList
             .Cells(TRow, 0, TRow, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
           End If
           TRow += 1
+          GroupRow = TRow
           If Trim(SelectGubun) = "1" Then
             .Rows.Get(TRow).Height = 29
             .RowHeader.Cells(TRow, 0).Value = Gubun & " 사업자"
@@ -332,15 +333,19 @@ Partial Public Class FrmItTeList
               JaeWnDayCnt(9) += Amount
               TotalIbwonDayCnt(9) += Amount
             End If
+          Case Else
+            Col = 0
         End Select
 
 
         ' Add to what is already in the cell instead of overwriting it, because an index 0 row may
         ' already have written into the row below before that row is reached.
-        If IsNumeric(.Cells(TRow, Col).Value) Then
-          .Cells(TRow, Col).Value = Format(myVal(CLng(.Cells(TRow, Col).Value) + Amount), "#,##0")
-        Else
-          .Cells(TRow, Col).Value = Format(myVal(Amount), "#,##0")
+        If Col > 0 Then
+          If IsNumeric(.Cells(TRow, Col).Value) Then
+            .Cells(TRow, Col).Value = Format(myVal(CLng(.Cells(TRow, Col).Value) + Amount), "#,##0")
+          Else
+            .Cells(TRow, Col).Value = Format(myVal(Amount), "#,##0")
+          End If
         End If
 
         If IsNumeric(.Cells(TRow, 7).Value) Then
@@ -350,20 +355,22 @@ Partial Public Class FrmItTeList
         End If
 
         ' The index 1 row shows the combined count for its group. Index 0 counts are also added to
-        ' TRow + 1 and index 2 counts to TRow - 1. This only hits the index 1 row when the group
+        ' TRow + 1 and index 2 counts to TRow - 1 within the group. This only hits the index 1 row when the group
         ' has index 1 rows; otherwise it hits the neighbouring index 0 or 2 row. Example: 3
         ' admitted, 10 staying and 2 discharged in "04" give 15 in that row's column 1.
-        If Trim(Index) <> "1" Then
+        If Trim(Index) <> "1" AndAlso Not (Trim(Index) = "2" AndAlso TRow = GroupRow) Then
           If Trim(Index) = "0" Then
             indexRow = TRow + 1
           Else
             indexRow = TRow - 1
           End If
 
-          If IsNumeric(.Cells(indexRow, Col).Value) Then
-            .Cells(indexRow, Col).Value = Format(myVal(CLng(.Cells(indexRow, Col).Value) + Amount), "#,##0")
-          Else
-            .Cells(indexRow, Col).Value = Format(myVal(Amount), "#,##0")
+          If Col > 0 Then
+            If IsNumeric(.Cells(indexRow, Col).Value) Then
+              .Cells(indexRow, Col).Value = Format(myVal(CLng(.Cells(indexRow, Col).Value) + Amount), "#,##0")
+            Else
+              .Cells(indexRow, Col).Value = Format(myVal(Amount), "#,##0")
+            End If
           End If
 
           If IsNumeric(.Cells(indexRow, 7).Value) Then
