@@ -10,7 +10,7 @@ Partial Public Class FrmItTeList
     ''' <summary>
     ''' Each call appends after the last row holding data, so rows keep the order of the calls.
     ''' </summary>
-    Private Sub SpreadInput(sprObj As FpSpread, ilIndex As Integer, ByVal Chart As String, ByVal Yuhyung As String, ByVal Jongbl As String, ByVal Suname As String, ByVal Ibymd As String, ByVal Teymd As String, ByVal Sex As String, ByVal Age As String, ByVal birthDay As String, ByVal Jinchal As String, ByVal JinchalMyung As String, bsCode As String, ByVal ilGubun As String, ByVal tBohum As Long, ByVal tBoho As Long, ByVal tIlban As Long, ByVal tJabo As Long, ByVal tSanjae As Long, ByVal tBo100 As Long)
+    Private Sub SpreadInput(sprObj As FpSpread, ilIndex As Integer, ByVal Chart As String, ByVal Yuhyung As String, ByVal Jongbl As String, ByVal Suname As String, ByVal Ibymd As String, ByVal Teymd As String, ByVal Sex As String, ByVal Age As String, ByVal birthDay As String, ByVal Jinchal As String, ByVal JinchalMyung As String, bsCode As String, ByVal ilGubun As String, ByRef tBohum As Long, ByRef tBoho As Long, ByRef tIlban As Long, ByRef tJabo As Long, ByRef tSanjae As Long, ByRef tBo100 As Long)
         Dim SrowIndex As Int32
         Dim sv As SheetView = sprObj.Sheets(0)
         SrowIndex = sv.GetLastNonEmptyRow(NonEmptyItemFlag.Data) + 1
@@ -216,7 +216,7 @@ Partial Public Class FrmItTeList
     ''' Day counts are inclusive of both ends. YIlsu is the overlap of each segment with Symd..Eymd.
     ''' Example: segment 20240125-20240205 with Symd 20240201 and Eymd 20240229 adds 5 days.
     ''' </summary>
-    Public Sub IlsuGaesan(Chart As String, Ibymd As String, NewIbYmd As String, Teymd As String, Kwamok As String, ByVal JungiLsu As Single, Optional Symd As String = "", Optional Eymd As String = "", Optional ByVal YIlsu As Single = 0)
+    Public Sub IlsuGaesan(Chart As String, Ibymd As String, NewIbYmd As String, Teymd As String, Kwamok As String, ByRef JungiLsu As Single, Optional Symd As String = "", Optional Eymd As String = "", Optional ByRef YIlsu As Single = 0)
         ' 입원 기간내의 총 입원일수 산출 [ 입원일자, 입수일자 비교 ]
         Dim SQL As String = ""
         Dim AdoData As DataTable
@@ -263,7 +263,7 @@ Partial Public Class FrmItTeList
                     If Trim(Edate) = "" OrElse IsDate(Format(myVal(Edate), "0000-00-00")) Then
                         ' Dates are fixed-width yyyymmdd strings, so string comparison orders them
                         ' the same as dates.
-                        If Trim(Sdate) <= Trim(tmpEymd) Then
+                        If Trim(Sdate) <= Trim(Eymd) Then
                             ' An open segment, or one ending after Eymd, is counted only up to
                             ' Eymd.
                             If Trim(Edate) = "" Then
