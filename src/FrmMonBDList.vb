@@ -121,13 +121,14 @@ Public Class FrmMonBDList
                      LEFT OUTER JOIN ich ON it_auto = ch_itauto AND it_chart = ch_chart
                      WHERE it_ibymd <= '{1}' AND ( it_teymd = '' OR it_teymd > '{2}' ) 
                      AND ch_jabo < '1' AND ( ch_startymd <= '{3}' AND ( ch_endymd = '' OR ch_endymd >= '{4}' ))
-                     AND ch_etc4 = '0' AND bsh_bscode <> '' ", nData, nData, nData, nData, nData)
+                     AND ch_etc4 = '0' ", nData, nData, nData, nData, nData)
 
             Select Case BsCode
                 Case "전체"
 
+                    SQLs = SQLs & " AND bsh_bscode <> '' "
                 Case "미등록"
-                    SQLs = SQLs & " AND bsh_bscode = '' "
+                    SQLs = SQLs & " AND ( bsh_bscode = '' OR bsh_bscode IS NULL ) "
                 Case Else
                     Select Case Strings.Left(BsCode, 1)
                         Case "W"
@@ -156,6 +157,7 @@ Public Class FrmMonBDList
         dTables = My_SELECT(myCon, SQL, WSREC.DBDir)
 
         If dTables.Rows.Count = 0 Then
+            sprList.Sheets(0).RowCount = 0
             dTables.Dispose()
             Exit Sub
         End If
