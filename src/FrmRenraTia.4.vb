@@ -207,8 +207,8 @@ Partial Public Class FrmRenraTia
         End With
 
         With sprList.ActiveSheet
-            For cnts As Integer = 0 To (.RowCount)
-                .SetRowHeight(cnts, .GetPreferredRowHeight(iRow))
+            For cnts As Integer = 0 To (.RowCount - 1)
+                .SetRowHeight(cnts, .GetPreferredRowHeight(cnts))
             Next
 
             sprList.AllowCellOverflow = True
