@@ -157,7 +157,10 @@ Partial Public Class FrmRenraTia
                 Dim Eymd1 As String = Nothing
                 ' This tab takes its period from the quarter or from the custom range, not from
                 ' StartDateInput and dtpEymd.
-                Call RefSymdEymd(Symd1, Eymd1)
+                If Not RefSymdEymd(Symd1, Eymd1) Then
+                    Msg("기간 입력이 잘 못되었습니다.!!", MessageBoxButtons.OK, 1, "")
+                    Return False
+                End If
                 FrmBDList.LoadTemp(Year, cmbBungi.Text, Symd1, Eymd1, WhereList)
 
 
@@ -268,6 +271,11 @@ Partial Public Class FrmRenraTia
                     Case 3
                         Exit Sub
                 End Select
+                Dim QSymd As String = Nothing
+                Dim QEymd As String = Nothing
+                Call RefSymdEymd(QSymd, QEymd)
+                Symd = Strings.Left(QSymd, 4) & "년 " & Mid(QSymd, 5, 2) & "월 " & Mid(QSymd, 7, 2) & "일"
+                Eymd = Strings.Left(QEymd, 4) & "년 " & Mid(QEymd, 5, 2) & "월 " & Mid(QEymd, 7, 2) & "일"
                 ' In FarPoint header codes, /c, /l and /r set the alignment, /n starts a new line,
                 ' /p prints the page number, and /fn, /fz and /fb set the font name, size and
                 ' bold.
