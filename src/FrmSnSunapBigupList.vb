@@ -180,8 +180,15 @@ Public Class FrmSnSunapBigupList
         Ymd = Format(dtpSymd.Value, "yyyyMMdd")
         ComboSet(cmbUser, "", Ymd)
     End Sub
+    Private bListLoading As Boolean = False
     Private Sub cmdSearch_Click(sender As Object, e As EventArgs) Handles cmdSearch.Click
-        ListLoad()
+        If bListLoading Then Exit Sub
+        bListLoading = True
+        Try
+            ListLoad()
+        Finally
+            bListLoading = False
+        End Try
     End Sub
     Private Sub ListLoad()
         Dim guR As New GubunRecord
