@@ -33,7 +33,7 @@ SELECT DISTINCT it_auto, it_chart, ch_yuhyung, it_fymd, it_ibymd, ch_saup,
         it_jinchal, it_ibtime, ch_etc2, it_suname, it_bscode, it_teymd, 
         it_tetime, it_chojae, it_chamgo, it_enctype, it_guardiantel, it_birthday, 
         it_sex, it_etc3, wj_post, wj_bunji, wj_tel, wj_hptel, wj_chamgo, it_etc21, it_gongsang, it_etc19,  
-        wj_juso, {0}, {1} , wj_etc8
+        wj_juso, {0}, {1} , wj_etc8, it_etc15
 FROM ich, it, wj 
 WHERE it_chart = ch_chart 
 AND it_ibymd = ch_ibymd 
@@ -143,11 +143,11 @@ ORDER BY it_chart ASC, ch_ibymd ASC, ch_yuhyung ASC "
 
                 ' Times are compared as strings, so stime, etime and IbTime must share the same
                 ' fixed width. Only the first and last day are cut by time.
-                If ck.Ibymd = ckSymd Then
+                If ck.Ibymd = symd Then
                     If ck.IbTime < stime Then Continue For
                 End If
 
-                If ck.Ibymd = ckEymd Then
+                If ck.Ibymd = eymd Then
                     If ck.IbTime > etime Then Continue For
                 End If
 
