@@ -159,8 +159,8 @@ Partial Public Class PaymentForm
         ' rows with no claim amount, "2" rows with a positive one, any other value adds nothing.
         If Yuhyung <> "" And Yuhyung <> "00" Then
             strSql = strSql & " AND sn_yuhyung = '" & EscapeSqlValue(Yuhyung) & "'  "
-            ' The claim split is applied only to this query, not to the converted, bank, interim
-            ' or refund queries.
+            ' The claim split is applied to this query and the interim query, not to the
+            ' converted, bank or refund queries.
             Select Case Trim(seYuhyung)
                 Case "1"
                     strSql &= " AND sn_chungkumak = 0 "
@@ -237,9 +237,8 @@ Partial Public Class PaymentForm
                     kiGubunAmt(2) += DtRow(7)
                     kiGubunAmt(3) += DtRow(8)
                     kiGubunAmt(4) += DtRow("all100")
-                    ' This adds the running totals of slots 0 and 3, not just this group's values,
-                    ' so SungSlipAmt depends on how many sn_etc6 groups come back before it.
-                    SungSlipAmt += kiGubunAmt(0) - kiGubunAmt(3)
+                    ' This adds this group's bon minus bigup values to the slip amount.
+                    SungSlipAmt += DtRow(0) - DtRow(8)
 
                     drugMarginAmt += DtRow(11)
                     sChongAmt += DtRow(12)
@@ -450,6 +449,12 @@ Partial Public Class PaymentForm
             End If
             If Yuhyung <> "" And Yuhyung <> "00" Then
                 strSql = strSql & " AND sn_yuhyung = '" & EscapeSqlValue(Yuhyung) & "'  "
+                Select Case Trim(seYuhyung)
+                    Case "1"
+                        strSql &= " AND sn_chungkumak = 0 "
+                    Case "2"
+                        strSql &= " AND sn_chungkumak > 0 "
+                End Select
             End If
 
             If User <> "" Then
@@ -459,7 +464,7 @@ Partial Public Class PaymentForm
             ' Deleted rows are left out here to match the claim breakdown above, which skips the
             ' '1' group; the two must stay in step or the netting below subtracts amounts that
             ' were never added.
-            strSql &= " AND sn_etc6 <> '1' "
+            strSql &= " AND IFNULL(sn_etc6, '') <> '1' "
 
             If WSREC.Kiosk And optWe.Checked And WSREC.KioskGubun = "2" Then
                 Select Case cmbIbWesnGu.SelectedItem
