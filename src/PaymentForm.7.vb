@@ -54,6 +54,8 @@ Partial Public Class PaymentForm
                 MR = Nothing
                 DR = Nothing
                 PreYmd = ""
+                PreIpgbn = ""
+                k = 0
                 Buf = " SELECT sn_ymd, sn_misusayu, sn_dcsayu, sn_number, sn_chart, sn_yuhyung, sn_sunapgu, sn_magamgu, sn_chongkumak, "
                 Buf += " sn_boninkumak, sn_chungkumak, sn_bigupkumak, sn_misukumak, sn_dckumak, sn_cash, sn_card, sn_cashyongkumak, sn_username, "
                 Buf += " sn_drugmargin, sn_schong, sn_jangkumak, sn_etc1, sn_etc2, sn_bchung, sn_daebulkumak, sn_sanghankumak "
