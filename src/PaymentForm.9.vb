@@ -281,9 +281,13 @@ Partial Public Class PaymentForm
                         cash += Yongwhang.Cash
                         cashyongkumak += Yongwhang.CashYongKumak
                         card += Yongwhang.Card
-                        ' This overwrites rather than adds, so of several hidden rows in a row
-                        ' only the last one's deposit carries into the next drawn row.
-                        SnTongjang = CDbl(valTongjangInKumak)
+                        ' This adds, so the deposits of several hidden rows in a row all carry
+                        ' into the next drawn row.
+                        SnTongjang += CDbl(valTongjangInKumak)
+                        If chkExTotal.Checked = False AndAlso SnChart = "" AndAlso i = Dt.Rows.Count - 1 Then
+                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "d", seYuhyung)
+                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "m", seYuhyung)
+                        End If
                     Else
                         dckumak += Yongwhang.DcKumak
                         misusang += Yongwhang.Misukumak
@@ -492,9 +496,9 @@ Partial Public Class PaymentForm
 
                         '' 전체 보기 
                         If chkExTotal.Checked = False AndAlso SnChart = "" Then
-                            ' Day and month subtotals are emitted only from drawn rows. If the
+                            ' Day and month subtotals are emitted here from drawn rows. If the
                             ' last rows of the result are hidden, the closing day and month
-                            ' subtotals are not written; the yearly one below still is.
+                            ' subtotals are written from the last hidden row instead.
                             If i = Dt.Rows.Count - 1 Then
                                 YmdGaesan(PreYmd, Yuhyung, MyChart, "d", seYuhyung)
                                 YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "m", seYuhyung)
