@@ -66,11 +66,11 @@ Namespace Reservation.Controller
 			Return ok
 		End Function
 		Private Function Check(lbList As List(Of LabBaseModel), code As String, ykTime As String, errMsgList As List(Of String)) As Boolean
-			lbList = lbList.FindAll(Function(x) x.code = code)
+			lbList = lbList.FindAll(Function(x) x.code = code).OrderBy(Function(x) x.subcode, StringComparer.Ordinal).ToList
 			Dim findIdx = lbList.FindLastIndex(Function(x) x.subcode <= ykTime)
 			Dim dat = modCommon.[get](Of LabBaseModel)(lbList, findIdx)
 
-			If dat.enable <> "1" Then Return True
+			If dat Is Nothing OrElse dat.enable <> "1" Then Return True
 			Dim subcode1 = dat.subcode, subcode2 As String = Nothing
 			Dim enable As Boolean
 			' When the matched slot is the last in the timetable it has no end, so every time from
