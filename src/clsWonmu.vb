@@ -434,7 +434,10 @@ Public Class clsWonmu
         Dim openF As New FrmReserveList
 
         'ReserveController : 출력 컨트롤러
-        openF.ReserveController.SetVariables(New YkRecord, New userRecord, Ymd, lbCode, "", lbmyung, ShowBunryu, "", CDate(sTime), CDate(eTime), EndoYk)
+        ' A blank time takes the reservation hours set for the clinic.
+        Dim allStart, allEnd As Date
+        If Trim(sTime) = "" Or Trim(eTime) = "" Then AllTimeSeek(allStart, allEnd)
+        openF.ReserveController.SetVariables(New YkRecord, New userRecord, Ymd, lbCode, "", lbmyung, ShowBunryu, "", If(Trim(sTime) = "", allStart, CDate(sTime)), If(Trim(eTime) = "", allEnd, CDate(eTime)), EndoYk)
         openF.ReserveController.ListLoad(lbCode)
         openF.StartPosition = FormStartPosition.CenterParent
         openF.ShowDialog()
