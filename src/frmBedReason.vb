@@ -28,8 +28,6 @@ Public Class frmBedReason
 
 	Private Sub frmBedReason_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
 
-		Me.Dispose()
-
 	End Sub
 
 	Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
@@ -42,7 +40,6 @@ Public Class frmBedReason
 	End Sub
 
 	Private Sub cmdOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.Click
-		okClicked = True
 
 		If optBedReason0.Checked Then
 			' The treatment-purpose option needs a written reason. Without one the dialog stays
@@ -59,6 +56,7 @@ Public Class frmBedReason
 		Else
 			bedReason = "W"
 		End If
+		okClicked = True
 		Me.Close()
 
 	End Sub
