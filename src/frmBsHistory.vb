@@ -111,9 +111,9 @@ Public Class frmBsHistory
 
         Rtn = My_SELECT(myCon, SQL, "")
 
-        ' Returns before the sheet is touched, so the rows from the previous search stay on
-        ' screen.
+        ' Empties the sheet and returns, so no rows from the previous search stay on screen.
         If Rtn.Rows.Count = 0 Then
+            sprList.Sheets(0).RowCount = 0
             Msg(String.Format("해당일자에 {0} 환자가 없습니다!", kValue.text), MessageBoxButtons.OK, 1, "")
             Rtn.Dispose()
             Rtn = Nothing
