@@ -221,7 +221,7 @@ Partial Public Class frmBsRmain
             modCommon.Msg("종료날짜를 오늘 이후로 할 수 없습니다!", MessageBoxButtons.OK, 1, "")
             dtpEYmd.Value = Now
             Exit Sub
-        ElseIf Strings.Left(Format(dtpEYmd.Value, "yyyyMMdd"), 4) - Strings.Left(Format(dtpSYmd.Value, "yyyyMMdd"), 4) >= 2 Then
+        ElseIf dtpEYmd.Value.Date > dtpSYmd.Value.Date.AddYears(1) Then
             If cmbSearchWay.SelectedIndex = 1 Then
                 modCommon.Msg("월별 계산은 1년까지만 가능합니다.", MessageBoxButtons.OK, 1, "")
                 Exit Sub
