@@ -46,7 +46,7 @@ Partial Public Class frmBsRmain
             .BORitjinchal = ""
             .BORitsex = ""
             .BORbscode = ""
-            If bsgubun Then .BORbscode = ""
+            If bsgubun Then .BORbsgubun = ""
         End With
     End Sub
 
