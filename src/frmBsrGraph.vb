@@ -295,7 +295,9 @@ Public Class frmBsrGraph
                     ' the wards sit in columns C, D and E (indexes 2 to 4). The array holds 25
                     ' letters, so at most 24 wards can be charted, which matches Series1 to
                     ' Series24 behind S.
-                    InsertChart("병동별", 1, alphabet(BDRedim), BDRedim)
+                    If j = BedRateRecords.BDDongRedim + 2 Then
+                        InsertChart("병동별", 1, alphabet(BDRedim), BDRedim)
+                    End If
                 Next
 
                 Application.DoEvents()
@@ -387,7 +389,9 @@ Public Class frmBsrGraph
                     Dim sstRedim As Integer = BedRateRecords.sstRedim + 1 '인덱스가 0부터 시작하니까
                     ' Same mapping as the ward chart. sstRedim here is the station count, at most
                     ' 24, and alphabet(sstRedim) is the letter of the last station column.
-                    InsertChart("스테이션별", 1, alphabet(sstRedim), sstRedim)
+                    If j = BedRateRecords.sstRedim + 2 Then
+                        InsertChart("스테이션별", 1, alphabet(sstRedim), sstRedim)
+                    End If
                 Next
 
                 sht3 = Nothing
