@@ -668,8 +668,9 @@ Public Class frmChSeparation
 
             Catch ex As Exception
                 Dim leEx As Exception
-                leEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & jsQuery)
+                leEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & msDB)
                 Ref.PelnodexLogs.LoggingErrorAsync(leEx)
+                Exit Sub
             End Try
 nextMonth:
             mm += 1
@@ -697,6 +698,8 @@ nextMonth:
 
             TableCreate(myCon, hSql, dirDB, jsTable)
 
+            Try
+            Transaction(myCon, Sub()
             jsQuery = " DELETE FROM " & jsTable & " "
             jsQuery &= " WHERE js_saup = '" & jsArray(1).Saup & "' "
             jsQuery &= " AND js_weibgu = '" & jsArray(1).Weibgu & "' "
@@ -716,7 +719,13 @@ nextMonth:
 
             ddDup = historyMaxDupSeek(ddTbl, jsArray(1).Saup, jsArray(1).Weibgu, jsArray(1).Chart, jsArray(1).Yuhyung, jsArray(1).Jinchal, jsArray(1).Ymd)
 
-            Transaction(myCon, Sub() skRepeatTableInsert(jsArray, jsTable, dirDB, ddTbl, ddDup))
+            skRepeatTableInsert(jsArray, jsTable, dirDB, ddTbl, ddDup)
+                               End Sub)
+            Catch ex As Exception
+                Dim leEx As Exception
+                leEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & jsQuery)
+                Ref.PelnodexLogs.LoggingErrorAsync(leEx)
+            End Try
         End If
 
     End Sub
@@ -752,6 +761,7 @@ nextMonth:
             Dim leEx As Exception
             leEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & jsQuery)
             Ref.PelnodexLogs.LoggingErrorAsync(leEx)
+            Throw
         End Try
 
     End Sub
@@ -774,6 +784,7 @@ nextMonth:
             Dim leEx As Exception
             leEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & ddQuery)
             Ref.PelnodexLogs.LoggingErrorAsync(leEx)
+            Throw
         End Try
 
     End Sub
@@ -958,6 +969,9 @@ nextMonth:
                 Exit Sub
             End Try
 
+            ichR.Gubun = "0"
+            ichR.Endymd = ""
+
             Try
                 ichLogSave(WSREC.DBEtc, ichR)
             Catch ex As Exception
@@ -1044,6 +1058,7 @@ nextMonth:
                 upSql &= " WHERE ch_itauto = " & ichR.itAuto & " "
                 upSql &= " AND ch_chart = '" & ichR.Chart & "' "
                 upSql &= " AND ch_ibymd = '" & ichR.Ibymd & "' "
+                upSql &= " AND ch_auto = " & ichR.Auto & " "
                 My_EXECUTE(myCon, upSql, WSREC.DBDir)
             Catch ex As Exception
                 ErrLog2(upSql, True)
@@ -1081,6 +1096,11 @@ nextMonth:
         ymd = Format(myVal(TxtYear.Text), "0000") _
         & Format(myVal(TxtMonth.Text), "00") _
         & Format(myVal(TxtDay.Text), "00")
+
+        If IsDate(Format(myVal(ymd), "0000-00-00")) = False Then
+            Msg("해당년월을 확인하세요.!!!!", MessageBoxButtons.OK, 1, "")
+            Exit Sub
+        End If
 
         If Msg(Format(myVal(ymd), "0000-00-00") & " 일자로 분리된 자료를 삭제하시겠습니까?", MessageBoxButtons.YesNo, 2, "") = DialogResult.No Then
             Exit Sub
@@ -1180,6 +1200,7 @@ nextMonth:
                 upSql &= " WHERE ch_itauto = " & yichR.itAuto & " "
                 upSql &= " AND ch_chart = '" & yichR.Chart & "' "
                 upSql &= " AND ch_ibymd = '" & yichR.Ibymd & "' "
+                upSql &= " AND ch_auto = " & yichR.Auto & " "
                 My_EXECUTE(myCon, upSql, WSREC.DBDir)
             Catch ex As Exception
                 ErrLog2(upSql, True)
