@@ -73,7 +73,7 @@ Partial Public Class frmChartExchange
         If isNew Then
             txtNChart.Text = ty.chart
             ' The Tag holds the ID number that selRecordSetting compares between the two charts.
-            txtNChart.Tag = ty.jumin
+            txtNChart.Tag = DecryptValue(ty.jumin, ty.enctype)
             txtNName.Text = ty.suname
         Else
             txtOChart.Text = ty.chart
@@ -126,7 +126,7 @@ Partial Public Class frmChartExchange
                     sChart = Format(myVal(sChart), "00000000")
                     sender.Text = sChart
                 End If
-                chartDisplay(sChart, isNew)
+                If chartDisplay(sChart, isNew) = False Then sender.Text = ""
         End Select
     End Sub
 
@@ -208,7 +208,7 @@ Partial Public Class frmChartExchange
             ( cml_auto, cml_logdate, cml_loguser, cml_logcomputer, cml_ochart, cml_oname, cml_nchart, cml_nname, cml_loginfo, 
               cml_etc1, cml_etc2, cml_etc3, cml_etc4, cml_etc5 )
             VALUES 
-            ( NULL, DATE_FORMAT(now(),'%Y%m%d%H%h%i'), '" & MySqlHelper.EscapeString(musrR.ID & "") & "', '" & MySqlHelper.EscapeString(modCommon.COMNAME & "") & "', '" & MySqlHelper.EscapeString(oChart & "") & "', '" & MySqlHelper.EscapeString(oName & "") & "', '" & MySqlHelper.EscapeString(nChart & "") & "', '" & MySqlHelper.EscapeString(nName & "") & "', '" & MySqlHelper.EscapeString(movingLog & "") & "', 
+            ( NULL, DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '" & MySqlHelper.EscapeString(musrR.ID & "") & "', '" & MySqlHelper.EscapeString(modCommon.COMNAME & "") & "', '" & MySqlHelper.EscapeString(oChart & "") & "', '" & MySqlHelper.EscapeString(oName & "") & "', '" & MySqlHelper.EscapeString(nChart & "") & "', '" & MySqlHelper.EscapeString(nName & "") & "', '" & MySqlHelper.EscapeString(movingLog & "") & "', 
               '', '', '', '', '' ) "
 
         My_EXECUTE(myCon, sSql, "cs2002log")
