@@ -85,8 +85,8 @@ Partial Public Class frmChartExchange
                 nAuto = CDbl(jrDt.Rows(0)("jr_auto"))
 
                 jrChojae = Trim(jrDt.Rows(0)("jr_chojae") & "")
-                jrUser = Trim(jrDt.Rows(0)("jr_username"))
-                jrBohunGubun = Trim(jrDt.Rows(0)("jr_bohungubun"))
+                jrUser = Trim(jrDt.Rows(0)("jr_username") & "")
+                jrBohunGubun = Trim(jrDt.Rows(0)("jr_bohungubun") & "")
 
                 jrExist = True
             End If
