@@ -153,12 +153,13 @@ Partial Public Class frmChartExchange
                 End If
             Next
 
-            Dim jr_Tbname As String
-
-
-            jr_Tbname = IIf(isChung, "cjr", "jr") & Strings.Left(jrR.Ymd, 6)
-            tbRecordSetting(selR, selR.jinryoDbName, jr_Tbname, "jr_chart", "", "jr_jumin", " AND jr_auto = " & jrR.Auto & " ")
         End If
+
+        Dim jr_Tbname As String
+
+
+        jr_Tbname = IIf(isChung, "cjr", "jr") & Strings.Left(jrR.Ymd, 6)
+        tbRecordSetting(selR, selR.jinryoDbName, jr_Tbname, "jr_chart", "", "jr_jumin", " AND jr_auto = " & jrR.Auto & " ")
     End Sub
 
     Private Sub tbRecordSetting(ByRef selR As selectRecord, ByVal databaseName As String, ByVal tableName As String, ByVal filedName As String, Optional ByVal fieldName2 As String = "", Optional ByVal fieldJumin As String = "", Optional ByVal whereSql As String = "", Optional ByVal updateSql As String = "")
@@ -213,6 +214,9 @@ Partial Public Class frmChartExchange
                     mySql = mySql & " " & otbR.fieldName & " = '" & selR.nChart & "' "
                     If Trim(otbR.fieldName2) <> "" Then
                         mySql = mySql & " , " & otbR.fieldName2 & " = '" & selR.nChart & "' "
+                    End If
+                    If Trim(otbR.fieldJumin) <> "" Then
+                        mySql = mySql & " , " & otbR.fieldJumin & " = " & Encryptsql(selR.nJumin) & " "
                     End If
                 End If
             End If
@@ -308,7 +312,7 @@ Partial Public Class frmChartExchange
 
     End Function
 
-    Private Function tableCheck(ByVal databaseName As String, ByVal tableName As String, Optional ByVal fieldName2 As String = "", Optional ByVal fieldJumin As String = "") As String
+    Private Function tableCheck(ByVal databaseName As String, ByVal tableName As String, Optional ByRef fieldName2 As String = "", Optional ByRef fieldJumin As String = "") As String
         Select Case LCase$(databaseName)
             Case "consultdb"            ' 종검 담당자 상담 
                 tableCheck = consultDb_TableCheck(tableName, fieldName2, fieldJumin)

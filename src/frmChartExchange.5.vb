@@ -11,7 +11,7 @@ Partial Public Class frmChartExchange
     ''' table". Several results end with a trailing space (for example "patientId " and "sabun "),
     ''' and that space is part of the returned string.
     ''' </summary>
-    Private Function cs2002_TableCheck(tableName As String, Optional fieldName2 As String = "", Optional fieldJumin As String = "") As String
+    Private Function cs2002_TableCheck(tableName As String, Optional ByRef fieldName2 As String = "", Optional ByRef fieldJumin As String = "") As String
         ' Matching is case-insensitive because the name is lowered here. Every Case label must
         ' therefore be written in lower case, or it will never match.
         Select Case LCase(tableName)
@@ -90,8 +90,6 @@ Partial Public Class frmChartExchange
             Case "hrpersontable2"
                 cs2002_TableCheck = "sabun "
             Case "zhrt0010"
-                ' The assignment changes only the local parameter. The function result is still
-                ' just "emp_key ".
                 fieldName2 = "emp_code"
                 cs2002_TableCheck = "emp_key "
             Case "loginacclog"
