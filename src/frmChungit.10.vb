@@ -61,7 +61,7 @@ movenext:
     ''' <summary>
     ''' Days are counted inclusively from dates built as yyyy-mm-dd text from each yyyyMMdd value.
     ''' </summary>
-    Public Sub JungiLsuGaesan(ByVal Chart As String, ByVal Ibymd As String, ByVal Teymd As String, ByVal Kwamok As String, ByVal JungiLsu As Single, Optional ByVal Symd As String = "", Optional ByVal Eymd As String = "", Optional ByVal YIlsu As Single = 0)
+    Public Sub JungiLsuGaesan(ByVal Chart As String, ByVal Ibymd As String, ByVal Teymd As String, ByVal Kwamok As String, ByRef JungiLsu As Single, Optional ByVal Symd As String = "", Optional ByVal Eymd As String = "", Optional ByRef YIlsu As Single = 0)
         Dim Mysql As String
         Dim MyDt As DataTable
         Dim MyRow As DataRow
@@ -94,6 +94,7 @@ movenext:
             MyDt = My_SELECT(myCon, Mysql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(Mysql, True)
+            Exit Sub
         End Try
 
         If MyDt.Rows.Count > 0 Then
@@ -244,6 +245,7 @@ movenext:
             MyDt = My_SELECT(myCon, Mysql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(Mysql, True)
+            Return ""
         End Try
 
         ' When no pt row matches the postcode, the result is an empty string, not Bunji alone.
@@ -277,6 +279,7 @@ movenext:
             MyDt = My_SELECT(myCon, Mysql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(Mysql, True)
+            Return False
         End Try
 
         If MyDt.Rows.Count = 0 Then
@@ -403,6 +406,7 @@ movenext:
             MyDt = My_SELECT(myCon, Mysql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(Mysql, True)
+            Return False
         End Try
 
         If MyDt.Rows.Count = 0 Then
