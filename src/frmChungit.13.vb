@@ -42,6 +42,7 @@ Partial Public Class frmChungit
             myIcsmRs = My_SELECT(myCon, mySql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(mySql, True)
+            Exit Sub
         End Try
         ' With no records the grid and the day-count boxes are left as they were.
         If myIcsmRs.Rows.Count = 0 Then
@@ -256,6 +257,7 @@ Partial Public Class frmChungit
             myIcmhRs = My_SELECT(myCon, mySql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(mySql, True)
+            Exit Sub
         End Try
         If myIcmhRs.Rows.Count = 0 Then
             myIcmhRs.Dispose()
@@ -310,6 +312,7 @@ Partial Public Class frmChungit
             myIcmdRs = My_SELECT(myCon, mySql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(mySql, True)
+            Exit Sub
         End Try
         If myIcmdRs.Rows.Count = 0 Then
             myIcmdRs.Dispose()
@@ -405,6 +408,7 @@ Partial Public Class frmChungit
             myBdrgRs = My_SELECT(myCon, mySql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(mySql, True)
+            Return False
         End Try
         If myBdrgRs.Rows.Count = 0 Then
             myBdrgRs.Dispose()
@@ -436,7 +440,7 @@ Partial Public Class frmChungit
                 Catch ex As Exception
                     Call ErrLog2(myTsSql, True)
                 End Try
-                If myTsRs.Rows.Count > 0 Then
+                If myTsRs IsNot Nothing AndAlso myTsRs.Rows.Count > 0 Then
                     Dim myTeymd2 As String
                     Dim myFymd2 As String
                     For Each dr2 As DataRow In myTsRs.Rows
@@ -468,6 +472,7 @@ Partial Public Class frmChungit
             myCDrs = My_SELECT(myCon, myCDSql, WSREC.DBDir)
         Catch ex As Exception
             Call ErrLog2(myCDSql, True)
+            Return False
         End Try
         If myCDrs.Rows.Count = 0 Then
             consultOnlySeek = True
