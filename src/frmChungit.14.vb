@@ -64,6 +64,7 @@ Partial Public Class frmChungit
             dt = modCommon.My_SELECT(modCommon.myCon, sql, modCommon.WSREC.DBDir)
         Catch ex As Exception
             ErrLog("welvaVik", "AdmissionForm.injukSeek_It()", sql, True)
+            Return False
         End Try
 
         With CurrentInpatient
@@ -226,6 +227,7 @@ Partial Public Class frmChungit
             dt = modCommon.My_SELECT(modCommon.myCon, sql, modCommon.WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Exit Sub
         End Try
 
         If dt.Rows.Count > 0 Then
@@ -309,6 +311,7 @@ Partial Public Class frmChungit
             dt = modCommon.My_SELECT(modCommon.myCon, sql, modCommon.WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Exit Sub
         End Try
 
         If dt.Rows.Count = 0 Then
@@ -387,6 +390,7 @@ Partial Public Class frmChungit
             dt = modCommon.My_SELECT(modCommon.myCon, sql, modCommon.WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Return False
         End Try
 
         If dt.Rows.Count = 0 Then
@@ -437,6 +441,7 @@ Partial Public Class frmChungit
             dt = modCommon.My_SELECT(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Return ""
         End Try
 
         If dt.Rows.Count = 0 Then
@@ -471,6 +476,7 @@ Partial Public Class frmChungit
             dt = modCommon.My_SELECT(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Return 0
         End Try
 
         If dt.Rows.Count = 0 Then
