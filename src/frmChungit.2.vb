@@ -233,14 +233,15 @@ Partial Public Class frmChungit
         Dim sql As String = ""
         Try
             sql = " SELECT it_bscode, it_jinchal FROM it "
-            ' The chart filter comes from CurrentInpatient, while the admission date comes from
-            ' ItInfo, so both must already describe the same stay.
-            sql = sql & " WHERE it_chart = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(CurrentInpatient.Chart & "") & "' "
+            ' The chart filter and the admission date both come from ItInfo, so they describe the
+            ' same stay.
+            sql = sql & " WHERE it_chart = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(ItInfo.Chart & "") & "' "
             sql = sql & " AND it_ibymd = '" & MySql.Data.MySqlClient.MySqlHelper.EscapeString(ItInfo.Ibymd & "") & "' "
 
             dt = My_SELECT(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql)
+            Return
         End Try
         ' Only the first matching row is used. With no row, bsCode and ItInfo.Jinchal keep
         ' whatever they held before.
@@ -278,6 +279,7 @@ Partial Public Class frmChungit
 
         Catch ex As Exception
             ErrLog2(sql)
+            Return
         End Try
 
         If dt.Rows.Count > 0 Then
