@@ -444,9 +444,9 @@ Partial Public Class frmChungit
                     ichR.simChk = 0
                     If .Cells(Rowi, 14).Value = True Then ichR.simChk = 1
                     ichR.Etc1 = 0
-                    If IsNumeric(.GetText(Rowi, 15)) = True Then ichR.Etc1 = CSng(.GetText(Rowi, 15))
+                    If IsNumeric(.GetText(Rowi, 15)) = True Then ichR.Etc1 = CDbl(.GetText(Rowi, 15))
                     ichR.bonKumak = 0
-                    If IsNumeric(.GetText(Rowi, 16)) = True Then ichR.bonKumak = CSng(.GetText(Rowi, 16))
+                    If IsNumeric(.GetText(Rowi, 16)) = True Then ichR.bonKumak = CDbl(.GetText(Rowi, 16))
                     '상병
                     ichR.Sang = 0
                     If .Cells(Rowi, 17).Value = True Then ichR.Sang = 1
@@ -558,6 +558,7 @@ changingNext:
                 rsMax = pelnodexModCommon.modCommon.My_SELECT(pelnodexModCommon.modCommon.myCon, SQL2, pelnodexModCommon.modCommon.WSREC.DBDir)
             Catch ex As Exception
                 Call pelnodexModCommon.modCommon.ErrLog2(SQL2, True)
+                rsMax = New DataTable
             End Try
             If rsMax.Rows.Count > 0 Then
                 Dim nonIngCheck As Boolean
@@ -651,6 +652,7 @@ changingNext:
                 rsMax = pelnodexModCommon.modCommon.My_SELECT(pelnodexModCommon.modCommon.myCon, SQL2, pelnodexModCommon.modCommon.WSREC.DBDir)
             Catch ex As Exception
                 Call pelnodexModCommon.modCommon.ErrLog2(SQL2, True)
+                rsMax = New DataTable
             End Try
             If rsMax.Rows.Count > 0 Then
                 Try
