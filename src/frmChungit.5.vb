@@ -64,6 +64,7 @@ Partial Public Class frmChungit
                     tbl = My_SELECT(myCon, Query, WSREC.DBDir)
                 Catch ex As Exception
                     ErrLog2(Query, True)
+                    Exit Sub
                 End Try
 
                 ' A matching sn row marks the existing jsd entry as checked. With no match, the
