@@ -155,9 +155,9 @@ Partial Public Class frmChungit
 
         End Try
 
-        If dt.Rows.Count > 0 Then
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
 
-            ItemSheet.Sheets(0).RowCount = dt.Rows.Count
+            ItemSheet.Sheets(ActiveSheet).RowCount = dt.Rows.Count
 
             Dim Fn_rows As Integer = -1
 
@@ -421,7 +421,7 @@ Partial Public Class frmChungit
         ' top.
         Call TotalSetting()
 
-        dt.Dispose()
+        If dt IsNot Nothing Then dt.Dispose()
         dt = Nothing
 
         ' This checks the sheet currently shown, not the ActiveSheet argument. Sheet 0 never calls
