@@ -198,6 +198,7 @@ ErrHandle:
                     myData = My_SELECT(myCon, mySql, WSREC.DBDir)
                 Catch ex As Exception
                     ErrLog2(mySql, True)
+                    Exit Sub
                 End Try
 
                 If myData.Rows.Count = 0 Then
@@ -257,6 +258,7 @@ ErrHandle:
             myData = My_SELECT(myCon, mySql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(mySql, True)
+            Exit Sub
         End Try
 
         If myData.Rows.Count = 0 Then
@@ -322,6 +324,7 @@ ErrHandle:
             myData = My_SELECT(myCon, mySql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(mySql, True)
+            Exit Function
         End Try
 
         If myData.Rows.Count > 0 Then
