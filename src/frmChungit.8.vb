@@ -241,7 +241,7 @@ Partial Public Class frmChungit
             chLastRow = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
 
             For chI = 0 To chLastRow
-                If .Cells(chI, 0).Value = "" Then .ClearRange(0, chI, chI, .ColumnCount - 1, True)
+                If .Cells(chI, 0).Value = "" Then .ClearRange(chI, 0, 1, .ColumnCount, True)
             Next chI
 
             If Trim(.Cells(.ActiveRowIndex, 1).Value) = "" Then
@@ -256,7 +256,7 @@ Partial Public Class frmChungit
         ' Rows with both type and start date blank are removed when the grid loses focus.
         With sprChung.ActiveSheet
             Dim chLastRow As Integer = .GetLastNonEmptyRow(NonEmptyItemFlag.Data)
-            For chI = 0 To chLastRow
+            For chI = chLastRow To 0 Step -1
                 If Trim(.Cells(chI, 0).Value) = "" Then
                     If Trim(.Cells(chI, 1).Value) = "" Then
                         .RemoveRows(chI, 1)
@@ -285,7 +285,7 @@ Partial Public Class frmChungit
     ''' so stale amounts are not counted. Blank amounts count as 0.
     ''' </summary>
     Private Sub ChongSunap()
-        Dim sunapI As Integer, dblSunap As Single, Sunap As Single
+        Dim sunapI As Integer, dblSunap As Double, Sunap As Double
         With sprSunap.ActiveSheet
             ' With no data rows the loop does not run, so the total shows 0.
             If .GetLastNonEmptyRow(NonEmptyItemFlag.Data) < 0 Then
@@ -335,8 +335,8 @@ Partial Public Class frmChungit
             If Row = 0 Then
                 .Cells(Row, 1).Value = ibymd
             Else
-                If Row > 1 Then
-                    preYmd = Trim(.GetText(Row - 1, 2))
+                If Row > 0 Then
+                    preYmd = Replace(Trim(.GetText(Row - 1, 2)), "-", "")
                     If preYmd = "" Then
                         Exit Sub
                     Else
@@ -479,6 +479,7 @@ Partial Public Class frmChungit
         Dim newForm As New frmChSeparation
         newForm.sepUsr = CurrentUser
         newForm.ShowDialog()
+        newForm.Dispose()
     End Sub
 
     Private Sub txtCha_GotFocus(sender As Object, e As EventArgs) Handles txtCha.GotFocus, txtCha.MouseDown
