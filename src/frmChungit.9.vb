@@ -129,7 +129,7 @@ Partial Public Class frmChungit
         End If
     End Sub
 
-    Private Sub txtSteymd_GotFocus(sender As Object, e As EventArgs) Handles txtSteymd.GotFocus
+    Private Sub txtSteymd_GotFocus(sender As Object, e As EventArgs) Handles txtSteymd.LostFocus
         txtSteymd.Text = ""
         txtSteymd.Visible = False
     End Sub
@@ -313,6 +313,7 @@ Partial Public Class frmChungit
             ds2 = My_SELECT(myCon, strSelect2, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(strSelect2, True)
+            Exit Sub
         End Try
 
         ' If no bs row exists for this ward and room, the capacity check is skipped and only the
@@ -347,6 +348,7 @@ Partial Public Class frmChungit
             ds = My_SELECT(myCon, strSelect, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(strSelect, True)
+            Exit Sub
         End Try
 
         If ds.Rows.Count > 0 Then
