@@ -41,6 +41,7 @@ Partial Public Class frmChungit
             rs2 = modCommon.My_SELECT(modCommon.myCon, SQL, modCommon.WSREC.DBDir)
         Catch ex As Exception
             modCommon.ErrLog2(SQL, False)
+            Return False
         End Try
 
         ' No earlier open stretch, so the history row starts at the admission date and False tells
@@ -173,6 +174,7 @@ Partial Public Class frmChungit
             rs1 = modCommon.My_SELECT(modCommon.myCon, SQL, modCommon.WSREC.DBDir)
         Catch ex As Exception
             modCommon.ErrLog("welvaVik", "FrmIb.sunapListLoad()", SQL, True)
+            Exit Sub
         End Try
 
         If rs1.Rows.Count = 0 Then
@@ -375,6 +377,7 @@ Partial Public Class frmChungit
             rs_ps = modCommon.My_SELECT(modCommon.myCon, SQL, modCommon.WSREC.DBDir)
         Catch ex As Exception
             modCommon.ErrLog2(SQL, True)
+            Return False
         End Try
 
         If rs_ps.Rows.Count = 0 Then
