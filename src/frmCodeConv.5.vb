@@ -301,8 +301,6 @@ Partial Public Class frmCodeConv
                 If Trim(dataGubun) = "1" And Trim(sWeibgu) = "1" And
                    UCase(modCommon.WSREC.Setup204) = "Y" Then
 
-                    On Error Resume Next
-
                     ' This second pass over jiTbl runs only when dataGubun and sWeibgu are "1" and
                     ' Setup204 is "Y" (any case). It uses the same filters as the first pass.
                     cSql = " SELECT * FROM " & jiTbl & " "
@@ -341,12 +339,10 @@ Partial Public Class frmCodeConv
                         Cnt = Cnt + 1
 
                         tAuto = Dr("jy_auto")
-                        ' Chart, type, date and ymd come from js_ columns, while the key and
-                        ' wecode come from jy_ columns.
-                        tChart = Trim(Dr("js_chart") & "")
-                        tYuhyung = Trim(Dr("js_yuhyung") & "")
-                        tJinchal = Trim(Dr("js_jinchal") & "")
-                        tYmd = Trim(Dr("js_ymd") & "")
+                        tChart = Trim(Dr("jy_chart") & "")
+                        tYuhyung = Trim(Dr("jy_yuhyung") & "")
+                        tJinchal = Trim(Dr("jy_jinchal") & "")
+                        tYmd = Trim(Dr("jy_ymd") & "")
 
                         ChoBoo = Trim(Dr("jy_wecode") & "")
                         ChoBooTbl = Trim(Dr("jy_yongbup") & "")
@@ -369,7 +365,7 @@ Partial Public Class frmCodeConv
                         If Trim(uRec.oGu) <> Trim(uRec.nGu) Then cSql = cSql & " jy_gu = '" & SqlText(uRec.nGu) & "', "
                         If Trim(uRec.oYewe) <> Trim(uRec.nYewe) Then cSql = cSql & " jy_wecode = '" & SqlText(uRec.nYewe) & "', "
                         If uRec.oIlto <> uRec.nIlto Then cSql = cSql & " jy_ilto = " & uRec.nIlto & ", "
-                        If Trim(uRec.odpCode) <> Trim(uRec.odpCode) Then
+                        If Trim(uRec.odpCode) <> Trim(uRec.ndpCode) Then
                             cSql &= " jy_dpgubun = '01', "
                             cSql = cSql & " jy_dpcode = '" & SqlText(uRec.ndpCode) & "', "
                             cSql = cSql & " jy_sutakkiho = '" & SqlText(uRec.ndpYoyangkiho) & "', "
