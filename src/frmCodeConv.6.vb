@@ -100,7 +100,7 @@ Partial Public Class frmCodeConv
             Return
         End If
         '-- 첫번째 값 기준으로 전체 변환 or 해제
-        Dim isCheck As Boolean = sheet.Cells(0, e.Column).Value
+        Dim isCheck As Boolean = sheet.Cells(codeRows(0), e.Column).Value
         For Each codeRow As Integer In codeRows
             sheet.Cells(codeRow, e.Column).Value = Not isCheck
         Next
