@@ -420,6 +420,43 @@ Partial Public Class FrmItTeList
                                 xx += 2
                                 Application.DoEvents()
                             End With
+                        ElseIf Su1 <> 0 And Su2 = 0 And Su3 = 0 Then
+                            With sprSum.Sheets(0)
+                                .Rows.Get(xx).Height = 29
+                                If Len(cmbGubun.Items(i)) > 10 Then
+                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                Else
+                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                End If
+                                .Cells(xx, 0).Value = "입원환자"
+                                .Cells(xx, 1).Value = c_Bo
+                                .Cells(xx, 2).Value = c_Eup
+                                .Cells(xx, 3).Value = c_Il
+                                .Cells(xx, 4).Value = c_ZaBo
+                                .Cells(xx, 5).Value = c_San
+                                .Cells(xx, 6).Value = c_Bo100
+                                .Cells(xx, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
+
+                                .Rows.Get(xx + 1).Height = 29
+                                .RowHeader.Cells(xx + 1, 0).Value = "  "
+                                If chkNotDuplicate.Checked = True Then
+                                    .Cells(xx + 1, 0).Value = "현재원계"
+                                Else
+                                    .Cells(xx + 1, 0).Value = "계"
+                                End If
+
+                                .Cells(xx + 1, 1).Value = 0
+                                .Cells(xx + 1, 2).Value = 0
+                                .Cells(xx + 1, 3).Value = 0
+                                .Cells(xx + 1, 4).Value = 0
+                                .Cells(xx + 1, 5).Value = 0
+                                .Cells(xx + 1, 6).Value = 0
+                                .Cells(xx + 1, 7).Value = 0
+                                .Cells(xx + 1, 1, xx + 1, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                xx += 2
+                                Application.DoEvents()
+                            End With
                         End If
                     End If
                 Next
