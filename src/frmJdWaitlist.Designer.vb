@@ -265,9 +265,9 @@ Partial Class frmJdWaitlist
         Me.ArrivalTimeCombo1.Properties.Appearance.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.ArrivalTimeCombo1.Properties.Appearance.Options.UseFont = True
         Me.ArrivalTimeCombo1.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.[Delete])})
-        Me.ArrivalTimeCombo1.Properties.DisplayFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo1.Properties.DisplayFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo1.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.ArrivalTimeCombo1.Properties.EditFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo1.Properties.EditFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo1.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
         Me.ArrivalTimeCombo1.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
         Me.ArrivalTimeCombo1.Size = New System.Drawing.Size(133, 18)
@@ -876,9 +876,9 @@ Partial Class frmJdWaitlist
         Me.ArrivalTimeCombo2.Properties.Appearance.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.ArrivalTimeCombo2.Properties.Appearance.Options.UseFont = True
         Me.ArrivalTimeCombo2.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.[Delete])})
-        Me.ArrivalTimeCombo2.Properties.DisplayFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo2.Properties.DisplayFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo2.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.ArrivalTimeCombo2.Properties.EditFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo2.Properties.EditFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo2.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
         Me.ArrivalTimeCombo2.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
         Me.ArrivalTimeCombo2.Size = New System.Drawing.Size(133, 18)
@@ -941,9 +941,9 @@ Partial Class frmJdWaitlist
         Me.ArrivalTimeCombo3.Properties.Appearance.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.ArrivalTimeCombo3.Properties.Appearance.Options.UseFont = True
         Me.ArrivalTimeCombo3.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.[Delete])})
-        Me.ArrivalTimeCombo3.Properties.DisplayFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo3.Properties.DisplayFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo3.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.ArrivalTimeCombo3.Properties.EditFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo3.Properties.EditFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo3.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
         Me.ArrivalTimeCombo3.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
         Me.ArrivalTimeCombo3.Size = New System.Drawing.Size(133, 18)
@@ -991,9 +991,9 @@ Partial Class frmJdWaitlist
         Me.ArrivalTimeCombo4.Properties.Appearance.Font = New System.Drawing.Font("굴림", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(129, Byte))
         Me.ArrivalTimeCombo4.Properties.Appearance.Options.UseFont = True
         Me.ArrivalTimeCombo4.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.[Delete])})
-        Me.ArrivalTimeCombo4.Properties.DisplayFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo4.Properties.DisplayFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo4.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
-        Me.ArrivalTimeCombo4.Properties.EditFormat.FormatString = "hh:mm:ss"
+        Me.ArrivalTimeCombo4.Properties.EditFormat.FormatString = "HH:mm:ss"
         Me.ArrivalTimeCombo4.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.DateTime
         Me.ArrivalTimeCombo4.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
         Me.ArrivalTimeCombo4.Size = New System.Drawing.Size(133, 18)
