@@ -74,10 +74,10 @@ Public Class frmJdWaitlist
 
     ''' <summary>
     ''' The first character decides the width. "102" gives "102세", while "045" drops the leading
-    ''' zero and gives "45세". CDbl throws when the first character is empty or not a number.
+    ''' zero and gives "45세". An empty or non-numeric first character is read as zero.
     ''' </summary>
     Private Function Age(nai As String) As String
-        If CDbl(Strings.Left(nai, 1)) > 0 Then
+        If Val(Strings.Left(nai, 1)) > 0 Then
             Return Strings.Left(nai, 3) & "세"
         Else
             Return Mid(nai, 2, 2) & "세"
