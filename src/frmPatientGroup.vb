@@ -457,8 +457,8 @@ Public Class frmPatientGroup
 
             If lstDs.Rows.Count > 0 Then
                 For Each lstRow As DataRow In lstDs.Rows
-                    ' There are three spaces on each side of "|". Both the split and the
-                    ' fixed-position read of the name depend on this layout.
+                    ' There are three spaces on each side of "|". Reading the code and the
+                    ' name depends on this separator.
                     cmbGroup.Items.Add(Trim(lstRow.Item("gb_group") & "") & "   |   " & Trim(lstRow.Item("gb_groupname") & ""))
                 Next
             End If
@@ -616,9 +616,10 @@ Public Class frmPatientGroup
             Exit Sub
         End If
 
-        ' Re-reads the name from a fixed position of the combo text. With a three-character code,
-        ' "101   |   " is ten characters, so the name starts at position 11.
-        sGroupName = Trim(Microsoft.VisualBasic.Mid(cmbGroup.Text, 11))
+        ' Re-reads the name as everything after the first "|" of the combo text, whatever the
+        ' length of the code.
+        Dim sepPos As Integer = InStr(cmbGroup.Text, "|")
+        If sepPos > 0 Then sGroupName = Trim(Microsoft.VisualBasic.Mid(cmbGroup.Text, sepPos + 1))
         Dim refreshR As Boolean = False
         Dim Ymd As String = Format(dtiYmd.Value, "yyyyMMdd")
 
