@@ -266,6 +266,7 @@ Public Class frmPayError
         dlg.PrinterSettings = printsetting
 
         If dlg.ShowDialog() = DialogResult.OK Then
+            printsetting = dlg.PrinterSettings
             errPrint()
         End If
     End Sub
@@ -312,6 +313,10 @@ Public Class frmPayError
             .Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
             .Centering = Centering.Horizontal
             .Preview = True
+            If printsetting IsNot Nothing Then
+                .Printer = printsetting.PrinterName
+                .PaperSize = printsetting.DefaultPageSettings.PaperSize
+            End If
 
             Dim r As SmartPrintRulesCollection = New SmartPrintRulesCollection
             ' Lets Spread shrink the sheet from 100% down to 60% in 1% steps, fitting 1 page wide

@@ -114,6 +114,8 @@ Namespace FarPoint.Win.Spread
         Public Property SmartPrintRules As New SmartPrintRulesCollection()
         Public Property SmartPrintPagesWide As Integer = 1
         Public Property SmartPrintPagesTall As Integer = 1
+        Public Property Printer As String = ""
+        Public Property PaperSize As PaperSize
     End Class
 
     Public Class PrintPreviewShowingEventArgs
@@ -208,7 +210,9 @@ Namespace FarPoint.Win.Spread
         ''' <summary>Sets the orientation and margins on the document's page settings (the printer takes the
         ''' page size from them when the document starts) and joins the page handlers.</summary>
         Friend Sub Attach(document As PrintDocument)
+            If info.Printer <> "" Then document.PrinterSettings.PrinterName = info.Printer
             Dim settings As PageSettings = document.DefaultPageSettings
+            If info.PaperSize IsNot Nothing Then settings.PaperSize = info.PaperSize
             Dim paper As PaperSize = settings.PaperSize
             Dim landscape As Boolean = info.Orientation = PrintOrientation.Landscape
             If info.UseSmartPrint AndAlso info.SmartPrintRules.OfType(Of LandscapeRule).Any() Then
