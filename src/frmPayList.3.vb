@@ -103,6 +103,8 @@ Partial Public Class frmPayList
                     Dim dupKey As String = ""
                     For Each row As DataRow In dt.Rows
                         SnAuto = row("sn_auto")
+                        MisuFymd = ""
+                        MisuLymd = ""
                         Dim sSaup1 As String = Trim(row("sn_saup") & "")
                         Dim sWeibgu1 As String = Trim(row("sn_weibgu") & "")
                         Dim sYmd1 As String = Trim(row("sn_ymd") & "")
@@ -302,8 +304,8 @@ Partial Public Class frmPayList
                                 ' Only rows other than code "6" leave a key for the next row to
                                 ' match. A code "6" row clears it so the following row starts a
                                 ' new slot.
-                                dupKey = String.Format("{0}|{1}|{2}|{3}|{4}|{5}|{6}",
-                                                       sFymd, sLymd, .Chong, .Chung, .Bon, .Bigup, .All100)
+                                dupKey = String.Format("{0}|{1}|{2}|{3}|{4}|{5}|{6}|{7}",
+                                                       sNum1, sFymd, sLymd, sChong, sChung, sBon, sBigup, sAll100)
                             Else
                                 dupKey = ""
                             End If
