@@ -7,11 +7,11 @@ Partial Public Class frmPayList
 
     Private Sub sprPayList_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs) Handles sprPayList.EditChange
 
-        Dim nRow As Integer = 0
+        Dim nRow As Integer = e.Row
 
         With sprPayList.Sheets(0)
-            If IsNumeric(.Cells(nRow, 5).Text) Then
-                Dim nCard As Double = CDbl(Trim(.Cells(nRow, 5).Text))
+            If IsNumeric(.Cells(nRow, 8).Text) Then
+                Dim nCard As Double = CDbl(Trim(.Cells(nRow, 8).Text))
             Else
                 Msg("카드금액 입력이 잘못 되었습니다.!!", MessageBoxButtons.OK, 1, "")
                 Exit Sub
@@ -48,7 +48,7 @@ Partial Public Class frmPayList
                 If Trim(sChart) <> "" Then
                     If Len(Trim(txtChart.Text)) > 0 Then
                         Dim Suname As String = ""
-                        Suname = WjSuname(sChart)
+                        Suname = WjSuname(txtChart.Text)
 
                         ' WjSuname returns "N " plus a message when no patient matches, and "" on
                         ' success. Mid from 3 drops the "N " prefix.
@@ -179,9 +179,11 @@ Partial Public Class frmPayList
             preview_dia.ClientSize = New Drawing.Size(1000, 1500)
             preview_dia.Document = Printdoc
             preview_dia.ShowDialog()
+            preview_dia.Dispose()
         Else
             Printdoc.Print()
         End If
+        Printdoc.Dispose()
 
     End Sub
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
@@ -255,6 +257,7 @@ Partial Public Class frmPayList
         pList.Pmm = dtpYmd.Value.Month
         pList.Pdd = dtpYmd.Value.Day
 
+        ' The last filled row is the 계 row that SpreadDisplay adds, so it is neither printed nor totalled.
         pList.tLineIndex = Me.sprPayList.Sheets(0).GetLastNonEmptyRow(FarPoint.Win.Spread.NonEmptyItemFlag.Data)
 
         ' Nineteen rows fit per page. For example, tLineIndex 40 gives 40 \ 19 = 2 with remainder
