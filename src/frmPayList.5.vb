@@ -22,9 +22,9 @@ Partial Public Class frmPayList
 
             Dim saupcode As String ' 2023.01.25
             Dim hanbang As String ' 2023.01.25
-            ' Val reads only the leading digits of the first two characters, so text that does not
-            ' start with a digit gives 0 and no prefix.
-            saupcode = Val(Strings.Left(cmbSaup.Text, 2)) ' 2023.01.25 한방사업자 초과
+            ' Val reads only the leading digits, so text without a code gives 0 and no prefix. In the
+            ' business-code list the code follows the two-letter label and " / ".
+            saupcode = Val(If(chkSaupCode.Checked, Strings.Mid(cmbSaup.Text, 6), Strings.Left(cmbSaup.Text, 2))) ' 2023.01.25 한방사업자 초과
             If WSREC.HanbangYn Then    '2022.11.14 임시처리...
                 ' AndAlso keeps WKSREC from being indexed unless the code is 1 through 4; the (한방)
                 ' prefix needs that entry's kSetup11 set to "Y".
