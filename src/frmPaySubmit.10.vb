@@ -62,11 +62,12 @@ Partial Public Class frmPaySubmit
 
         RsTemp = My_SELECT(myCon, sqlstring, WSREC.DBDir)
 
-        ' When there are no detail rows, the panel stays hidden and sprDetail keeps its previous
-        ' content.
+        ' When there are no detail rows, the panel is hidden and sprDetail is emptied.
         If RsTemp.Rows.Count = 0 Then
             RsTemp.Dispose()
             RsTemp = Nothing
+            sprDetail.Sheets(0).RowCount = 0
+            gbDetail.Visible = False
             Exit Sub
         End If
 
@@ -116,10 +117,16 @@ Partial Public Class frmPaySubmit
         With sprDetail.Sheets(0)
 
             For i As Integer = 0 To .RowCount - 1
+                If IsNumeric(Replace(.Cells(i, 1).Value & "", ",", "")) = False Or IsNumeric(Replace(.Cells(i, 2).Value & "", ",", "")) = False Then
+                    Msg("금액을 확인하십시오.", MessageBoxButtons.OK, 1, "")
+                    Exit Sub
+                End If
+            Next
+
+            For i As Integer = 0 To .RowCount - 1
 
                 CheckDate = Replace(.Cells(i, 0).Value, "-", "")
-                ' A blank or non-numeric amount cell makes CDbl throw. Any rows before it have
-                ' already been written by then.
+                ' Every amount cell has been checked as numeric before any row is written.
                 psunap = CDbl(Replace(.Cells(i, 1).Value, ",", ""))
                 PaBigup = CDbl(Replace(.Cells(i, 2).Value, ",", ""))
                 pano = CDbl(.Cells(i, 3).Value)
@@ -264,7 +271,7 @@ Partial Public Class frmPaySubmit
                         MessageBoxButtons.YesNo, 1, "") = System.Windows.Forms.DialogResult.No Then Exit Sub
 
                     PaysListDelete(pslNo)
-                    .RowCount -= 1
+                    .RemoveRows(i, 1)
 
             End Select
 
@@ -323,12 +330,12 @@ Partial Public Class frmPaySubmit
 
         LineGroupNo = "1"
 
-        ' This query filters only on business, year and round, not on ChasuIlyun. With several
-        ' sequence numbers, the first row returned is used.
+        ' This query filters on business, year, round and the entered sequence number.
         sqlstring = " SELECT * FROM payslist "
         sqlstring = sqlstring & " WHERE psl_saup = '" & SqlEscape(PaySList.Saup) & "' "
         sqlstring = sqlstring & " AND psl_year = '" & SqlEscape(PaySList.Yy) & "' "
         sqlstring = sqlstring & " AND psl_chasu = '" & SqlEscape(PaySList.Chasu) & "'"
+        sqlstring = sqlstring & " AND psl_chasuilyun = " & PaySList.ChasuIlyun & " "
 
         RsTemp = My_SELECT(myCon, sqlstring, WSREC.DBDir)
 
