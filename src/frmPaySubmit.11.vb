@@ -75,11 +75,13 @@ Partial Public Class frmPaySubmit
             Etc3 = ""
             Etc4 = ""
             Etc5 = ""
+            Baby = ""
             motherJumin = ""
             Weibgu = ""
             Fymd = ""
             Sunapgu = ""
             Yuhyung = ""
+            SnKumak1 = ""
             encType = ""
             snType = ""
             Num1 = ""
@@ -117,7 +119,7 @@ Partial Public Class frmPaySubmit
         'title
         msgHeader = "/c" & msgFont1 & "의료비 소득공제 제출내역 /n /n"
         'page Header
-        msgData = "/l" & msgFont2 & "사업자: " & ps.Saup & "/c" & msgFont2 & "해당년도: " & ps.Yy & "년  차수:" & ps.Chasu & "  작성일자:" & Format(Date.Now, "yyyy-MM-dd") & "/r" & msgFont2 & "Page: /pc//" & "/p"
+        msgData = "/l" & msgFont2 & "사업자: " & ps.Saup & "/c" & msgFont2 & "해당년도: " & ps.Yy & "년  차수:" & ps.Chasu & "  작성일자:" & Format(Date.Now, "yyyy-MM-dd") & "/r" & msgFont2 & "Page: /p//" & "/pc"
         With sprPaySubmit2.Sheets(0).PrintInfo
             .Header = msgHeader & msgData
             .Margin.Left = 10
@@ -149,6 +151,8 @@ Partial Public Class frmPaySubmit
             '인쇄 다이알로그 표시
             If ShowPrtDialog Then
                 .ShowPrintDialog = True
+            Else
+                .ShowPrintDialog = False
             End If
 
         End With
