@@ -217,6 +217,7 @@ Partial Public Class frmPaySubmit
         SQL = SQL & " ORDER BY pa_chart ASC "
         DtTemp = My_SELECT(myCon, SQL, WSREC.DBDir)
         If DtTemp.Rows.Count = 0 Then
+            PapBar.Visible = False
             Call DtTemp.Dispose()
             DtTemp = Nothing
             Exit Sub
@@ -291,6 +292,7 @@ Partial Public Class frmPaySubmit
         SQL = SQL & " ORDER BY pa_ymd ASC "
         DtTemp = My_SELECT(myCon, SQL, WSREC.DBDir)
         If DtTemp.Rows.Count = 0 Then
+            PapBar.Visible = False
             Call DtTemp.Dispose()
             DtTemp = Nothing
             Exit Sub
