@@ -77,10 +77,10 @@ Partial Public Class frmPaySubmit
                         SS0.SetActiveCell(lRow, 4)
                     Case 4
                         ' With "#,###", 1234567 shows as "1,234,567" and 0 shows as an empty cell.
-                        SS0.Cells(lRow, 4).Value = VB.Format(Val(SS0.Cells(lRow, 4).Value), "#,###")
+                        SS0.Cells(lRow, 4).Value = VB.Format(Val(VB.Replace(SS0.Cells(lRow, 4).Value & "", ",", "")), "#,###")
                         SS0.SetActiveCell(lRow, 5)
                     Case 5
-                        SS0.Cells(lRow, 5).Value = VB.Format(Val(SS0.Cells(lRow, 5).Value), "#,###")
+                        SS0.Cells(lRow, 5).Value = VB.Format(Val(VB.Replace(SS0.Cells(lRow, 5).Value & "", ",", "")), "#,###")
                         ' Enter in the last amount column appends a new row and jumps to its code
                         ' column.
                         SS0.RowCount += 1
@@ -167,11 +167,11 @@ Partial Public Class frmPaySubmit
                         SS1.SetActiveCell(lRow, 2)
 
                     Case 2
-                        SS1.Cells(lRow, 2).Value = VB.Format(Val(SS1.Cells(lRow, 2).Value), "#,###")
+                        SS1.Cells(lRow, 2).Value = VB.Format(Val(VB.Replace(SS1.Cells(lRow, 2).Value & "", ",", "")), "#,###")
                         SS1.SetActiveCell(lRow, 3)
 
                     Case 3
-                        SS1.Cells(lRow, 3).Value = VB.Format(Val(SS1.Cells(lRow, 3).Value), "#,###")
+                        SS1.Cells(lRow, 3).Value = VB.Format(Val(VB.Replace(SS1.Cells(lRow, 3).Value & "", ",", "")), "#,###")
                         With sprPayYmd.Sheets(0)
                             .RowCount += 1
                             .SetActiveCell(.RowCount - 1, 0)
@@ -435,6 +435,7 @@ Partial Public Class frmPaySubmit
         If myTable.Rows.Count = 0 Then
             myTable.Dispose()
             myTable = Nothing
+            Bar.Visible = False
             Exit Sub
         End If
 
