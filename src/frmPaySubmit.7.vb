@@ -57,7 +57,7 @@ Partial Public Class frmPaySubmit
         Dim hei As Integer
         Dim wid As Integer
 
-        hei = (System.Windows.Forms.Screen.AllScreens(0).WorkingArea.Width - Me.Height) / 3
+        hei = (System.Windows.Forms.Screen.AllScreens(0).WorkingArea.Height - Me.Height) / 3
         wid = (System.Windows.Forms.Screen.AllScreens(0).WorkingArea.Width - Me.Width) / 2
 
         xx.InjukSearch2(WSREC, myCon, "차트번호", tmpChart, "", New System.Drawing.Point(wid + 40, hei + 60))
@@ -180,8 +180,10 @@ Partial Public Class frmPaySubmit
         ' resets its range to the selected year.
         Select Case panelmain.SelectedTab.ToString
             Case "수납이동"
-                dtpSymd.Value = CDate(Yy & "-01-01")
-                dtpEymd.Value = CDate(Yy & "-12-31")
+                If IsNumeric(Yy) = True Then
+                    dtpSymd.Value = CDate(Yy & "-01-01")
+                    dtpEymd.Value = CDate(Yy & "-12-31")
+                End If
             Case "자료입력"
                 If TabPayAdd.SelectedTabIndex = 0 Then
                     sprPaySubmit.Sheets(0).RowCount = 0
