@@ -25,6 +25,7 @@ Partial Public Class frmPaySubmit
         Dim MsgBoxString As String
 
         PSL = New PaySList
+        PSL.Saup = Mid(cmbSaup.Text, 27, 2)
         TempString1 = Strings.Right(cmbSaup.Text, 2)
         lblError.Text = ""
 
