@@ -458,8 +458,8 @@ Partial Public Class frmPaySubmit
         FileDlg.SelectedPath = "c:\talnetro\bin\PAYSUB"
         Dim FolderDlg As FolderBrowserDialog = FileDlg
 
-        FolderDlg.ShowDialog()
-        savedFile = FolderDlg.SelectedPath
+        savedFile = ""
+        If FolderDlg.ShowDialog() = DialogResult.OK Then savedFile = FolderDlg.SelectedPath
         ' An empty folder path skips writing the file.
         If savedFile <> "" Then
             If PayMake(PaySList, FileDlg.SelectedPath, "1", "0", savedFile, "") = False Then
