@@ -215,6 +215,7 @@ Public Class frmReserveJinchal
                 ' The black top borders on row1 and row1 + rn mark where this slot starts and
                 ' where the next one starts.
                 If rn > 0 Then
+                    vPosi = row1 + rn
                     For RK = 0 To (JinTable.Rows.Count - 1) * 6 Step 6
                         .Cells(row1, RK, row1, RK + 2).Border = New FarPoint.Win.ComplexBorder(Nothing, _
                             New FarPoint.Win.ComplexBorderSide(Color.Black, 1), _
@@ -286,10 +287,9 @@ Public Class frmReserveJinchal
         Dim ykKind As DataTable = Nothing
         Dim myYkRR As New ModReserve.YkRecord
 
-        ' This assumes the date's string form is yyyy-MM-dd, so taking out the dashes gives
-        ' yyyyMMdd.
-        Dim sYmd As String = Replace(dtpSymd.Value, "-", "")
-        Dim eYmd As String = Replace(dtpEymd.Value, "-", "")
+        ' The dates are taken in yyyyMMdd form, without any time of day.
+        Dim sYmd As String = dtpSymd.Value.ToString("yyyyMMdd")
+        Dim eYmd As String = dtpEymd.Value.ToString("yyyyMMdd")
         Dim sYmd_olds As String = ""
 
         Dim vColspan As Integer = 0
@@ -400,8 +400,8 @@ Public Class frmReserveJinchal
 
             myAM = sTime
 
-            ' Unlike ListLoad, this gives exactly one row per 30-minute slot. For example, 09:00
-            ' to 18:00 gives 19 rows.
+            ' Unlike ListLoad, this starts with exactly one row per 30-minute slot. For example,
+            ' 09:00 to 18:00 gives 19 rows.
             Do While myAM <= eTime
                 myYkRR = New ModReserve.YkRecord
 
@@ -424,6 +424,7 @@ Public Class frmReserveJinchal
                     myYkRR.ykTime = Format(myVal(TimeRows(0)), "00:00")
 
                     For i = 0 To .RowCount - 1
+                        If Not IsDate(.RowHeader.Cells(i, 0).Value) Then Continue For
                         myAM = .RowHeader.Cells(i, 0).Value
 
                         ' The "HH:mm" strings are zero-padded, so comparing them as strings
@@ -457,6 +458,16 @@ Public Class frmReserveJinchal
                         Next
                     End If
 
+                    ' A slot row already holding a booking in this day's block passes to the next
+                    ' row of the same slot, and a row is added when the slot has none left.
+                    Do While Trim(.Cells.Get(vPosi, vColspan + 5).Value & "") <> ""
+                        If vPosi + 1 >= .RowCount Then
+                            .RowCount += 1
+                        ElseIf IsDate(.RowHeader.Cells(vPosi + 1, 0).Value) Then
+                            .AddRows(vPosi + 1, 1)
+                        End If
+                        vPosi += 1
+                    Loop
                     .Cells.Get(vPosi, vColspan).Value = myYkRR.ykTime
                     .Cells.Get(vPosi, vColspan + 1).Value = myYkRR.Chart
                     .Cells.Get(vPosi, vColspan + 2).Value = myYkRR.Suname
