@@ -363,7 +363,8 @@ Reload:
                  AND yk_ykTime = '{1}' 
                  AND yk_jinchal = '{2}' 
                  AND yk_dc <> '1' 
-                 AND yk_check = '0' ", EscapeText(YkR.ReserveYmd), EscapeText(YkR.ykTime), EscapeText(YkR.Jinchal))
+                 AND yk_check = '0' 
+                 AND yk_auto <> '{3}' ", EscapeText(YkR.ReserveYmd), EscapeText(YkR.ykTime), EscapeText(YkR.Jinchal), EscapeText(Job))
             dT = My_SELECT(myCon, sQry, WSREC.DBDir)
 
             If dT.Rows.Count <> 0 Then
@@ -391,7 +392,8 @@ Reload:
                  AND LEFT(yk_ykTime, 2) = '{1}' 
                  AND yk_jinchal = '{2}' 
                  AND yk_dc <> '1' 
-                 AND yk_check = '0' ", EscapeText(YkR.ReserveYmd), EscapeText(Microsoft.VisualBasic.Left(YkR.ykTime, 2)), EscapeText(YkR.Jinchal))
+                 AND yk_check = '0' 
+                 AND yk_auto <> '{3}' ", EscapeText(YkR.ReserveYmd), EscapeText(Microsoft.VisualBasic.Left(YkR.ykTime, 2)), EscapeText(YkR.Jinchal), EscapeText(Job))
             dT = My_SELECT(myCon, sQry, WSREC.DBDir)
 
             If dT.Rows.Count <> 0 Then
@@ -408,18 +410,6 @@ Reload:
             dT = Nothing
             If Msg(YkR.Suname & "님을 " & Format(myVal(YkR.ReserveYmd), "0000년 00월 00일") &
                " " & Format(myVal(Microsoft.VisualBasic.Left(YkR.ykTime, 4)), "00시 00분") & "으로 예약하시겠습니까?", MessageBoxButtons.YesNo, 1, "") <> vbNo Then
-
-                If Trim(Me.Job) <> "" Then
-                    ' When editing, the old booking is marked cancelled only after the capacity
-                    ' checks. That booking is therefore still counted in them.
-                    sQry = String.Format(" UPDATE yk SET 
-                     yk_dcuser = '{0}', 
-                     yk_dc =  '1', 
-                     yk_dcdate =DATE_FORMAT(now(),'%Y%m%d%H%i%s'), 
-                     yk_dccert='' 
-                     WHERE yk_auto = '{1}' ", EscapeText(ykUsrR.ID), EscapeText(Job))
-                    My_EXECUTE(myCon, sQry, WSREC.DBDir)
-                End If
 
                 lbR.Etc1 = "0"
 
@@ -444,7 +434,8 @@ Reload:
                      AND yk_yktime = '{1}' 
                      And yk_gubun = '{2}' 
                      AND yk_sayucode = '{3}' 
-                     And yk_dc <> '1' ", EscapeText(YkR.ReserveYmd), EscapeText(YkR.ykTime), EscapeText(YkR.Gubun), EscapeText(YkR.SayuCode))
+                     And yk_dc <> '1' 
+                     AND yk_auto <> '{4}' ", EscapeText(YkR.ReserveYmd), EscapeText(YkR.ykTime), EscapeText(YkR.Gubun), EscapeText(YkR.SayuCode), EscapeText(Job))
                     dT = My_SELECT(myCon, sQry, WSREC.DBDir)
                     If dT.Rows.Count > 0 Then
                         Msg(lbR.Myung & "는(은) 중복 스케줄이 불가 합니다. 확인하세요!", MessageBoxButtons.OK, 1, "")
@@ -453,6 +444,18 @@ Reload:
 
                     dT.Dispose()
                     dT = Nothing
+                End If
+
+                If Trim(Me.Job) <> "" Then
+                    ' When editing, the old booking is marked cancelled only after the capacity
+                    ' and duplicate checks, which leave it out by yk_auto.
+                    sQry = String.Format(" UPDATE yk SET 
+                     yk_dcuser = '{0}', 
+                     yk_dc =  '1', 
+                     yk_dcdate =DATE_FORMAT(now(),'%Y%m%d%H%i%s'), 
+                     yk_dccert='' 
+                     WHERE yk_auto = '{1}' ", EscapeText(ykUsrR.ID), EscapeText(Job))
+                    My_EXECUTE(myCon, sQry, WSREC.DBDir)
                 End If
 
                 sQry = " REPLACE INTO yk (
@@ -483,10 +486,19 @@ Reload:
 
                 My_EXECUTE(myCon, sQry, WSREC.DBDir)
 
-                ' autoCur is assigned only here, so it is looked up from the chart, date and time
-                ' just saved.
-                If autoCur = 0 Then
+                ' autoCur is assigned only here: an edit keeps Job, and a new booking is looked up
+                ' from the row just saved.
+                If Trim(Job) <> "" Then
+                    autoCur = CInt(Val(Job))
+                ElseIf YkR.Chart <> "" Then
                     autoCur = YkAutoSeek(YkR.Chart, YkR.ReserveYmd, YkR.ykTime)
+                Else
+                    dT = My_SELECT(myCon, String.Format(" SELECT MAX(yk_auto) AS yk_auto FROM yk 
+                     WHERE yk_chart = '' AND yk_suname = '{0}' AND yk_hptel = '{1}' 
+                     AND yk_ykymd = '{2}' AND yk_yktime = '{3}' ", MySqlHelper.EscapeString(YkR.Suname), MySqlHelper.EscapeString(YkR.HpTel), EscapeText(YkR.ReserveYmd), EscapeText(YkR.ykTime)), WSREC.DBDir)
+                    If dT.Rows.Count > 0 Then autoCur = CInt(Val(dT.Rows(0)("yk_auto") & ""))
+                    dT.Dispose()
+                    dT = Nothing
                 End If
 
                 ' The audit log entry is keyed by yk_auto.
