@@ -236,7 +236,9 @@ Partial Public Class frmYuhyungConv
         sQuery = sQuery & " jsd_jinchal = '" & _afterRecord.Jinchal & "', "
         sQuery = sQuery & " jsd_yuhyung = '" & _afterRecord.Yuhyung & "' "
         sQuery = sQuery & " WHERE jsd_saup = '" & _beforeRecord.Saup & "' "
-        sQuery = sQuery & " AND jsd_jinchal = '" & _beforeRecord.Jinchal & "' "
+        If Trim(_beforeRecord.Jinchal) <> "00" Then
+            sQuery = sQuery & " AND jsd_jinchal = '" & _beforeRecord.Jinchal & "' "
+        End If
         sQuery = sQuery & " AND jsd_yuhyung = '" & _beforeRecord.Yuhyung & "' "
         sQuery = sQuery & " AND jsd_chart = '" & _beforeRecord.Chart & "' "
         sQuery = sQuery & " AND jsd_ymd >= '" & _beforeRecord.Symd & "' "
@@ -360,6 +362,19 @@ Partial Public Class frmYuhyungConv
                 Query1 = Query1 & " AND msg4_ymd <= '" & _beforeRecord.Eymd & "' "
                 My_EXECUTE(myCon, Query1, WSREC.DBDir)
             Case "2"
+                'msg4_gubun 이 1이 아닌 것은 삭제
+                Query1 = " DELETE FROM nmessage4 "
+                Query1 = Query1 & " WHERE msg4_saup = '" & _beforeRecord.Saup & "' "
+                Query1 = Query1 & " AND msg4_weibgu = '" & _beforeRecord.Weibgu & "' "
+                Query1 = Query1 & " AND msg4_chart = '" & _beforeRecord.Chart & "' "
+                Query1 = Query1 & " AND msg4_yuhyung = '" & _beforeRecord.Yuhyung & "' "
+                If Trim(_beforeRecord.Jinchal) <> "00" Then
+                    Query1 = Query1 & " AND msg4_jinchal = '" & _beforeRecord.Jinchal & "' "
+                End If
+                Query1 = Query1 & " AND msg4_ymd >= '" & _beforeRecord.Symd & "' "
+                Query1 = Query1 & " AND msg4_ymd <= '" & _beforeRecord.Eymd & "' "
+                Query1 = Query1 & " AND msg4_gubun <> '1' "
+                My_EXECUTE(myCon, Query1, WSREC.DBDir)
                 'msg4_gubun 1인것은 3으로 변환
                 Query1 = " UPDATE nmessage4 SET "
                 Query1 = Query1 & " msg4_gubun = '3' "
@@ -373,19 +388,6 @@ Partial Public Class frmYuhyungConv
                 Query1 = Query1 & " AND msg4_ymd >= '" & _beforeRecord.Symd & "' "
                 Query1 = Query1 & " AND msg4_ymd <= '" & _beforeRecord.Eymd & "' "
                 Query1 = Query1 & " AND msg4_gubun = '1' "
-                My_EXECUTE(myCon, Query1, WSREC.DBDir)
-                'msg4_gubun 이 1이 아닌 것은 삭제
-                Query1 = " DELETE FROM nmessage4 "
-                Query1 = Query1 & " WHERE msg4_saup = '" & _beforeRecord.Saup & "' "
-                Query1 = Query1 & " AND msg4_weibgu = '" & _beforeRecord.Weibgu & "' "
-                Query1 = Query1 & " AND msg4_chart = '" & _beforeRecord.Chart & "' "
-                Query1 = Query1 & " AND msg4_yuhyung = '" & _beforeRecord.Yuhyung & "' "
-                If Trim(_beforeRecord.Jinchal) <> "00" Then
-                    Query1 = Query1 & " AND msg4_jinchal = '" & _beforeRecord.Jinchal & "' "
-                End If
-                Query1 = Query1 & " AND msg4_ymd >= '" & _beforeRecord.Symd & "' "
-                Query1 = Query1 & " AND msg4_ymd <= '" & _beforeRecord.Eymd & "' "
-                Query1 = Query1 & " AND msg4_gubun <> '1' "
                 My_EXECUTE(myCon, Query1, WSREC.DBDir)
         End Select
         Return True
