@@ -49,6 +49,8 @@ Partial Public Class frmYuhyungConv
             Suname = ""
             Ymd = ""
             Kwamok = ""
+            docKind = ""
+            docMeonheo = ""
             Hanbang = False
             Symd = ""
             Eymd = ""
