@@ -470,7 +470,7 @@ Partial Public Class frmYuhyungConv
                 End If
         End Select
 
-        tmpCurTime = Format(DateTime.Now, "HH:nn:ss")
+        tmpCurTime = Format(DateTime.Now, "HH:mm:ss")
 
         If tmpWeekDay = vbSaturday Then
             If Trim(tmpTime) <> "" Then
