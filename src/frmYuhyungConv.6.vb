@@ -360,7 +360,7 @@ Partial Public Class frmYuhyungConv
         SqlStr += " sy_dcuser, sy_insign, sy_docsign, sy_upsign, sy_dcsign, sy_incert, sy_doccert, sy_upcert, sy_dccert, sy_etc6, sy_etc7, sy_etc8, sy_etc9, sy_etc10 ) "
         SqlStr += " VALUES ( "
         SqlStr = SqlStr & " " & jyR.Auto & ", '" & SqlText(jrR.Saup) & "', '" & SqlText(jrR.Weibgu) & "', '" & SqlText(jrR.Chart) & "', '" & SqlText(jrR.Yuhyung) & "', '" & SqlText(jrR.Jinchal) & "', '" & SqlText(jrR.Dd) & "', '" & SqlText(jrR.Ymd) & "', "
-        SqlStr = SqlStr & " '" & SqlText(Gubun) & "', DATE_FORMAT(now(),'%Y%m%d%H%h%i'), " & jyDup & ", '" & SqlText(jyR.ysCode) & "', '" & SqlText(jyR.Myung) & "', '" & SqlText(jyR.Gu) & "', '" & SqlText(jyR.Wecode) & "', '" & SqlText(jyR.hCode) & "', "
+        SqlStr = SqlStr & " '" & SqlText(Gubun) & "', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), " & jyDup & ", '" & SqlText(jyR.ysCode) & "', '" & SqlText(jyR.Myung) & "', '" & SqlText(jyR.Gu) & "', '" & SqlText(jyR.Wecode) & "', '" & SqlText(jyR.hCode) & "', "
         SqlStr = SqlStr & " '" & SqlText(jyR.mCode) & "', " & jyR.Danga & ", " & jyR.Jumsu & ", " & jyR.Ilto & ", " & jyR.Haesu & ", " & jyR.Chongto & ", " & jyR.Htoyak & ", '" & SqlText(jyR.Yongbup) & "', '" & SqlText(jyR.Simya) & "', "
         SqlStr = SqlStr & " '" & SqlText(jyR.Extendcode) & "', " & jyR.Gyobu & ", " & jyR.Kumak & ", '" & SqlText(jyR.Gumsaymd) & "', '" & SqlText(jyR.Changeymd) & "', '" & SqlText(jyR.gsChk) & "', '" & SqlText(USERNAME) & "', '', '', '0', '', '', "
         SqlStr = SqlStr & " '" & SqlText(jyR.Giwang) & "', '" & SqlText(jyR.dpGubun) & "', '" & SqlText(jyR.dpCode) & "', '" & SqlText(jyR.SutakKiho) & "', '" & SqlText(jyR.Send) & "', '" & SqlText(jyR.bCode) & "', '" & SqlText(jyR.jCode) & "', '" & SqlText(jyR.Chamgo) & "', "
