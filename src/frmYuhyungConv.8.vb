@@ -49,7 +49,7 @@ Partial Public Class frmYuhyungConv : Inherits DevComponents.DotNetBar.OfficeFor
             jyR = clsCalculate.jyReadFromRs(dRow)
             ' Counters are bumped before use, so they hold the last number already taken. Example:
             ' with jyDup 3 on entry, three copied rows get dup 4, 5 and 6.
-            jyDup += 1 : LastJyDup += 1 : jiDup += 1 : LastJiDup += 1
+            jyDup += 1 : LastJyDup += 1
             oplan = jyR.mIlto
             jyR.OldJyAuto = jyR.Auto
             jyR.OldJy = jyR.Dup
@@ -67,7 +67,7 @@ Partial Public Class frmYuhyungConv : Inherits DevComponents.DotNetBar.OfficeFor
             Else
                 ' A row with mcAuto 0 ends any open group, so later rows are not attached to the
                 ' previous head.
-                If jyR.mcAuto = 0 Then mcAuto = 0 : mcDup = 0 : mcPgDup = 0
+                If jyR.mcAuto = 0 Then mcAuto = 0 : mcDup = 0 : mcPgDup = 0 : jiPgDup = 0
                 If mcAuto > 0 Then
                     If jyR.mcAuto = mcAuto Then jyR.mcAuto = mcDup : jiPgDup = mcPgDup
                 Else
@@ -177,7 +177,7 @@ Partial Public Class frmYuhyungConv : Inherits DevComponents.DotNetBar.OfficeFor
                 Call chTalbeConv(jrR, jyR, jyDup, ojrAuto, oJinchal)
             End If
 
-            If oplan <> jyR.mIlto Then Call setJcJySeq(jrR, jyR.ysCode, oplan, jyR.mIlto) '20180926
+            If oplan <> LastJyDup Then Call setJcJySeq(jrR, jyR.ysCode, oplan, LastJyDup) '20180926
 
         Next
         jyDt.Dispose()
