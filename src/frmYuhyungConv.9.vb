@@ -218,8 +218,8 @@ Partial Public Class frmYuhyungConv
 		Dim gdAuto As Double = 0
 		Dim gdJupChk As String = "0"
 		Dim gdOkChk As String = "0"
-        ' These start at "0" and are never reset, so flags merged for one row carry into the
-        ' lookup and the merge of every later row and table.
+        ' These are set back to "0" for each old gd row, so flags merged for one row do not
+        ' carry into the lookup and the merge of later rows and tables.
         Dim tempJupChk As String = "0"
         Dim tempOkChk As String = "0"
         Dim tempGdAuto As Double = 0
@@ -256,6 +256,8 @@ Partial Public Class frmYuhyungConv
 								gdOkChk = Trim(jgR.Item("gd_okchk") & "")
 								gubun = Trim(jgR.Item("gd_gubun") & "")
 								sebugubun = Trim(jgR.Item("gd_sebugubun") & "")
+                                tempJupChk = "0"
+                                tempOkChk = "0"
                                 tempGdAuto = gdAutoSeek(tableName, jrR.Auto, jrR.Chart, jrR.Ymd, gubun, sebugubun, tempJupChk, tempOkChk)
                                 ' The row is skipped only when neither the old nor a target gd
                                 ' auto is known.
