@@ -86,7 +86,7 @@ Module modPaySubmit
         IsJuminNum = True
         Dim multipy As String = "234567892345"
         Dim gender As String
-        Trim(Juminnum)
+        Juminnum = Trim(Juminnum)
         If Len(Juminnum) <> 13 And Len(Juminnum) <> 14 Then IsJuminNum = False : Exit Function
         Dim tJuminno As String
         If Len(Juminnum) = 14 Then
@@ -117,7 +117,7 @@ Module modPaySubmit
         yymm = Left(Juminnum, 2)
         yymmdd = Mid(Juminnum, 3, 4)
         genter = Format(Now, "MMdd")
-        If Val(DateSerial(Val(yymm), Val(Mid(Juminnum, 3, 2)), 0)) < Val(Mid(Juminnum, 5, 2)) Then
+        If DateSerial(Val(yymm), Val(Mid(Juminnum, 3, 2)) + 1, 0).Day < Val(Mid(Juminnum, 5, 2)) Then
             IsJuminNum = False
         End If
         Select Case Val(Mid(Juminnum, 7, 1))
@@ -184,11 +184,13 @@ Module modPaySubmit
                 ' spaces, business code, looked up in WKSREC by business code.
                 NumList = SaupNo + "   " + Yoyang
                 If tCombo.items.Count <> 0 Then
+                    Dim found As Boolean = False
                     For Idex = 1 To tCombo.items.count
-                        If Left(tCombo.items(Idex - 1), 23) <> NumList Then
-                            tCombo.items.add(NumList + "   " + Saup)
+                        If Left(tCombo.items(Idex - 1), 23) = NumList Then
+                            found = True
                         End If
                     Next
+                    If Not found Then tCombo.items.add(NumList + "   " + Saup)
                 Else
                     tCombo.items.add(NumList + "   " + Saup)
                 End If
@@ -354,7 +356,7 @@ Module modPaySubmit
         Dim ChasuIlyun As Int32
         Saup = psl.Saup
         ' Saup must be numeric. Otherwise the user is told and nothing is generated.
-        If Not IsNumeric(Saup) Then Msg("사업자 선택이 잘못되었습니다.!!", MessageBoxButtons.OK, 1, "") : Exit Function
+        If Not IsNumeric(Saup) Then Msg("사업자 선택이 잘못되었습니다.!!", MessageBoxButtons.OK, 1, "") : PayMake = False : Exit Function
         SaupNO = psl.SaupNO
         ' A non-empty SmSaupNo replaces the stored business number for folder and file-name
         ' checks.
@@ -371,16 +373,17 @@ Module modPaySubmit
         ' Years before 2015 need the ftax program under Program Files.
         If Yy < "2015" Then
             If Not ProgramInstall(tMessage) Then
-                Msg("tMessage", MessageBoxButtons.OK, 1, "") : PayMake = False : Exit Function
+                Msg(tMessage, MessageBoxButtons.OK, 1, "") : PayMake = False : Exit Function
             End If
         End If
         If PaySubmitReady(sIndex, Jaryo, Saup, SaupNO, YoyangNO, Yy, Chasu, ChasuIlyun, AddChasu, Gubun, path) Then
             Msg("[ " & FileName & " ] 경로에 " & vbCrLf & "의료비 소득공제 증빙자료가 생성되었습니다.!!", MessageBoxButtons.OK, 1, "")
         Else
             Msg("의료비 소득공제 증빙자료 생성 작업이 완료되지 않았습니다.!!", MessageBoxButtons.OK, 1, "")
+            PayMake = False
         End If
     End Function
-    Public Function ProgramInstall(Optional tMessage As String = "") As Boolean
+    Public Function ProgramInstall(Optional ByRef tMessage As String = "") As Boolean
         ProgramInstall = False
         ' If ftax.exe is already present, installation is skipped.
         If Dir(Environ("ProgramFiles") & "\ftax\ftax.exe") <> "" Then ProgramInstall = True : Exit Function
@@ -515,7 +518,7 @@ LEND:
         If pslRec.Yy < "2015" Then
             If sIndex = 1 Then
                 Dim userPrjt As String = Environ("ProgramFiles")
-                FileCopy(FullPath, userPrjt & "\ftax\input\" & Filename & ".D001")
+                FileCopy(csvloc, userPrjt & "\ftax\input\" & Filename & ".D001")
 
             End If
         End If
@@ -577,7 +580,7 @@ LEND:
         Do While tFile <> ""
             If Trim(tFile) <> "." And Trim(tFile) <> ".." Then
                 If (GetAttr(PayDir + Yy & "\" & tFile) And FileAttribute.Directory) <> FileAttribute.Directory Then
-                    If tFile = Trim(tFileName) & ".D001" Then
+                    If tFile = Trim(tFileName) & If(Yy >= "2015", ".D001", "") Then
                         If Msg("사업자 번호 : " & SaupNO & "  차수 : " & Chasu & "  파일은 이미 존재합니다. 덮어 씌우시겠습니까?", MessageBoxButtons.YesNo, 1, "") = vbNo Then DirectoryCheck = False : Exit Function
                         Kill(PayDir + Yy & "\" & tFile)
                     End If
