@@ -43,7 +43,11 @@ Module modWonmu
 
     Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As StringBuilder, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
 
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Private Declare Function timeGetTimeNative Lib "winmm.dll" Alias "timeGetTime" () As UInteger
+
+    Public Function timeGetTime() As Long
+        Return timeGetTimeNative()
+    End Function
 
     ''' <summary>
     ''' Appending "" turns Nothing into an empty string before escaping.
@@ -1238,7 +1242,7 @@ Module modWonmu
                     If bKey <> "PRIMARY" Then
                         mySql = mySql & ", KEY " & bKey & " ( " & pKey & ", "
                     Else
-                        mySql = mySql & " (" & bKey & cKey & " ( " & pKey & " "
+                        mySql = mySql & " (" & bKey & cKey & " ( " & pKey & ","
                     End If
                 Else
                     mySql = mySql & pKey & ","
@@ -1252,7 +1256,7 @@ Module modWonmu
         mR = Nothing
 
         mLen = Len(mySql)
-        mySql = Mid(mySql, 1, mLen - 1) & " ) ) "
+        If mySql <> "" Then mySql = Mid(mySql, 1, mLen - 1) & " ) ) "
 
         Try
             ' An existing copy is dropped first, so each call replaces it.
