@@ -108,9 +108,9 @@ Partial Public Class frmChartExchange
         ggwaRtn.Yuhyung = Trim(dR("jr_yuhyung"))
         ggwaRtn.Jinchal = Trim(dR("jr_jinchal"))
         ggwaRtn.Ymd = Trim(dR("jr_ymd"))
-        ggwaRtn.Chojae = Trim(dR("jr_chojae"))
-        ggwaRtn.Username = Trim(dR("jr_username"))
-        ggwaRtn.bohunGubun = Trim(dR("jr_bohungubun"))
+        ggwaRtn.Chojae = Trim(dR("jr_chojae") & "")
+        ggwaRtn.Username = Trim(dR("jr_username") & "")
+        ggwaRtn.bohunGubun = Trim(dR("jr_bohungubun") & "")
         ggwaRtn.Dc = Trim(dR("jr_dc"))
         Return ggwaRtn
     End Function
