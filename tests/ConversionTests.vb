@@ -45,6 +45,7 @@ Public Class ConversionTests
         db.Execute("DELETE FROM cs2002.doctor WHERE doctor_code IN ('71', '72') AND doctor_myung LIKE '변환%'")
         db.Execute("DELETE FROM cs2002.wj WHERE wj_chart IN (@p0, @p1)", Chart, NewChart)
         db.Execute("DELETE FROM cs2002.bh WHERE bh_chart = @p0", Chart)
+        db.Execute("DELETE FROM cs2002.nmessage4 WHERE msg4_chart = @p0", Chart)
         db.Execute("DELETE FROM cs2002.authnew WHERE auth_user = @p0", user.ID)
         db.Execute("DELETE FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart)
         db.Execute("DELETE FROM cs2002.ys WHERE ys_code = 'ZZ9001'")
@@ -148,6 +149,17 @@ Public Class ConversionTests
     Public Sub IbwonExchange_AdmitsTheOutpatientVisitAsAFirstVisit()
         Assert.True(wonmu.ibwonExchange("2", "01", "1", Chart, "04", "71", Name, Ymd))
         Assert.Equal("1|04|71|1|" & Chart, db.Scalar(Visit))
+    End Sub
+
+    ' Admitting a type 05 outpatient visit keeps its sent care messages (gubun 1) as gubun 3 and drops the others.
+    <Fact>
+    Public Sub IbwonExchange_KeepsTheSentCareMessagesOfATypeFiveVisit()
+        For Each table In {"jr", "jy", "js"}
+            db.Execute($"UPDATE jinryo01.{table}202401 SET {table}_yuhyung = '05' WHERE {table}_chart = @p0", Chart)
+        Next
+        db.Execute("INSERT INTO cs2002.nmessage4 (msg4_saup, msg4_weibgu, msg4_chart, msg4_yuhyung, msg4_jinchal, msg4_ymd, msg4_gubun) VALUES ('01', '2', @p0, '05', '71', @p1, '1'), ('01', '2', @p0, '05', '71', @p1, '2')", Chart, Ymd)
+        Assert.True(wonmu.ibwonExchange("2", "01", "1", Chart, "05", "71", Name, Ymd))
+        Assert.Equal("3", db.Scalar("SELECT GROUP_CONCAT(msg4_gubun) FROM cs2002.nmessage4 WHERE msg4_chart = @p0", Chart) & "")
     End Sub
 
     ' Opens the code conversion for outpatients and fills its order sheet with ZZ9001 → ZZ9002 for the chart.

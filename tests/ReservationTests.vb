@@ -169,6 +169,27 @@ Public Class ReservationTests
         Assert.Equal($"01098765432|9001012000000|서울시|101동|{ymd}|100000|97|1", Yk("yk_hptel, yk_jumin, yk_juso, yk_sebujuso, yk_ykymd, yk_yktime, yk_jinchal, yk_chojin", "yk_suname = '초진환자'"))
     End Sub
 
+    ' With one booking an hour allowed, a first visit's booking is changed within its own slot.
+    <Fact>
+    Public Sub YeyakInsertChoJin_ChangesAFirstVisitInItsOwnFullSlot()
+        Dim first = Booking(chojin:=True)
+        BaseListR.접수실.예약인원 = "1"
+        Try
+            Using watcher As New DialogWatcher(Sub(dlg) dlg.BeginInvoke(Sub()
+                                                                            Find(dlg, "cmbTime").Text = "1000"
+                                                                            Find(dlg, "txtHpNum").Text = "010-9876-5432"
+                                                                            CType(Find(dlg, "btnSave"), Button).PerformClick()
+                                                                            If Not dlg.IsDisposed Then dlg.Close()
+                                                                        End Sub))
+                wonmu.YeyakInsertChoJin(WSREC, WKSREC, myCon, ymd, Job:=first.ToString(), ykChg:=True)
+                Assert.Contains("예약이 완료되었습니다.!!", watcher.Messages)
+            End Using
+        Finally
+            BaseListR.접수실.예약인원 = ""
+        End Try
+        Assert.Equal($"{first}|100000|01098765432|", Yk("yk_auto, yk_yktime, yk_hptel, yk_dc", "yk_suname = '초진환자'"))
+    End Sub
+
     ' Opens the day's list of kind 99 as the host does and acts on it.
     Private Function List(act As Action(Of Form), Optional time As String = Nothing) As DialogWatcher
         Dim watcher As New DialogWatcher(Answer(time, onList:=act))
@@ -355,6 +376,20 @@ Public Class ReservationTests
             Threading.Thread.Sleep(100)
         Next
         Assert.True(printed() > before)
+    End Sub
+
+    ' Two bookings in one half-hour of the first day both show in that day's block.
+    <Fact>
+    Public Sub YkSearch_PeriodShowsEveryBookingOfASlot()
+        Booking() : Booking("101500", chojin:=True)
+        Using New DialogWatcher()
+            wonmu.YkSearch(myCon, WSREC, WKSREC, user, ymd, "", BasePath)
+            Dim form = OpenForm("frmReserveJinchal"), rows = Sheet(form, "spr")
+            CType(Find(form, "dtpEymd"), DateTimePicker).Value = CDate(Dtrim(Format(Today.AddDays(2), "yyyyMMdd")))
+            CType(Find(form, "btnSearch"), Button).PerformClick()
+            Dim row = RowOf(rows, -1, "10:00")
+            Assert.Equal($"10:00|{Chart}|예약환자,10:15||초진환자", String.Join(",", {row, row + 1}.Select(Function(r) String.Join("|", Enumerable.Range(0, 3).Select(Function(c) rows.GetText(r, c))))))
+        End Using
     End Sub
 
     <Fact>
