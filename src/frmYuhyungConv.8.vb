@@ -174,7 +174,7 @@ Partial Public Class frmYuhyungConv : Inherits DevComponents.DotNetBar.OfficeFor
                 '처방복사의 경우 처방수정 외에는 처방에 변화가 없다 - Yuhyung_Conv() 참조
                 '상단 채번까지는 긴요하여서 변경분만 업데이트  - 2011.10.12
             Else
-                Call chTalbeConv(jrR, jyR, jyDup, ojrAuto, oJinchal)
+                Call chTableConv(jrR, jyR, jyDup, ojrAuto, oJinchal)
             End If
 
             If oplan <> LastJyDup Then Call setJcJySeq(jrR, jyR.ysCode, oplan, LastJyDup) '20180926

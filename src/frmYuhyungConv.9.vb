@@ -19,7 +19,7 @@ Partial Public Class frmYuhyungConv
     ''' from the old jr/jy autos to the new ones. Returns False only for bCodes outside the allowed
     ''' set, and then the later steps are skipped.
     ''' </summary>
-    Private Function chTalbeConv(ByVal jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, ByVal jyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, ByVal jyDup As Integer, oJrAuto As Double, ByVal oJinchal As String) As Boolean
+    Private Function chTableConv(ByVal jrR As pelnodexCalculateStructure.clsCalculateStructure.jrRecord, ByVal jyR As pelnodexCalculateStructure.clsCalculateStructure.jyRecord, ByVal jyDup As Integer, oJrAuto As Double, ByVal oJinchal As String) As Boolean
         Dim jiTable As DataTable
         Dim sQuery As String
         Dim kumWhere1 As String
@@ -57,14 +57,14 @@ Partial Public Class frmYuhyungConv
             Select Case Trim(jyR.bCode)
                 Case "01", "02", "03", "04"
                 Case Else
-                    chTalbeConv = False
+                    chTableConv = False
                     Exit Function
             End Select
         Else
             Select Case Trim(jyR.bCode)
                 Case "01", "02", "03", "04", "05", "09", "20"
                 Case Else
-                    chTalbeConv = False
+                    chTableConv = False
                     Exit Function
             End Select
         End If
@@ -205,7 +205,7 @@ Partial Public Class frmYuhyungConv
             jiTable = Nothing
         End If
 
-        chTalbeConv = True
+        chTableConv = True
     End Function
 	''' <summary>
 	''' For each old gd row of the visit, either moves it to the new visit or merges it into an
@@ -230,7 +230,7 @@ Partial Public Class frmYuhyungConv
 		Dim i As Integer
 
 		' Only codes 01-05, 09 and 20 are handled, as "01" through "20". These are the same codes
-		' chTalbeConv accepts for non-Hanbang visits.
+		' chTableConv accepts for non-Hanbang visits.
 		For i = 1 To 20
 			Select Case i
 				Case 1 To 5, 9, 20
