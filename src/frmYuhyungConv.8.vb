@@ -10,7 +10,7 @@ Partial Public Class frmYuhyungConv : Inherits DevComponents.DotNetBar.OfficeFor
         Dim jiDup As Integer = 0, LastJiDup As Integer = 0
         Dim mcAuto As Integer = 0
         Dim mcDup As Integer = 0, mcPgDup As Integer = 0
-        Dim jiPgDup As Integer = 0, oplan As Integer = 0
+        Dim jiPgDup As Integer = 0, oldJySeq As Integer = 0
 
         jyDup = SeekJyDup(_afterRecord.dbName, _afterRecord.jyTable, jrR.Saup, jrR.Weibgu, jrR.Chart, jrR.Yuhyung, jrR.Jinchal, jrR.Ymd)
         LastJyDup = GetJyMaxSeq(_afterRecord.dbName, _afterRecord.jyTable, jrR.Auto)
@@ -46,11 +46,10 @@ Partial Public Class frmYuhyungConv : Inherits DevComponents.DotNetBar.OfficeFor
 
         For Each dRow As DataRow In jyDt.Rows
             jyR = clsCalculate.jyReadFromRs(dRow)
-            jyR = clsCalculate.jyReadFromRs(dRow)
             ' Counters are bumped before use, so they hold the last number already taken. Example:
             ' with jyDup 3 on entry, three copied rows get dup 4, 5 and 6.
             jyDup += 1 : LastJyDup += 1
-            oplan = jyR.mIlto
+            oldJySeq = jyR.mIlto
             jyR.OldJyAuto = jyR.Auto
             jyR.OldJy = jyR.Dup
             jyR.Dup = jyDup
@@ -177,7 +176,7 @@ Partial Public Class frmYuhyungConv : Inherits DevComponents.DotNetBar.OfficeFor
                 Call chTableConv(jrR, jyR, jyDup, ojrAuto, oJinchal)
             End If
 
-            If oplan <> LastJyDup Then Call setJcJySeq(jrR, jyR.ysCode, oplan, LastJyDup) '20180926
+            If oldJySeq <> LastJyDup Then Call setJcJySeq(jrR, jyR.ysCode, oldJySeq, LastJyDup) '20180926
 
         Next
         jyDt.Dispose()
