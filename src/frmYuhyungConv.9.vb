@@ -314,7 +314,6 @@ Partial Public Class frmYuhyungConv
 
                                     sQuery = " UPDATE " & tableName & " SET "
                                     sQuery = sQuery & " gd_jrauto = " & jrR.Auto & ", "
-                                    sQuery = sQuery & " gd_jrauto = " & jrR.Auto & ", "
                                     sQuery = sQuery & " gd_saup = '" & SqlText(jrR.Saup) & "', "
                                     sQuery = sQuery & " gd_weibgu = '" & SqlText(jrR.Weibgu) & "', "
                                     sQuery = sQuery & " gd_yuhyung = '" & SqlText(jrR.Yuhyung) & "', "
