@@ -62,32 +62,32 @@ Partial Public Class frmYuhyungConv
                         Else
                             Select Case Trim(gdJupchk)
                                 Case "1"
-                                    tJupchk = CStr(1)
+                                    tJupchk = "1"
                                 Case "2"
                                     Select Case Trim(tJupchk)
                                         Case "1", "2"
                                         Case Else
-                                            tJupchk = CStr(1)
+                                            tJupchk = "1"
                                     End Select
                                 Case Else
                                     Select Case Trim(tJupchk)
                                         Case "1", "2"
-                                            tJupchk = CStr(1)
+                                            tJupchk = "1"
                                     End Select
                             End Select
                             Select Case Trim(gdOkchk)
                                 Case "1"
-                                    tOkchk = CStr(1)
+                                    tOkchk = "1"
                                 Case "2"
                                     Select Case Trim(tOkchk)
                                         Case "1", "2"
                                         Case Else
-                                            tOkchk = CStr(1)
+                                            tOkchk = "1"
                                     End Select
                                 Case Else
                                     Select Case Trim(tOkchk)
                                         Case "1", "2"
-                                            tOkchk = CStr(1)
+                                            tOkchk = "1"
                                     End Select
                             End Select
                             sQuery1 = " UPDATE " & tTable & " SET "
