@@ -162,12 +162,12 @@ Partial Public Class frmChartExchange
         tbRecordSetting(selR, selR.jinryoDbName, jr_Tbname, "jr_chart", "", "jr_jumin", " AND jr_auto = " & jrR.Auto & " ")
     End Sub
 
-    Private Sub tbRecordSetting(ByRef selR As selectRecord, ByVal databaseName As String, ByVal tableName As String, ByVal filedName As String, Optional ByVal fieldName2 As String = "", Optional ByVal fieldJumin As String = "", Optional ByVal whereSql As String = "", Optional ByVal updateSql As String = "")
+    Private Sub tbRecordSetting(ByRef selR As selectRecord, ByVal databaseName As String, ByVal tableName As String, ByVal fieldName As String, Optional ByVal fieldName2 As String = "", Optional ByVal fieldJumin As String = "", Optional ByVal whereSql As String = "", Optional ByVal updateSql As String = "")
         Dim tbR As tableRecord
         tbR.Initialize()
         tbR.databaseName = databaseName
         tbR.tableName = tableName
-        tbR.fieldName = filedName
+        tbR.fieldName = fieldName
         tbR.fieldName2 = fieldName2
         tbR.fieldJumin = fieldJumin
         tbR.whereSql = whereSql
