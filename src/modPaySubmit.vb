@@ -603,6 +603,7 @@ LEND:
         SQL = SQL & " WHERE psl_saup = '" & MySqlHelper.EscapeString(Saup) & "' "
         SQL = SQL & " AND psl_year = '" & MySqlHelper.EscapeString(Yy) & "' "
         SQL = SQL & " AND psl_chasu = '" & MySqlHelper.EscapeString(Chasu) & "' "
+        SQL = SQL & " AND psl_chasuilyun = " & ChasuIlyun & " "
         Rs = My_SELECT(myCon, SQL, WSREC.DBDir)
         If Rs.Rows.Count = 0 Then
             Rs.Dispose()
