@@ -109,6 +109,15 @@ Public Class PaySubmitTests
                    "(LAST_INSERT_ID(), 2, 2, '12345678', '95000012', '제출이', '8001011234567', '20240320', '0', 7000, 0)")
     End Sub
 
+    ' A second round 1 of 2024 under the sequence number 2, with one entry.
+    Private Sub SecondSequence()
+        db.Execute("INSERT INTO cs2002.payslist (psl_saup, psl_year, psl_chasu, psl_chasuilyun, psl_saupno, psl_yoyangkiho, psl_sangho, psl_daepyo, psl_tel, psl_ymd, psl_buseo, " &
+                   "psl_damdang, psl_damdangtel, psl_symd, psl_eymd, psl_fymd, psl_lymd, psl_gunsu, psl_sunap, psl_jaryo, psl_jiyeok) VALUES ('01', '2024', '1', 2, '1234567890', " &
+                   "'12345678', '웰바병원', '김대표', '02-123-4567', '20250110', '원무과', '홍담당', '02-123-4567', '20240101', '20240630', '20240405', '20240405', 1, 9000, '1', '1')")
+        db.Execute("INSERT INTO cs2002.paysubmit (ps_pslno, ps_no, ps_ilyun, ps_yoyangkiho, ps_chart, ps_suname, ps_jumin, ps_ymd, ps_jiyeok, ps_sunap, ps_bigup) VALUES " &
+                   "(LAST_INSERT_ID(), 1, 1, '12345678', '95000012', '제출이', '8001011234567', '20240405', '0', 9000, 0)")
+    End Sub
+
     ' Answers the next folder dialog with the test folder and OK.
     Private Sub ChooseFolder()
         watcher.OnDialog = Sub(dlg)
@@ -171,6 +180,20 @@ Public Class PaySubmitTests
         Click("BtnDelete")
         Assert.Equal("", Added())
         Assert.Equal({"저장이 완료되었습니다.", "차트번호: 95000012번 자료를 삭제하시겠습니까?"}, watcher.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub DayEntry_KeepsAnAmountThatIsEnteredAgainWithItsCommas()
+        Open()
+        Tab(1)
+        C("dtpYmd").Value = #3/10/2024#
+        Click("AddData0")
+        Enter("sprPaySubmit", 0, 0, "95000011")
+        Enter("sprPaySubmit", 0, 4, "1234567")
+        Enter("sprPaySubmit", 0, 4, "1,234,567")
+        Enter("sprPaySubmit", 0, 5, "5,000")
+        Click("BtnSave")
+        Assert.Equal("20240310|95000011|제출일|1|1234567|5000|", Added())
     End Sub
 
     <Fact>
@@ -244,6 +267,22 @@ Public Class PaySubmitTests
         Assert.Equal({"123-45-67890", "웰바병원", "12345678"}, lines(1).Split(vbTab).Take(3))
         Assert.Equal("00000002|12345678|95000012|제출이|800101-1******|2024-03-20|7,000", lines(5).Replace(vbTab, "|"))
         Assert.Equal("엑셀 파일로 저장 되었습니다.", watcher.Messages.Last())
+    End Sub
+
+    <Fact>
+    Public Sub Submission_CreatesTheFileOfTheEnteredSequenceNumber()
+        Round()
+        SecondSequence()
+        Open()
+        Tab(3)
+        C("txtChasuIlyun").Text = "2"
+        Click("BtnSmCreate")
+        Assert.Equal("00000001|12345678|95000012|제출이|800101/남|2024-04-05| 9,000", Rows(C("sprPaySubmit2").Sheets(0), 0, 6))
+        Dim made = IO.Path.Combine(Application.StartupPath, "PAYSUB", "2024", "G0003_12345678901234567820240405.D001")
+        Dim lines = IO.File.ReadAllLines(made, Text.Encoding.GetEncoding(949))
+        IO.File.Delete(made)
+        Assert.Equal(2, lines.Length)
+        Assert.StartsWith("0000000112345678제출이", lines(1))
     End Sub
 
     <Fact>
@@ -383,6 +422,21 @@ Public Class PaySubmitTests
     End Sub
 
     <Fact>
+    Public Sub CountDetail_WritesNoAmountWhileOneOfTheDaysAmountsIsBlank()
+        Entry("95000011", "20240310", 28000, 5000, "1")
+        Entry("95000011", "20240310", 2000, 0, "1")
+        Open()
+        Click("BtnDataCount")
+        Dim counted As SheetView = C("sprPaySubmit1").Sheets(0)
+        counted.SetActiveCell(0, 0)
+        Invoke("sprPaySubmit1_CellDoubleClick", C("sprPaySubmit1"), New CellClickEventArgs(counted, 0, 0, 10, 10, MouseButtons.Left, False, False))
+        C("sprDetail").Sheets(0).Cells(0, 1).Value = "30000"
+        C("sprDetail").Sheets(0).Cells(1, 1).Value = ""
+        Click("cmbDInsert")
+        Assert.Equal({"20240310|95000011|제출일|1|28000|5000|;20240310|95000011|제출일|1|2000|0|", "금액을 확인하십시오."}, {Added(), watcher.Messages.Last()})
+    End Sub
+
+    <Fact>
     Public Sub Rounds_SecondStartsAfterTheFirstAndASavedRoundShowsItsEntriesAndIsDeleted()
         Round()
         Open()
@@ -397,5 +451,16 @@ Public Class PaySubmitTests
                      {Rows(C("sprPaySubmit1").Sheets(0), 0, 6), C("lblGunsu").Text, C("lblSunap").Text})
         Invoke("sprPaySList1_KeyDown", Nothing, New KeyEventArgs(Keys.Delete))
         Assert.Equal({"0", ""}, {CStr(rounds.RowCount), Table("SELECT ps_no FROM cs2002.paysubmit WHERE ps_yoyangkiho = '12345678'")})
+    End Sub
+
+    <Fact>
+    Public Sub Rounds_DeletingTheFirstOfTwoKeepsTheSecondListed()
+        Round()
+        SecondSequence()
+        Open()
+        Dim rounds As SheetView = C("sprPaySList1").Sheets(0)
+        rounds.SetActiveCell(0, 0)
+        Invoke("sprPaySList1_KeyDown", Nothing, New KeyEventArgs(Keys.Delete))
+        Assert.Equal("|1 차|2", Rows(rounds, 0, 2))
     End Sub
 End Class
