@@ -19,14 +19,14 @@ Public Class frmPayError
     Public Sub New()
         InitializeComponent()
         ' BtnClose has no Handles clause; its click is wired here.
-        AddHandler BtnClose.Click, AddressOf ButtonX3_Click
+        AddHandler BtnClose.Click, AddressOf BtnClose_Click
     End Sub
 
     ''' <summary>
     ''' 종료 및 재집계: the submission form counts the period again with the values it handed over,
     ''' then this list closes.
     ''' </summary>
-    Private Sub ButtonX3_Click(sender As Object, e As EventArgs)
+    Private Sub BtnClose_Click(sender As Object, e As EventArgs)
         PublicMain.ReCount(Symd, Eymd, SaupNO, YoyangNO, notBigup)
         Me.Close()
     End Sub
