@@ -46,7 +46,7 @@ Module modPaySubmit
     Public Function IsForeignerNum(ByVal ForeignerNum As String) As Boolean
         IsForeignerNum = False
         Dim tSum As Integer, sNum As Integer, nDiv As Integer, i As Integer, nNum As Integer, tNum As Integer
-        Dim multipy As String
+        Dim multiply As String
         ForeignerNum = Trim(ForeignerNum)
         If ForeignerNum = "" Then IsForeignerNum = False : Exit Function
         If Len(ForeignerNum) = 14 Or Len(ForeignerNum) = 13 Then
@@ -62,11 +62,11 @@ Module modPaySubmit
             Select Case Mid(ForeignerNum, 7, 1)
                 Case "5", "6", "7", "8"
                     sNum = Val(Right(ForeignerNum, 1))
-                    multipy = "234567892345"
+                    multiply = "234567892345"
                     tSum = 0
                     For i = 1 To 12
                         nNum = Val(Mid(ForeignerNum, i, 1))
-                        tNum = Val(Mid(multipy, i, 1))
+                        tNum = Val(Mid(multiply, i, 1))
                         tSum = tSum + nNum * tNum
                     Next
                     ' The check digit is ((11 - sum mod 11) mod 10 + 2) mod 10. For example, sum
@@ -80,11 +80,11 @@ Module modPaySubmit
         End If
     End Function
     Public Function IsJuminNum(ByVal Juminnum As String) As Boolean
-        Dim yymm As String, yymmdd As String, genter As String, _
+        Dim yymm As String, yymmdd As String, todayMmdd As String, _
             nNumber As Integer, jj As Integer, i As Integer, _
             jbun As String, tDate As String
         IsJuminNum = True
-        Dim multipy As String = "234567892345"
+        Dim multiply As String = "234567892345"
         Dim gender As String
         Juminnum = Trim(Juminnum)
         If Len(Juminnum) <> 13 And Len(Juminnum) <> 14 Then IsJuminNum = False : Exit Function
@@ -102,7 +102,7 @@ Module modPaySubmit
             End If
         End If
         For i = 1 To 12
-            nNumber += (Val(Mid(Juminnum, i, 1)) * Val(Mid(multipy, i, 1)))
+            nNumber += (Val(Mid(Juminnum, i, 1)) * Val(Mid(multiply, i, 1)))
         Next i
         ' The check digit is the last digit of 11 - sum mod 11. A remainder of 0 gives 11, so 1,
         ' and a remainder of 1 gives 10, so 0.
@@ -116,7 +116,7 @@ Module modPaySubmit
         If Val(Mid(Juminnum, 3, 2)) > 12 Then IsJuminNum = False
         yymm = Left(Juminnum, 2)
         yymmdd = Mid(Juminnum, 3, 4)
-        genter = Format(Now, "MMdd")
+        todayMmdd = Format(Now, "MMdd")
         If DateSerial(Val(yymm), Val(Mid(Juminnum, 3, 2)) + 1, 0).Day < Val(Mid(Juminnum, 5, 2)) Then
             IsJuminNum = False
         End If
@@ -133,7 +133,7 @@ Module modPaySubmit
         End Select
         gender = tJuminno
         Juminnum = Format(Now, "yy") - Val(yymm) + 1
-        If Val(genter) <= Val(yymmdd) Then
+        If Val(todayMmdd) <= Val(yymmdd) Then
             Juminnum = Juminnum + "(" & Val(Juminnum) - 1 & ")"
         Else
             Juminnum = Juminnum + "(" & Val(Juminnum) - 2 & ")"
