@@ -456,10 +456,9 @@ Partial Public Class frmPaySubmit
         Dim FileDlg As New FolderBrowserDialog
         FileDlg.Description = "의료비수납내역 자료 저장 폴더 선택"
         FileDlg.SelectedPath = "c:\talnetro\bin\PAYSUB"
-        Dim FolderDlg As FolderBrowserDialog = FileDlg
 
         savedFile = ""
-        If FolderDlg.ShowDialog() = DialogResult.OK Then savedFile = FolderDlg.SelectedPath
+        If FileDlg.ShowDialog() = DialogResult.OK Then savedFile = FileDlg.SelectedPath
         ' An empty folder path skips writing the file.
         If savedFile <> "" Then
             If PayMake(PaySList, FileDlg.SelectedPath, "1", "0", savedFile, "") = False Then
