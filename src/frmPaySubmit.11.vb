@@ -217,7 +217,6 @@ Partial Public Class frmPaySubmit
         Else
             psIlyun = 1
         End If
-        Format(Val(CStr(psIlyun)), "00")
 
         ' The extra round code is kept only when its first character is an uppercase ASCII letter
         ' (codes 65 to 90, A to Z). Anything else becomes empty before the lookup.
