@@ -28,7 +28,7 @@ Public Class PayListTests
         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Name = "frmPayList").ToList()
             f.Close()
         Next
-        For Each target In {"doctor WHERE doctor_code = 'hps1'", "wj WHERE wj_chart LIKE '950000%'", "bh WHERE bh_chart LIKE '950000%'", "sn2024 WHERE sn_chart LIKE '950000%'",
+        For Each target In {"doctor WHERE doctor_code = 'hps1'", "wj WHERE wj_chart LIKE '950000%' OR wj_chart = '00095001'", "bh WHERE bh_chart LIKE '950000%'", "sn2024 WHERE sn_chart LIKE '950000%'",
                             "sn2025 WHERE sn_chart LIKE '950000%'", "programlog WHERE pl_user = 'hps'"}
             db.Execute("DELETE FROM cs2002." & target)
         Next
@@ -99,6 +99,16 @@ Public Class PayListTests
         List()
         Assert.Equal("95000001|납입일|본  인|800101-1******/95000002|납입이|  자  |100101-3******", Rows(C("Spr").Sheets(0), 0, 3))
         Assert.Equal({"자료가 없습니다."}, watcher.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ChartEnter_PadsTheNumberAndFindsThePatient()
+        db.Execute("INSERT INTO cs2002.wj (wj_chart, wj_suname, wj_jumin) VALUES ('00095001', '납입삼', '9001011234567')")
+        Open("")
+        C("txtChart").Text = "95001"
+        C("txtChart").GetType().GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(C("txtChart"), {New KeyEventArgs(Keys.Enter)})
+        Assert.Equal({"00095001", "납입삼"}, {C("txtChart").Text, C("txtSuname").Text})
+        Assert.Empty(watcher.Messages)
     End Sub
 
     <Fact>

@@ -233,6 +233,23 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub GroupedReceipt_HiddenLastStillClosesTheDayAndMonth()
+        Receipt("93000001", 1, 10000, 0, sets:="sn_num1 = '93001', sn_num2 = '2'")
+        Receipt("93000001", 2, 3000, 0, sets:="sn_num1 = '93001', sn_num2 = '2', sn_etc6 = '1'")
+        Assert.Equal({"환자일", "일    계", "월    계", "년    계", "총    계"}, Column(Search(0), "수진자"))
+    End Sub
+
+    <Fact>
+    Public Sub GroupedReceipt_HiddenDepositsAllGoOnTheNextShownRow()
+        For Each amount In {10000, 20000}
+            Dim auto = Receipt("93000001", amount \ 10000, 0, 0, sets:="sn_num1 = '93001', sn_etc6 = '1'")
+            db.Execute("INSERT INTO cs2002.tongjang (tj_snauto, tj_chart, tj_ymd, tj_inkumak) VALUES (@p0, '93000001', '20230302', @p1)", auto, amount)
+        Next
+        Receipt("93000001", 3, 0, 0, sets:="sn_num1 = '93002'")
+        Assert.Equal("30,000", Column(Search(0), "통장입금")(0))
+    End Sub
+
+    <Fact>
     Public Sub Ledger_PrintsSavesToExcelAndKeepsTheScreenLayout()
         Receipt("93000001", 1, 10000, 0)
         Search(0)
