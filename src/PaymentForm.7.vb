@@ -13,16 +13,16 @@ Partial Public Class PaymentForm
     ''' </summary>
     Private Sub SunapSayuList(Symd As String, Eymd As String, sYuhyung As String)
         Dim I As String
-        Dim k As Integer = Nothing
+        Dim k As Integer
         Dim FirstDispRow As Long
         Dim Symd1 As String = ""
         Dim Eymd1 As String = ""
         Dim Buf As String
         Dim Ymd As String
-        Dim IpgbnS As String
-        Dim Ipgbn As String
+        Dim TableName As String
+        Dim SayuCode As String
         Dim PreYmd As String
-        Dim PreIpgbn As String = ""
+        Dim PreSayuCode As String = ""
         Dim B As ModSn.SnRecord
         Dim TR As SumRecord = Nothing
         Dim YR As SumRecord = Nothing
@@ -45,22 +45,22 @@ Partial Public Class PaymentForm
         ' below relies on Option Strict Off to turn "2023" into "2024".
         Do While Trim(I) <= Strings.Left(Eymd, 4)
             Call Set_FLymd(Symd1, Eymd1, JymdS, JymdE, Symd, Eymd, Trim(I))
-            IpgbnS = "sn" + I
+            TableName = "sn" + I
             ' Years without a table are skipped with no rows and no year subtotal.
-            If TableExist(myCon, "sunap", WSREC.DBDir, IpgbnS, False) Then
+            If TableExist(myCon, "sunap", WSREC.DBDir, TableName, False) Then
                 ' Year, month and day totals restart for each year table. TR is not reset here and
                 ' collects the grand total across all years.
                 YR = Nothing
                 MR = Nothing
                 DR = Nothing
                 PreYmd = ""
-                PreIpgbn = ""
+                PreSayuCode = ""
                 k = 0
                 Buf = " SELECT sn_ymd, sn_misusayu, sn_dcsayu, sn_number, sn_chart, sn_yuhyung, sn_sunapgu, sn_magamgu, sn_chongkumak, "
                 Buf += " sn_boninkumak, sn_chungkumak, sn_bigupkumak, sn_misukumak, sn_dckumak, sn_cash, sn_card, sn_cashyongkumak, sn_username, "
                 Buf += " sn_drugmargin, sn_schong, sn_jangkumak, sn_etc1, sn_etc2, sn_bchung, sn_daebulkumak, sn_sanghankumak "
 
-                Buf += " FROM " & IpgbnS & " "
+                Buf += " FROM " & TableName & " "
                 Buf = Buf & " WHERE sn_weibgu = '" & MySqlHelper.EscapeString(Criteria.Weibgu & "") & "' "
                 If optSaup.Checked Then
                     Buf = Buf & " AND sn_saup = '" & MySqlHelper.EscapeString(Criteria.Saup & "") & "' "
@@ -123,9 +123,9 @@ Partial Public Class PaymentForm
                                 ' The prefix tells an unpaid reason from a discount reason in the
                                 ' kt lookup. For example, reason "03" becomes "2403" here and
                                 ' "2303" below.
-                                Ipgbn = "24" & Trim(Row.Item("sn_misusayu") & "")
+                                SayuCode = "24" & Trim(Row.Item("sn_misusayu") & "")
                             Else
-                                Ipgbn = "23" & Trim(Row.Item("sn_dcsayu") & "")
+                                SayuCode = "23" & Trim(Row.Item("sn_dcsayu") & "")
                             End If
 
                             B.Number = Row.Item("sn_number")
@@ -170,9 +170,9 @@ Partial Public Class PaymentForm
                                 PreYmd = Ymd
                             End If
 
-                            If PreIpgbn <> Ipgbn Then
-                                .Cells(FirstDispRow, 1).Value = SayuMyungSeek(Ipgbn)
-                                PreIpgbn = Ipgbn
+                            If PreSayuCode <> SayuCode Then
+                                .Cells(FirstDispRow, 1).Value = SayuMyungSeek(SayuCode)
+                                PreSayuCode = SayuCode
                             End If
 
                             ' For example, 12345678901 is shown as 123456-78901, and 1234 as
@@ -229,7 +229,7 @@ Partial Public Class PaymentForm
                                         ' Clearing the reason makes the first row of each new day
                                         ' show its reason again, even when it matches the previous
                                         ' day's last reason.
-                                        PreIpgbn = ""
+                                        PreSayuCode = ""
                                     End If
                                 End With
                             End If
