@@ -50,13 +50,13 @@ Partial Public Class PaymentForm
         Dim AllList As Boolean = False
         Dim SnTongjang As Double = 0
         Yongwhang = New ModSn.SnRecord
-        Dim MyChart As String
+        Dim MyUser As String
         Dim valTongjangInKumak As Decimal
         Dim SnSheet As SheetView
 
         ' Only the text from the 51st character on is used as the staff filter. A combo text of 50
         ' characters or fewer gives "" and no staff filter.
-        MyChart = Mid(cmbUser.Text, 51)
+        MyUser = Mid(cmbUser.Text, 51)
         AllList = chkAllList.Checked
 
         ''수납테이블 
@@ -115,8 +115,8 @@ Partial Public Class PaymentForm
             Case 2
                 Sql = Sql & " AND sn_etc3 ='0' "
         End Select
-        If MyChart <> "" Then
-            Sql = Sql & " AND sn_username = '" & MySqlHelper.EscapeString(MyChart) & "' "
+        If MyUser <> "" Then
+            Sql = Sql & " AND sn_username = '" & MySqlHelper.EscapeString(MyUser) & "' "
         End If
 
         If WSREC.Kiosk And optWe.Checked And WSREC.KioskGubun = "2" Then
@@ -273,7 +273,7 @@ Partial Public Class PaymentForm
                     ' Rows with a Num1, Etc6 "1", AllList off and no staff filter are not drawn.
                     ' Their amounts still go into the running totals, which are reset only after a
                     ' drawn row, so they show up summed on the next drawn row.
-                    If Trim(Yongwhang.Num1) <> "" And Yongwhang.Etc6 = "1" And AllList = False And Trim(MyChart) = "" Then
+                    If Trim(Yongwhang.Num1) <> "" And Yongwhang.Etc6 = "1" And AllList = False And Trim(MyUser) = "" Then
                         ''할인.미수.공제는 계산 및 출력만
                         dckumak += Yongwhang.DcKumak
                         misusang += Yongwhang.Misukumak
@@ -285,8 +285,8 @@ Partial Public Class PaymentForm
                         ' into the next drawn row.
                         SnTongjang += CDbl(valTongjangInKumak)
                         If chkExTotal.Checked = False AndAlso SnChart = "" AndAlso i = Dt.Rows.Count - 1 Then
-                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "d", seYuhyung)
-                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "m", seYuhyung)
+                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyUser, "d", seYuhyung)
+                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyUser, "m", seYuhyung)
                         End If
                     Else
                         dckumak += Yongwhang.DcKumak
@@ -356,10 +356,10 @@ Partial Public Class PaymentForm
                         Else
                             ' Blank Etc1 and Etc2 values are passed to SebuKumakSet as "0".
                             If Yongwhang.Etc1 = "" Then
-                                Yongwhang.Etc1 = CStr(CInt(0))
+                                Yongwhang.Etc1 = "0"
                             End If
                             If Yongwhang.Etc2 = "" Then
-                                Yongwhang.Etc2 = CStr(CInt(0))
+                                Yongwhang.Etc2 = "0"
                             End If
                             Call SebuKumakSet(Yongwhang, Trim(Yongwhang.Auto), SuYear,
                                               Row)
@@ -500,8 +500,8 @@ Partial Public Class PaymentForm
                             ' last rows of the result are hidden, the closing day and month
                             ' subtotals are written from the last hidden row instead.
                             If i = Dt.Rows.Count - 1 Then
-                                YmdGaesan(PreYmd, Yuhyung, MyChart, "d", seYuhyung)
-                                YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "m", seYuhyung)
+                                YmdGaesan(PreYmd, Yuhyung, MyUser, "d", seYuhyung)
+                                YmdGaesan(Yongwhang.Ymd, Yuhyung, MyUser, "m", seYuhyung)
                             Else
                                 ' This looks ahead at the next raw row, hidden or not. A day
                                 ' subtotal follows whenever its sn_ymd differs, and a month
@@ -510,10 +510,10 @@ Partial Public Class PaymentForm
                                 With Dt.Rows(i + 1)
                                     MyYMD = Trim(.Item("sn_ymd") & "")
                                     If MyYMD <> Yongwhang.Ymd Then
-                                        YmdGaesan(PreYmd, Yuhyung, MyChart, "d", seYuhyung)
+                                        YmdGaesan(PreYmd, Yuhyung, MyUser, "d", seYuhyung)
                                         PreSaup = ""
                                         If Strings.Left(MyYMD, 6) <> Strings.Left(Yongwhang.Ymd, 6) Then
-                                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "m", seYuhyung)
+                                            YmdGaesan(Yongwhang.Ymd, Yuhyung, MyUser, "m", seYuhyung)
                                         End If
                                     End If
                                 End With
@@ -540,7 +540,7 @@ Partial Public Class PaymentForm
                 ' This uses the date of the last row read, even if that row is hidden. It runs
                 ' even with chkExTotal checked or a patient selected, and it passes tsntR on.
                 If (.GetLastNonEmptyRow(NonEmptyItemFlag.Data) > -1) Then
-                    YmdGaesan(Yongwhang.Ymd, Yuhyung, MyChart, "y", seYuhyung, tsntR)
+                    YmdGaesan(Yongwhang.Ymd, Yuhyung, MyUser, "y", seYuhyung, tsntR)
                 End If
                 ' This drops the unused part of the 1000-row blocks added above.
                 .RowCount = .GetLastNonEmptyRow(NonEmptyItemFlag.Data) + 1
