@@ -21,8 +21,8 @@ Partial Public Class frmPayList
         Dim TableName As String
         Dim dt As DataTable
         Dim sSql As String
-        Dim sqlSymd As String
-        Dim LastYmd As String
+        Dim YearEymd As String
+        Dim YearSymd As String
         Dim nrow As Integer
         Dim MisuFymd As String = ""
         Dim MisuLymd As String = ""
@@ -38,23 +38,23 @@ Partial Public Class frmPayList
         ' comparison holds only for four-digit years.
         Do Until Strings.Left(tYear, 4) > Strings.Left(Eymd, 4)
             i = Strings.Left(tYear, 4)
-            ' Sets the per-year bounds: LastYmd is the lower bound and sqlSymd the upper. For Symd
+            ' Sets the per-year bounds: YearSymd is the lower bound and YearEymd the upper. For Symd
             ' 20230315 and Eymd 20240210, 2023 queries 20230315..20231231 and 2024 queries
             ' 20240101..20240210. Any year in between is queried in full.
             If Strings.Left(tYear, 4) = Strings.Left(Symd, 4) Then
-                LastYmd = Symd
+                YearSymd = Symd
                 If Strings.Left(tYear, 4) = Strings.Left(Eymd, 4) Then
-                    sqlSymd = Eymd
+                    YearEymd = Eymd
                 Else
-                    sqlSymd = Strings.Left(tYear, 4) & "1231"
+                    YearEymd = Strings.Left(tYear, 4) & "1231"
                 End If
             Else
                 If Strings.Left(tYear, 4) = Strings.Left(Eymd, 4) Then
-                    LastYmd = Strings.Left(tYear, 4) & "0101"
-                    sqlSymd = Eymd
+                    YearSymd = Strings.Left(tYear, 4) & "0101"
+                    YearEymd = Eymd
                 Else
-                    LastYmd = Strings.Left(tYear, 4) & "0101"
-                    sqlSymd = Strings.Left(tYear, 4) & "1231"
+                    YearSymd = Strings.Left(tYear, 4) & "0101"
+                    YearEymd = Strings.Left(tYear, 4) & "1231"
                 End If
             End If
             TableName = "sn" & Strings.Left(tYear, 4)
@@ -78,8 +78,8 @@ Partial Public Class frmPayList
                     sSql = sSql & " AND sn_weibgu = '" & MySqlHelper.EscapeString(sWeibgu & "") & "' "
                 End If
                 sSql = sSql & " AND sn_chart = '" & MySqlHelper.EscapeString(Chart & "") & "' "
-                sSql = sSql & " AND sn_ymd >= '" & MySqlHelper.EscapeString(LastYmd & "") & "' "
-                sSql = sSql & " AND sn_ymd <= '" & MySqlHelper.EscapeString(sqlSymd & "") & "' "
+                sSql = sSql & " AND sn_ymd >= '" & MySqlHelper.EscapeString(YearSymd & "") & "' "
+                sSql = sSql & " AND sn_ymd <= '" & MySqlHelper.EscapeString(YearEymd & "") & "' "
                 ' This is a string comparison, so it drops every sn_sunapgu from '3' up to but not
                 ' including '4'.
                 If chkIng.Checked = False Then
@@ -119,13 +119,13 @@ Partial Public Class frmPayList
                         Dim sexKumak As Double = Val(row("sn_kumak1") & "")
                         Dim sNum1 As String = Trim(row("sn_num1") & "")
                         Dim MisuKumak As Double = Val(row("sn_misukumak") & "")
-                        Dim gp As String = String.Format("{0}|{1}|{2}|{3}|{4}|{5}|{6}|{7}",
+                        Dim rowKey As String = String.Format("{0}|{1}|{2}|{3}|{4}|{5}|{6}|{7}",
                                                          sNum1, sFymd, sLymd, sChong, sChung, sBon, sBigup, sAll100)
                         ' Stepping nrow back makes this row reuse the previous slot. Card, Cash,
                         ' CashYong and DcKumak then add onto it with +=, while the other fields
                         ' are overwritten. Code "6" rows never reuse a slot.
                         If dupKey <> "" AndAlso
-                            dupKey = gp AndAlso
+                            dupKey = rowKey AndAlso
                             sSunapGu <> "6" Then
                             nrow = nrow - 1
                             dupKey = ""
@@ -304,8 +304,7 @@ Partial Public Class frmPayList
                                 ' Only rows other than code "6" leave a key for the next row to
                                 ' match. A code "6" row clears it so the following row starts a
                                 ' new slot.
-                                dupKey = String.Format("{0}|{1}|{2}|{3}|{4}|{5}|{6}|{7}",
-                                                       sNum1, sFymd, sLymd, sChong, sChung, sBon, sBigup, sAll100)
+                                dupKey = rowKey
                             Else
                                 dupKey = ""
                             End If
