@@ -61,8 +61,8 @@ Partial Public Class FrmByungsil
         Sql = Sql & " And (ch_endymd = '' OR ( ch_endymd >= '" & Ymd & "' )) "
         Sql = Sql & " GROUP BY it_chart "
         Sql = Sql & " HAVING 1=1 "
-        If Jinchal <> "" Then Sql = Sql & " AND SUBSTRING(BscodeJinchal, 10, 2) = '" & Jinchal & "' "
-        If subSql <> "" Then Sql = Sql & " AND LEFT(BscodeJinchal, 3) IN (" & subSql & ") "
+        If Jinchal <> "" Then Sql = Sql & " AND COALESCE(SUBSTRING(BscodeJinchal, 10, 2), TRIM(it_jinchal)) = '" & Jinchal & "' "
+        If subSql <> "" Then Sql = Sql & " AND COALESCE(LEFT(BscodeJinchal, 3), LEFT(TRIM(it_bscode), 3)) IN (" & subSql & ") "
         Sql = Sql & " ORDER BY LEFT(BscodeJinchal, 9) ASC, it_chart ASC, it_ibymd DESC "
 
         rsIt = My_SELECT(myCon, Sql, WSREC.DBDir)
@@ -184,8 +184,8 @@ exitSub:
         Sql = Sql & " AND ( ch_endymd = '' OR ( ch_endymd >= '" & Ymd & "' )) "
         Sql = Sql & " GROUP BY it_chart "
         Sql = Sql & " HAVING 1=1 "
-        If Jinchal <> "" Then Sql = Sql & " AND SUBSTRING(BscodeJinchal, 10, 2) = '" & Jinchal & "' "
-        If subSql <> "" Then Sql = Sql & " AND LEFT(BscodeJinchal, 3) IN ( " & subSql & " ) "
+        If Jinchal <> "" Then Sql = Sql & " AND COALESCE(SUBSTRING(BscodeJinchal, 10, 2), TRIM(it_jinchal)) = '" & Jinchal & "' "
+        If subSql <> "" Then Sql = Sql & " AND COALESCE(LEFT(BscodeJinchal, 3), LEFT(TRIM(it_bscode), 3)) IN ( " & subSql & " ) "
         Sql = Sql & " ORDER BY LEFT(BscodeJinchal, 9) ASC, it_chart ASC, it_ibymd DESC "
         rsIt = My_SELECT(myCon, Sql, WSREC.DBDir)
         With sprShort3.ActiveSheet
@@ -364,8 +364,8 @@ nextBs:
         Sql = Sql & " AND ( ch_endymd = '' OR ( ch_endymd >= '" & Ymd & "' )) "
         Sql = Sql & " GROUP BY it_chart "
         Sql = Sql & " HAVING 1=1 "
-        If Jinchal <> "" Then Sql = Sql & " AND SUBSTRING(BscodeJinchal, 10, 2) = '" & Jinchal & "' "
-        If subSql <> "" Then Sql = Sql & " AND LEFT(BscodeJinchal, 3) IN ( " & subSql & " ) "
+        If Jinchal <> "" Then Sql = Sql & " AND COALESCE(SUBSTRING(BscodeJinchal, 10, 2), TRIM(it_jinchal)) = '" & Jinchal & "' "
+        If subSql <> "" Then Sql = Sql & " AND COALESCE(LEFT(BscodeJinchal, 3), LEFT(TRIM(it_bscode), 3)) IN ( " & subSql & " ) "
         Sql = Sql & " ORDER BY LEFT(BscodeJinchal, 9) ASC, it_chart ASC, it_ibymd DESC "
         rsBs = My_SELECT(myCon, Sql, WSREC.DBDir)
 
