@@ -202,9 +202,10 @@ exitSub:
                 For Each rs As DataRow In rsIt.Rows
 
                     teCount = teCount + 1
-                    bsB = Strings.Left(rs.Item("it_bscode"), 3)
-                    bsS = Mid(rs.Item("it_bscode"), 4, 4)
-                    bsJjinchal = Strings.Right(rs.Item("it_bscode"), 2)
+                    Dim bedCode As String = If(Trim(rs.Item("BscodeJinchal") & "") = "", rs.Item("it_bscode") & "", rs.Item("BscodeJinchal") & "")
+                    bsB = Strings.Left(bedCode, 3)
+                    bsS = Mid(bedCode, 4, 4)
+                    bsJjinchal = Trim(Mid(bedCode, 8, 2))
                     If (bsB = "" Or bsS = "" Or bsJjinchal = "") Then GoTo nextIt
 
                     For i = 0 To .RowCount - 1
