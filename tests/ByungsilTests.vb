@@ -119,6 +119,17 @@ Public Class ByungsilTests
         Assert.Equal("* 재원환자수 : 1 / 3", Find(form, "lblNum").Text)
     End Sub
 
+    ' An inpatient with no room-history row stands in the bed of his admission record.
+    <Fact>
+    Public Sub Byungsil_ShowsAnInpatientWithoutRoomHistoryInTheChosenWard()
+        db.Execute("INSERT INTO cs2002.it (it_chart, it_ibymd, it_suname, it_jumin, it_bscode, it_jinchal, it_gubun) VALUES (@p0, @p1, '다른환자', '8001012000000', '951010201', '96', '0')", Other, admitted)
+        db.Execute("INSERT INTO cs2002.ich (ch_chart, ch_ibymd, ch_jabo, ch_yuhyung, ch_saup, ch_startymd, ch_endymd) VALUES (@p0, @p1, '0', '04', '01', @p1, '')", Other, admitted)
+        Dim form = OpenBoard()
+        Dim sheet = Board(form)
+        Assert.Equal(Other, sheet.GetText(BedRow(form, "951-0102-01"), sheet.Columns("차트번호").Index))
+        Assert.Equal("* 재원환자수 : 2 / 3", Find(form, "lblNum").Text)
+    End Sub
+
     <Fact>
     Public Sub Byungsil_WithoutTheRightOpensNothing()
         Assert.Null(OpenBoard(False))

@@ -35,7 +35,7 @@ Public Class StatisticsTests
             db.Execute($"DELETE FROM {table} WHERE {prefix}_chart LIKE '961%'")
         Next
         db.Execute("DELETE FROM groupbase WHERE gb_gubun = '96'")
-        db.Execute("DELETE FROM doctor WHERE doctor_code IN ('94', 'W1') AND doctor_myung = '대기의사'")
+        db.Execute("DELETE FROM doctor WHERE doctor_code IN ('94', 'W1') AND doctor_myung IN ('대기의사', '이전의사')")
     End Sub
 
     ' The rows of a sheet as "cell|cell|…" over the given columns.
@@ -199,6 +199,17 @@ Public Class StatisticsTests
         End Using
     End Sub
     ' Seeds 96100002's claim period of this month (type 06, 일반) with its patient register row.
+    <Fact>
+    Public Sub BshHistory_EmptiesTheListWhenTheNextSearchFindsNoOne()
+        SeedTransfer()
+        Dim form = SearchHistory(0)
+        Find(Of DateTimePicker)(form, "dtpeYmd").Value = Today.AddDays(-1)
+        Using New DialogWatcher
+            Click(form, "btnSearch")
+        End Using
+        Assert.Equal(0, Sheet(form, "sprList", 0).RowCount)
+    End Sub
+
     Private Sub SeedClaim()
         db.Execute("UPDATE it SET it_jumin = '9001012000000', it_fymd = it_ibymd WHERE it_chart = '96100002'")
         db.Execute("INSERT INTO ich (ch_itauto, ch_chart, ch_ibymd, ch_yuhyung, ch_startymd, ch_endymd, ch_jabo, ch_gubun) SELECT it_auto, it_chart, it_ibymd, '06', it_ibymd, @p0, '0', '0' FROM it WHERE it_chart = '96100002'", d0)
@@ -325,6 +336,13 @@ Public Class StatisticsTests
         Dim list = Sheet(form, "PatientSpread3", 0)
         Assert.Equal({"96100001|통계환자일|45세|09:30|재진"}, Rows(list, list.Columns("차트번호").Index, list.Columns("수진자명").Index, list.Columns("나이").Index, list.Columns("시간").Index, list.Columns("내원사유").Index))
         Assert.Equal("진료대기현황[hstat]", form.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ShowJdWaitList_NamesTheRoomByTheDoctorOfToday()
+        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('94', '이전의사', '20000101', ''), ('94', '대기의사', '20100101', '')")
+        wonmu.ShowJdWaitList(user)
+        Assert.Equal("94 대기의사", Find(Of DevExpress.XtraEditors.ComboBoxEdit)(Opened("frmJdWaitlist"), "ArrivalTimeCombo1").Text)
     End Sub
 
     ' Answers FrmPatStatus: chooses the grade starting with grade, writes status and presses 확인, or presses 종료 when grade is Nothing.
