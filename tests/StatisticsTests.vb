@@ -345,6 +345,15 @@ Public Class StatisticsTests
         Assert.Equal("94 대기의사", Find(Of DevExpress.XtraEditors.ComboBoxEdit)(Opened("frmJdWaitlist"), "ArrivalTimeCombo1").Text)
     End Sub
 
+    <Fact>
+    Public Sub ShowJdWaitList_ListsAPatientWithoutAnAge()
+        db.Execute("INSERT INTO doctor (doctor_code, doctor_myung, doctor_ymd, doctor_jungji) VALUES ('94', '대기의사', '20000101', '')")
+        db.Execute("INSERT INTO jd (jd_chart, jd_ymd, jd_jinchal, jd_check, jd_time, jd_boryu, jd_yuhyung, jd_suname, jd_nai, jd_sayu) VALUES ('96100001', @p0, '94', '0', '093000', '0', '04', '통계환자일', '', '재진')", d0)
+        wonmu.ShowJdWaitList(user)
+        Dim list = Sheet(Opened("frmJdWaitlist"), "PatientSpread1", 0)
+        Assert.Equal({"96100001"}, Rows(list, list.Columns("차트번호").Index))
+    End Sub
+
     ' Answers FrmPatStatus: chooses the grade starting with grade, writes status and presses 확인, or presses 종료 when grade is Nothing.
     Private Shared Function Answering(grade As String, status As String, Optional shown As List(Of String) = Nothing) As DialogWatcher
         Return New DialogWatcher(Sub(dlg)
