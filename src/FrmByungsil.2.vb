@@ -377,18 +377,18 @@ Partial Public Class FrmByungsil
                         Dim bigoString As String = If(Trim(ibwonRec.Bigo) = "", " ", ibwonRec.Bigo)
                         .Cells(idx, .Columns("비고").Index).Value = bigoString
 
-                        Dim jjjjj As String = ""
-                        ' Called only for the subject code it writes into jjjjj; the returned name
+                        Dim kwamok As String = ""
+                        ' Called only for the subject code it writes into kwamok; the returned name
                         ' is not used.
-                        jinchalMyungSeek(ibwonRec.Jinchal, Ymd, jjjjj)
+                        jinchalMyungSeek(ibwonRec.Jinchal, Ymd, kwamok)
                         Dim myRowid As Integer = dRc.Item("it_auto")
                         Dim diaName As String = ""
-                        Dim js9 As String = jsSeek(myRowid, ibwonRec.Saup, ibwonRec.Chart, ibwonRec.Yuhyung, jjjjj, diaName, "")
+                        Dim diaCode As String = jsSeek(myRowid, ibwonRec.Saup, ibwonRec.Chart, ibwonRec.Yuhyung, kwamok, diaName, "")
 
-                        .Cells(idx, .Columns("상병코드").Index).Value = js9
+                        .Cells(idx, .Columns("상병코드").Index).Value = diaCode
                         .Cells(idx, .Columns("상병명칭").Index).Value = diaName
 
-                        .Cells(idx, .Columns("과목").Index).Value = jjjjj
+                        .Cells(idx, .Columns("과목").Index).Value = kwamok
 
                         .Cells(idx, .Columns("보험회사").Index).Value = (ibwonRec.jaboKiho & " " & ibwonRec.jaboName)
 
