@@ -20,7 +20,7 @@ Partial Public Class FrmByungsil
         Dim sprD As Integer = 0
         Dim bsB As String = ""
         Dim bsS As String
-        Dim bsJjinchal As String
+        Dim bsBed As String
         Dim sprC As Integer = 1
         Dim teCount As Integer = 0
         Dim i As Integer = 0
@@ -78,9 +78,9 @@ Partial Public Class FrmByungsil
                     Dim bedCode As String = If(Trim(rs.Item("BscodeJinchal") & "") = "", rs.Item("it_bscode") & "", rs.Item("BscodeJinchal") & "")
                     bsB = Strings.Left(bedCode, 3)
                     bsS = Mid(bedCode, 4, 4)
-                    bsJjinchal = Trim(Mid(bedCode, 8, 2))
+                    bsBed = Trim(Mid(bedCode, 8, 2))
 
-                    If (bsB = "" Or bsS = "" Or bsJjinchal = "") Then GoTo nextIt
+                    If (bsB = "" Or bsS = "" Or bsBed = "") Then GoTo nextIt
                     sprC = 1
                     Do
                         If .RowCount <= sprD Then Exit Do
@@ -95,7 +95,7 @@ Partial Public Class FrmByungsil
                         Else
                             If Replace(Trim(Replace(Trim(Split(.Cells(sprD, sprC - 1).Value, vbCrLf)(1)), "(", "")), ")", "") = bsB Then
                                 Do
-                                    If .Cells(sprD, sprC + 1).Value = bsJjinchal Then
+                                    If .Cells(sprD, sprC + 1).Value = bsBed Then
                                         Dim ib As ibwonRecord = ibwonReadFromRs(rs, Ymd, True)
                                         .Cells(sprD, sprC + 2).Value = Trim(ib.Suname)
                                         .Cells(sprD, sprC + 3).Value = Trim(ib.Sex)
@@ -141,7 +141,7 @@ exitSub:
         Dim sprD As Integer = 0
         Dim bsB As String = ""
         Dim bsS As String
-        Dim bsJjinchal As String
+        Dim bsBed As String
         Dim sprC As Integer = 1
         Dim slData As DataTable
         Dim linkSql As String
@@ -205,8 +205,8 @@ exitSub:
                     Dim bedCode As String = If(Trim(rs.Item("BscodeJinchal") & "") = "", rs.Item("it_bscode") & "", rs.Item("BscodeJinchal") & "")
                     bsB = Strings.Left(bedCode, 3)
                     bsS = Mid(bedCode, 4, 4)
-                    bsJjinchal = Trim(Mid(bedCode, 8, 2))
-                    If (bsB = "" Or bsS = "" Or bsJjinchal = "") Then GoTo nextIt
+                    bsBed = Trim(Mid(bedCode, 8, 2))
+                    If (bsB = "" Or bsS = "" Or bsBed = "") Then GoTo nextIt
 
                     For i = 0 To .RowCount - 1
                         If bsB = .Cells(i, 0).Tag Then
@@ -233,7 +233,7 @@ exitSub:
 
                         Dim ib As ibwonRecord = ibwonReadFromRs(rs, Ymd, True)
                         For sprD = bscheck.Item(bsB) To (Val(bscheck.Item(bsB)) + Val(bedCount.Item(bsB)))
-                            If .Cells(sprD, sprC + 1).Value = bsJjinchal Then
+                            If .Cells(sprD, sprC + 1).Value = bsBed Then
                                 .Cells(sprD, sprC + 2).Value = Trim(ib.Suname)
                                 .Cells(sprD, sprC + 3).Value = Trim(ib.Sex)
                                 .Cells(sprD, sprC + 4).Value = Val(ib.Age)
