@@ -29,7 +29,7 @@ SELECT ymd as '날짜'
 ,COUNT( CASE WHEN it_ibymd = ymd AND it_teymd = ymd THEN 1 END) AS '당일입퇴원환자' 
 ,COUNT( CASE WHEN it_ibymd <= ymd  AND (it_teymd > ymd or it_teymd = '') THEN 1 END) AS '24시기준환자수'
 ,COUNT( CASE WHEN (it_ibymd <= ymd AND (it_teymd > ymd or it_teymd = '')) or (it_ibymd = ymd AND it_teymd = ymd) THEN 1 END ) AS '기재일수일자별' 
-FROM tempDBlist{0}
+FROM `tempDBlist{0}`
 WHERE 1=1 ", CName)
 
         ' 미등록 selects rows with an empty bed code. A code starting with W matches the 3-character
@@ -263,7 +263,7 @@ SELECT 1"
 , tt_a.bsh_bscode AS 'bsh_bscode' 
 FROM (
 SELECT ymd AS '날짜', ch_yuhyung, it_gongsang, bsh_bscode 
-FROM tempDBlist{0} 
+FROM `tempDBlist{0}` 
 WHERE ( ( it_ibymd <= ymd AND (it_teymd = '' OR it_teymd > ymd )) Or ( it_ibymd = ymd AND it_teymd = ymd ) ) ", CName)
 
         ' For a ward filter, rows are collapsed per room, day and chart, so a chart counts once
