@@ -312,7 +312,7 @@ Partial Public Class FrmRenraTia
             .SmartPrintPagesWide = 1
             .SmartPrintRules = strategy
             .UseSmartPrint = True
-            If prtdialog Then .ShowPrintDialog = True
+            .ShowPrintDialog = prtdialog
             PrtSpread.PrintSheet(0)
         End With
     End Sub
