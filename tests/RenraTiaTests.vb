@@ -259,6 +259,49 @@ Public Class RenraTiaTests
         Assert.Null(Opened("FrmMonBDList"))
     End Sub
 
+    ' Searches the 4th quarter of 2024 (20240915-20241214) on the ward tab, with 92100004 (04) in from 20240920
+    ' to 20241020 and 92100005 (05) from 20241120, and returns the ward list.
+    Private Function Quarter2024(form As Form, Optional setPart As Action = Nothing) As Control
+        Stay("92100004", "명부환자사", "M", "04", "", "20240920", "20241020", "921010101")
+        Stay("92100005", "명부환자오", "F", "05", "1", "20241120", "20241231", "921010102")
+        C(Of DevComponents.DotNetBar.TabControl)(form, "TabList").SelectedTabIndex = 5
+        C(Of DateTimePicker)(form, "dtpYear").Value = New Date(2024, 1, 1)
+        C(Of ComboBox)(form, "cmbBungi").Text = "4/4분기"
+        If setPart IsNot Nothing Then setPart()
+        Search(form, 5)
+        Return form.Controls.Find("FrmBDList", True).First()
+    End Function
+
+    <Fact>
+    Public Sub QuarterWardListSumsEachMonthOverItsOwnDays()
+        Dim ward = Quarter2024(Open(False))
+        ' The third month starts with no one in; its total takes the 25 days from 20241120 alone.
+        Assert.Equal({"25 명", " 명", "25 명"}, {"lbMon1", "lbMon2", "lbMon3"}.Select(Function(n) C(Of Control)(ward, n).Text))
+        Dim days = Sheet(ward, "sprList1")
+        Dim total = Enumerable.Range(0, days.RowCount).Last(Function(r) days.GetText(r, 1) = "합계")
+        DoubleClick(ward, "sprList1", total, 1)
+        Dim period = Opened("FrmMonBDList")
+        Assert.Equal("25일|92100005", Row(Sheet(period, "sprList"), 0, 0, 1))
+        C(Of DateTimePicker)(period, "dtpSYmd").Value = New Date(2024, 11, 1)
+        C(Of DateTimePicker)(period, "dtpEYmd").Value = New Date(2024, 11, 10)
+        Click(period, "btnSearch")
+        Assert.Equal(0, Sheet(period, "sprList").RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub QuarterTabTakesAPartOfTheQuarterAndRefusesOneThatRunsBackwards()
+        Dim form = Open(False)
+        Dim ward = Quarter2024(form, Sub()
+                                          C(Of CheckBox)(form, "chkTerm").Checked = True
+                                          C(Of DateTimePicker)(form, "dtpQEymd").Value = New Date(2024, 10, 10)
+                                      End Sub)
+        ' Only the first month is searched: 92100004's days from 20240920 to 20241010.
+        Dim wards = Sheet(ward, "sprList0")
+        Assert.Equal("명부병동|21", Row(wards, 2, 2, wards.Columns("건강보험1").Index))
+        C(Of DateTimePicker)(form, "dtpQSymd").Value = New Date(2024, 11, 1)
+        Assert.Equal("기간 입력이 잘 못되었습니다.!!", Search(form, 5))
+    End Sub
+
     <Fact>
     Public Sub SearchRefusesAUserWithoutTheRightAReversedPeriodAndAnEmptyPeriod()
         user.aSelect = "0"
