@@ -78,8 +78,8 @@ Partial Public Class FrmBDList
         CallList(LYear)
 
         For Each item As Object In ipnlBDlist.Items
-            If item.name = DirectCast(sender, Object).name Then
-                DirectCast(sender, Object).checked = True
+            If item.name = sender.name Then
+                sender.checked = True
             Else
                 item.checked = False
             End If
