@@ -246,8 +246,6 @@ SELECT 1"
             Dim start = period(0)
             Dim edDate = period(1)
 
-            Dim edDay = getDate(edDate, Date.MinValue)
-            Dim E_Day = edDay.Month
             Dim Idx = GetIdx_DBM(edDate)
 
             sqlText += String.Format(" 
