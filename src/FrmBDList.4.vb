@@ -154,7 +154,7 @@ Partial Public Class FrmBDList
 
                 ' The total row's Tag must hold two comma-separated values. They go to the monthly
                 ' detail.
-                Dim IvoAndTime = Split(CStr(.Cells(e.Row, .Columns("날짜").Index).Tag), ",")
+                Dim PeriodYmds = Split(CStr(.Cells(e.Row, .Columns("날짜").Index).Tag), ",")
 
                 Dim cls As FrmMonBDList
                 Dim ofrm As Form = Application.OpenForms("FrmMonBDLIst")
@@ -166,7 +166,7 @@ Partial Public Class FrmBDList
                     cls.BringToFront()
                 End If
 
-                cls.FirstSetting(IvoAndTime(0), IvoAndTime(1), BsCode)
+                cls.FirstSetting(PeriodYmds(0), PeriodYmds(1), BsCode)
                 e.Cancel = True
             End If
 
