@@ -85,8 +85,7 @@ ORDER BY ymd ASC "
 
                     ' RowCount - 2 equals the number of result rows here, so it is never zero
                     ' inside the loop. E.g. 90 rows with 45 written gives 50.
-                    Dim tmp As Integer = CInt(100 / (.RowCount - 2) * Idx)
-                    Bar.Value = tmp
+                    Bar.Value = CInt(100 / (.RowCount - 2) * Idx)
                 End If
             Next
 
