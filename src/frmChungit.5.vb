@@ -134,6 +134,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, bsStr, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(bsStr, True)
+            Exit Sub
         End Try
 
         ' Only an existing tj row for this chart and admission date is updated. When none exists,
@@ -165,6 +166,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, bsStr, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(bsStr, True)
+            Exit Sub
         End Try
 
         If tbl.Rows.Count > 0 Then
@@ -194,6 +196,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, bsStr, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(bsStr, True)
+            Exit Sub
         End Try
 
         If tbl.Rows.Count > 0 Then
@@ -225,6 +228,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, bsStr, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(bsStr, True)
+            Exit Sub
         End Try
 
         If tbl.Rows.Count > 0 Then
@@ -257,6 +261,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, bsStr, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(bsStr, True)
+            Exit Sub
         End Try
 
         If tbl.Rows.Count > 0 Then
@@ -309,6 +314,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, Query, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(Query, True)
+            Exit Sub
         End Try
 
         If tbl.Rows.Count > 0 Then
@@ -326,6 +332,7 @@ Partial Public Class frmChungit
                 tbl2 = My_SELECT(myCon, Query, WSREC.DBDir)
             Catch ex As Exception
                 ErrLog2(Query, True)
+                Exit Sub
             End Try
             If tbl2.Rows.Count > 0 Then
                 JinCombo.Text = ItInfo.Jinchal & "   " & Trim(tbl2.Rows(0).Item("doctor_myung") & "")
@@ -347,6 +354,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, Query, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(Query, True)
+            Return ""
         End Try
 
         ' An unknown code returns an empty name rather than failing.
@@ -424,6 +432,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, Query, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(Query, True)
+            Exit Sub
         End Try
 
         ' With no facilities, column 18 keeps whatever cell type it had.
@@ -466,6 +475,7 @@ Partial Public Class frmChungit
             tbl = My_SELECT(myCon, Query, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(Query, True)
+            Exit Sub
         End Try
 
         ' teTime is ByRef. The caller's value stays unchanged when no row exists or the stored
