@@ -33,6 +33,7 @@ Partial Public Class frmChungit
             dt = My_SELECT(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Return False
         End Try
 
         If dt.Rows.Count = 0 Then
@@ -104,6 +105,7 @@ Partial Public Class frmChungit
             dt = My_SELECT(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Return False
         End Try
 
         If dt.Rows.Count = 0 Then
@@ -187,6 +189,7 @@ Partial Public Class frmChungit
             dt = My_SELECT(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog("welvaVik", "FrmIb.chojaeSeek()", sql, True)
+            Return "1"
         End Try
 
         If dt.Rows.Count = 0 Then
@@ -278,6 +281,7 @@ Partial Public Class frmChungit
             dt = My_SELECT(myCon, sql, WSREC.DBDir)
         Catch ex As Exception
             ErrLog2(sql, True)
+            Return "0"
         End Try
 
         If dt.Rows.Count = 0 Then
