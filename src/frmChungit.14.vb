@@ -505,6 +505,7 @@ Partial Public Class frmChungit
 
         sBsState.StartPosition = FormStartPosition.CenterParent
         sBsState.ShowDialog()
+        sBsState.Dispose()
     End Sub
 
 End Class
