@@ -253,6 +253,14 @@ Public Class ChungitTests
     End Sub
 
     <Fact>
+    Public Sub ChungIt_SavesTheLinesAmountsAsTyped()
+        Load()
+        SetLine(0, 15, "16777217", 16, "20000001") ' 대불금 and 본인금액
+        Click("btnSave")
+        Assert.Equal("16777217|20000001", Value("SELECT CONCAT_WS('|', ch_etc1, ch_bonkumak) FROM ich WHERE ch_chart = '08200001'"))
+    End Sub
+
+    <Fact>
     Public Sub ChungIt_ADischargeLineDischargesTheStayAndEndsItsConsults()
         db.Execute("INSERT INTO consult (con_chart, con_ibymd, con_endymd, con_end) VALUES ('08200001', @p0, '99991231', '0')", today)
         Load()
@@ -371,6 +379,30 @@ Public Class ChungitTests
         Invoke("btnBSLoad_Click", Nothing, EventArgs.Empty)
         Assert.Equal({"SeekDialog", "SeekDialog", "SeekDialog", "frmChSeparation:hchung", "FrmBsState"}, shown)
     End Sub
+    ' Opens 분리작업 on the given day and clicks one of its buttons.
+    Private Sub Separate(button As String, ymd As String)
+        Using sep As New frmChSeparation With {.sepUsr = user}
+            sep.Show()
+            Application.DoEvents()
+            For Each box In {"txtYear:" & ymd.Substring(0, 4), "txtMonth:" & ymd.Substring(4, 2), "txtDay:" & ymd.Substring(6)}
+                sep.Controls.Find(box.Split(":"c)(0), True).First().Text = box.Split(":"c)(1)
+            Next
+            CType(sep.Controls.Find(button, True).First(), Button).PerformClick()
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChungIt_SeparationCancelLogsTheReopenedLineAndDeleteFlagsOnlyTheRemovedLinesLogs()
+        SeedStay("20240105", "", "0", {"04", "20240105", "20240131", "1"}, {"04", "20240201", "", "0"})
+        db.Execute("INSERT INTO ichlog (ch_auto, ch_itauto, ch_chart, ch_ibymd, ch_startymd, ch_dc) SELECT ch_auto, ch_itauto, ch_chart, ch_ibymd, ch_startymd, '0' FROM ich WHERE ch_chart = '08200001'")
+        Separate("cmdSepCancel", "20240131") ' 분리취소 reopens the line ending on that day
+        Assert.Equal("0:", Value("SELECT CONCAT(ch_gubun, ':', ch_endymd) FROM ichlog WHERE ch_chart = '08200001' AND ch_etc10 = '상한제분리'"))
+        Separate("cmdSepDelete", "20240229") ' 분리삭제 removes the line that the separation started
+        Assert.Equal("20240105:0", Value("SELECT GROUP_CONCAT(CONCAT(ch_startymd, ':', ch_gubun)) FROM ich WHERE ch_chart = '08200001'"))
+        Assert.Equal("20240105:0,20240105:0,20240201:1", Value("SELECT GROUP_CONCAT(CONCAT(ch_startymd, ':', ch_dc) ORDER BY ch_startymd, ch_dc) FROM ichlog WHERE ch_chart = '08200001'"))
+    End Sub
+
     <Fact>
     Public Sub ChungIt_ACompletedStayIsRecordedAndHiddenFromPart0()
         Dim setup153 = WSREC.Setup153
