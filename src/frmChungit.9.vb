@@ -129,7 +129,7 @@ Partial Public Class frmChungit
         End If
     End Sub
 
-    Private Sub txtSteymd_GotFocus(sender As Object, e As EventArgs) Handles txtSteymd.LostFocus
+    Private Sub txtSteymd_LostFocus(sender As Object, e As EventArgs) Handles txtSteymd.LostFocus
         txtSteymd.Text = ""
         txtSteymd.Visible = False
     End Sub
