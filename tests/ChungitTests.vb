@@ -4,7 +4,7 @@ Imports pelnodexModCommon.modCommon
 Imports pelnodexVarSetup.clsVarSetup
 Imports welvaVik
 
-' The inpatient charge entry (issue 11), opened through clsWonmu.ChungItShow as the host opens it. Each test
+' The inpatient charge entry, opened through clsWonmu.ChungItShow as the host opens it. Each test
 ' seeds 진료실 82 (내과82: department 82 of business 01) and chart 08200001 (김청구, insured 04, no stay yet).
 <Collection("Database")>
 Public Class ChungitTests
