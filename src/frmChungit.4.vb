@@ -19,7 +19,7 @@ Partial Public Class frmChungit
         Dim IsItChange As Boolean
         Dim ichR As New pelnodexCalculateStructure.clsCalculateStructure.ichRecord
         Dim UpdateCheck As Boolean
-        Dim TmpSingle As Double
+        Dim bshAuto As Double
         Dim FirstWonmuYoyangki As String = ""
         Dim itMagamChk As String = ""
         Dim ichDuplicateString As String
@@ -619,14 +619,14 @@ changingNext:
                 Catch ex As Exception
                     Call pelnodexModCommon.modCommon.ErrLog2(SQL, True)
                 End Try
-                TmpSingle = bshAutoSeek(itR.Auto, itR.Chart, itR.Ibymd, itR.Ibymd)
+                bshAuto = bshAutoSeek(itR.Auto, itR.Chart, itR.Ibymd, itR.Ibymd)
                 Try
                     SQL = " REPLACE INTO bshlog "
                     SQL = SQL & " ( bsh_logauto, bsh_date, bsh_computer, bsh_auto, bsh_itauto, bsh_chart, bsh_ibymd, bsh_ymd, bsh_bscode, bsh_etc1, bsh_etc2, bsh_etc3, bsh_jinchal, bsh_time, bsh_sayu, "
                     SQL = SQL & " bsh_dc, bsh_indate, bsh_update, bsh_dcdate, bsh_inuser, bsh_upuser, bsh_dcuser, bsh_insign, bsh_upsign, bsh_dcsign, bsh_incert, bsh_upcert, bsh_dccert, "
                     SQL = SQL & " bsh_etc4, bsh_etc5 )"
                     SQL = SQL & " VALUES ( "
-                    SQL = String.Format("{0} NULL, DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '{1}', {2}, {3}, '{4}', '{5}', '{6}', '{7}', '{8}', '{9}', '', ", SQL, pelnodexModCommon.modCommon.COMNAME, TmpSingle, itR.Auto, itR.Chart, itR.Ibymd, itR.Ibymd, SqlText(itR.bsCode), SqlText(itBsReason), SqlText(itBsDetailReason))
+                    SQL = String.Format("{0} NULL, DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '{1}', {2}, {3}, '{4}', '{5}', '{6}', '{7}', '{8}', '{9}', '', ", SQL, pelnodexModCommon.modCommon.COMNAME, bshAuto, itR.Auto, itR.Chart, itR.Ibymd, itR.Ibymd, SqlText(itR.bsCode), SqlText(itBsReason), SqlText(itBsDetailReason))
                     SQL = SQL & " '" & itR.Jinchal & "', '" & Format(Now, "HHmm") & "', '', '0', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '', '', '" & CurrentUser.ID & "', '', '', NULL, NULL, NULL, '', '', "
                     SQL = SQL & " '', '', '' ) "
                     Call pelnodexModCommon.modCommon.My_EXECUTE(pelnodexModCommon.modCommon.myCon, SQL, pelnodexModCommon.modCommon.WSREC.DBDir)
