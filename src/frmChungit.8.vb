@@ -404,7 +404,7 @@ Partial Public Class frmChungit
         ' The list is reloaded for the newly active sheet. Inwon runs for every sheet except sheet
         ' 0.
         shtNo = ItemSheet.ActiveSheetIndex
-        Listgo("", "", CInt(Str(shtNo)), "")
+        Listgo("", "", shtNo, "")
         ItemSheet.ActiveSheet.SetActiveCell(0, 0)
 
         If ItemSheet.ActiveSheetIndex = 0 Then Exit Sub
