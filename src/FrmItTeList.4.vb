@@ -385,7 +385,7 @@ sk3:
                             ' This block reads the raw DataRow values again rather than the
                             ' trimmed locals. An empty discharge date writes a single space, and a
                             ' null one leaves the cell as it is.
-                            SheetJ.Cells(IBSpRow, 3).Value = IIf(IsDBNull(Trim(dr("it_suname"))), "", dr("it_suname"))
+                            SheetJ.Cells(IBSpRow, 3).Value = If(IsDBNull(dr("it_suname")), "", dr("it_suname"))
                             SheetJ.Cells(IBSpRow, 4).Value = Format(myVal(dr("it_ibymd")), "0000-00-00")
                             If IsDBNull(dr("it_teymd")) = False Then
                                 If dr("it_teymd") = "" Then
