@@ -282,7 +282,7 @@ Partial Public Class FrmItTeList
                             ElseIf Trim(Sdate) <= Trim(Eymd) Then
                                 YIlsu = YIlsu + DateDiff("d", Format(myVal(Sdate), "0000-00-00"), Format(myVal(Eymd), "0000-00-00")) + 1
                             End If
-                        ElseIf Trim(Edate) >= Symd Then
+                        ElseIf Trim(Edate) >= Symd And Trim(Sdate) <= Trim(Eymd) Then
                             If Trim(Sdate) <= Trim(Symd) Then
                                 If Trim(Edate) <= Trim(Eymd) Then
                                     YIlsu = YIlsu + DateDiff("d", Format(myVal(Symd), "0000-00-00"), Format(myVal(Edate), "0000-00-00")) + 1
