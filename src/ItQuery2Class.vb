@@ -96,10 +96,10 @@ OR ( it_gubun <> '2' )) "
                 If s_jinchal <> "00" And s_jinchal <> ibRecord.Jinchal Then
                     Continue For
                 End If
-                If ibRecord.Ibymd = rowSymd AndAlso ibRecord.IbTime < stime Then
+                If ibRecord.Ibymd = symd AndAlso ibRecord.IbTime < stime Then
                     Continue For
                 End If
-                If ibRecord.Ibymd = rowEymd AndAlso ibRecord.IbTime > etime Then
+                If ibRecord.Ibymd = eymd AndAlso ibRecord.IbTime > etime Then
                     Continue For
                 End If
 
