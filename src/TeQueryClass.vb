@@ -121,10 +121,10 @@ Public Class TeQueryClass
                 End If
                 ' Time bounds apply only on the edge days. An admission on symd before stime is
                 ' dropped, and so is one on eymd after etime.
-                If ibRecord.Ibymd = rowSymd AndAlso ibRecord.IbTime < stime Then
+                If ibRecord.Ibymd = symd AndAlso ibRecord.IbTime < stime Then
                     Continue For
                 End If
-                If ibRecord.Ibymd = rowEymd AndAlso ibRecord.IbTime > etime Then
+                If ibRecord.Ibymd = eymd AndAlso ibRecord.IbTime > etime Then
                     Continue For
                 End If
                 SaupKihoSeek(ibRecord.Chart, ibRecord.Yuhyung, rowEymd, ibRecord.SaupKiho, ibRecord.SaupMyung)
