@@ -102,6 +102,21 @@ Public Class ItTeListTests
     End Sub
 
     <Fact>
+    Public Sub ItTeList_ListsAStayWhoseNameAndDischargeDateAreNull()
+        db.Execute("UPDATE it SET it_suname = NULL, it_teymd = NULL WHERE it_chart = '97000001'")
+        Dim form = Search()
+        Assert.Equal("97000001|보 험|||2024-01-05|", Rows(Sheet(form, "sprIb"), 0, 1, 2, 3, 4, 5)(0))
+        Assert.Equal("97000001|보 험|||2024-01-05|", Rows(Sheet(form, "sprJae"), 0, 1, 2, 3, 4, 5)(0))
+    End Sub
+
+    <Fact>
+    Public Sub ItTeList_WithoutConvertedPatientsBy진료실ListsAStayBy진료실OfItsWardHistory()
+        db.Execute("UPDATE it SET it_jinchal = '98' WHERE it_chart = '97000001'") ' admitted to 98, moved to 97 (the ward history)
+        Dim form = Search(byDepartment:=True, check:="chkNotDuplicate")
+        Assert.Equal(Listed.Select(Function(r) r & "|97"), Rows(Sheet(form, "sprJae"), 0, 1, 2, 3, 4, 11).Take(3))
+    End Sub
+
+    <Fact>
     Public Sub ItTeList_RefusesAUserWithoutRightsAReversedWardRangeAndAReversedPeriod()
         Using watcher As New DialogWatcher
             Dim form = Search(usr:=New userRecord With {.ID = "hitte", .Name = "조회불가"})
@@ -196,5 +211,23 @@ Public Class ItTeListTests
         Assert.True(IO.File.Exists(path))
         IO.File.Delete(path)
         Assert.True(Find(Of FpSpread)(form, "sprPrint").Sheets(0).Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ItTeList_StatisticsCarryOverAStayDischargedOnTheFirstOnce()
+        ' 97000004 (admission kind it_etc10 not set) leaves on January 1st; 97000002 stays on.
+        db.Execute("INSERT INTO it (it_chart, it_suname, it_sex, it_birthday, it_bscode, it_jinchal, it_ibymd, it_fymd, it_teymd, it_tetime, it_gubun, it_etc10, it_etc15) VALUES
+            ('97000004', '최퇴원', 'M', '19500505', '971010202', '97', '20231215', '20231215', '20240101', '1000', '2', NULL, '')")
+        db.Execute("INSERT INTO bsh (bsh_chart, bsh_ibymd, bsh_ymd, bsh_bscode, bsh_jinchal) VALUES ('97000004', '20231215', '20231215', '971010202', '97')")
+        wonmu.ItTeList(db.Connection, WSREC, user)
+        Application.DoEvents()
+        Dim form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "FrmItTeList")
+        Find(Of TabControl)(form, "tabList").SelectedIndex = 1
+        Find(Of CheckBox)(form, "chk퇴원일수포함").Checked = True
+        Find(Of DateTimePicker)(form, "dtpYm").Value = New Date(2024, 1, 1)
+        Find(Of ComboBox)(form, "cmbWard").Text = "971 97병동"
+        Click(form, "cmdStart")
+        Dim month = Sheet(form, "sprCust")
+        Assert.Equal("2", month.GetText(month.Rows("T1").Index, month.Columns("일반").Index)) ' 전월이월
     End Sub
 End Class
