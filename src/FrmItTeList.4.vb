@@ -24,14 +24,14 @@ Partial Public Class FrmItTeList
         Dim Boho0 As Integer, ILban1 As Integer, Boho2 As Integer, Boho3 As Integer, Jabo1 As Integer
         Dim IbCount As Integer
 
-        Dim JinchalMyung As String
+        Dim Age As String
 
         Dim ChartNo As String = "", gubun As String
 
-        Dim StrJuminno As String, IBYmd As String, TeYmd As String
-        Dim YuhYung As String, Sex As String, Jongbl As String
+        Dim BohoJong As String, IBYmd As String, TeYmd As String
+        Dim YuhYung As String, Sex As String, Birthday As String
         Dim YuhMyung As String = "", BohojongName As String = ""
-        Dim Suname As String, Bscode As String, bsName As String = ""
+        Dim Suname As String, Bscode As String, IbDate As String = ""
 
         Dim SheetI As SheetView, SheetJ As SheetView
         Dim JaeOk As Boolean = False, TeOk As Boolean = False
@@ -142,11 +142,11 @@ Partial Public Class FrmItTeList
                 JaeJinchalMyung = ""
                 JaeOk = False
                 TeOk = False
-                StrJuminno = ""
+                BohoJong = ""
                 Jin0112 = Trim(dr("it_jinchal") & "")
 
 
-                bsName = Trim(dr("it_ibymd") & "")
+                IbDate = Trim(dr("it_ibymd") & "")
                 ChartNo = dr("it_chart") & ""
 
                 KuCodi = Trim(dr("it_etc10") & "")
@@ -159,8 +159,8 @@ Partial Public Class FrmItTeList
                 Dim objbs = BshData.GetModel("bsh_jinchal, bsh_ymd, bsh_bscode ",
                                              $"
                     AND bsh_chart = '{MySqlHelper.EscapeString(ChartNo & "")}' 
-                    AND bsh_ibymd = '{MySqlHelper.EscapeString(Replace(bsName, "-", "") & "")}'
-                    AND bsh_ymd >= '{MySqlHelper.EscapeString(bsName & "")}' AND bsh_ymd <='{MySqlHelper.EscapeString(Eymd & "")}'
+                    AND bsh_ibymd = '{MySqlHelper.EscapeString(Replace(IbDate, "-", "") & "")}'
+                    AND bsh_ymd >= '{MySqlHelper.EscapeString(IbDate & "")}' AND bsh_ymd <='{MySqlHelper.EscapeString(Eymd & "")}'
                     ORDER BY bsh_ymd DESC")
 
 
@@ -202,35 +202,35 @@ sk3:
 
                         IBYmd = dr("it_ibymd") & ""
                         SheetI.Cells(JaeSpRow, 0).Value = ChartNo
-                        bsName = IIf(IsDBNull(dr("it_ibymd")), "", Format(myVal(dr("it_ibymd")), "0000-00-00"))
+                        IbDate = IIf(IsDBNull(dr("it_ibymd")), "", Format(myVal(dr("it_ibymd")), "0000-00-00"))
                         Suname = If(IsDBNull(dr("it_suname")), "", Trim(dr("it_suname")))
                         TeYmd = If(IsDBNull(dr("it_teymd")), "", If(dr("it_teymd") = "", "", Format(myVal(dr("it_teymd")), "0000-00-00")))
                         YuhYung = Trim(dr("ch_yuhyung") & "")
-                        StrJuminno = Trim(dr("ch_etc2") & "")
-                        Jongbl = Trim(dr("it_birthday") & "")
+                        BohoJong = Trim(dr("ch_etc2") & "")
+                        Birthday = Trim(dr("it_birthday") & "")
                         Sex = Trim(dr("it_sex") & "")
                         ' The age uses today's date, not the report range. Only the first three
                         ' characters are converted, with Val.
-                        JinchalMyung = Val(Microsoft.VisualBasic.Left(AgeCalculate(Format(Now, "yyyyMMdd"), Jongbl), 3))
+                        Age = Val(Microsoft.VisualBasic.Left(AgeCalculate(Format(Now, "yyyyMMdd"), Birthday), 3))
                         ' ch_etc2 is kept only for type "05", where it carries the sub-class code
                         ' that is counted below.
                         If YuhYung = "05" Then
-                            StrJuminno = dr("ch_etc2") & ""
+                            BohoJong = dr("ch_etc2") & ""
                         Else
-                            StrJuminno = ""
+                            BohoJong = ""
                         End If
 
                         YuhyungMyung(YuhYung, YuhMyung)
                         SheetI.Cells(JaeSpRow, 1).Value = YuhMyung
                         If YuhYung = "05" Then
-                            If Trim(StrJuminno) <> "" Then
-                                BohoJongMyung(StrJuminno, BohojongName)
+                            If Trim(BohoJong) <> "" Then
+                                BohoJongMyung(BohoJong, BohojongName)
                                 SheetI.Cells(JaeSpRow, 2).Value = BohojongName
 
                                 ' Codes other than 1, 2, 4, 5 and 7 are not counted. Because the
                                 ' discharge and admission blocks repeat this tally, a patient
                                 ' shown on several sheets is counted once per sheet.
-                                Dim bCode As Double = Val(StrJuminno)
+                                Dim bCode As Double = Val(BohoJong)
 
                                 If bCode = "1" Then
                                     Boho0 += 1
@@ -248,11 +248,11 @@ sk3:
                             End If
                         End If
                         SheetI.Cells(JaeSpRow, 3).Value = Suname
-                        SheetI.Cells(JaeSpRow, 4).Value = bsName
+                        SheetI.Cells(JaeSpRow, 4).Value = IbDate
                         ' Both sides are yyyy-MM-dd text, so the text comparison follows date
                         ' order. An 8-digit yyyyMMdd value gets dashes after its 4th and 6th
                         ' digits.
-                        If bsName >= SysDate And bsName <= EysDate Then JaeOk = True
+                        If IbDate >= SysDate And IbDate <= EysDate Then JaeOk = True
                         If chkYuhyungChange.Checked AndAlso Trim(KuCodi) = "2" Then
                             JaeOk = False
                         End If
@@ -282,8 +282,8 @@ sk3:
                         End Select
 
                         SheetI.Cells(JaeSpRow, 6).Text = Sex
-                        SheetI.Cells(JaeSpRow, 7).Text = JinchalMyung
-                        SheetI.Cells(JaeSpRow, 8).Text = Format(myVal(Jongbl), "0000-00-00")
+                        SheetI.Cells(JaeSpRow, 7).Text = Age
+                        SheetI.Cells(JaeSpRow, 8).Text = Format(myVal(Birthday), "0000-00-00")
                         SheetI.Cells(JaeSpRow, 9).Text = JaeJinchalMyung
                         SheetI.Cells(JaeSpRow, 11).Text = Jin0112
                         SheetI.Cells(JaeSpRow, 10).Text = Bscode
@@ -310,9 +310,9 @@ sk3:
                             SheetJ.Cells(TeSpRow, 0).Value = ChartNo
                             SheetJ.Cells(TeSpRow, 1).Value = YuhMyung
                             If YuhYung = "05" Then
-                                If Trim(StrJuminno) <> "" Then
+                                If Trim(BohoJong) <> "" Then
                                     SheetJ.Cells(TeSpRow, 2).Value = BohojongName
-                                    Dim bCode As Double = Val(StrJuminno)
+                                    Dim bCode As Double = Val(BohoJong)
 
                                     If bCode = "1" Then
                                         Boho0 += 1
@@ -330,7 +330,7 @@ sk3:
                                 End If
                             End If
                             SheetJ.Cells(TeSpRow, 3).Value = Suname
-                            SheetJ.Cells(TeSpRow, 4).Value = bsName
+                            SheetJ.Cells(TeSpRow, 4).Value = IbDate
                             SheetJ.Cells(TeSpRow, 5).Value = TeYmd
                             Select Case YuhYung
                                 Case "01", "04"
@@ -348,8 +348,8 @@ sk3:
                             End Select
 
                             SheetJ.Cells(TeSpRow, 6).Value = Sex
-                            SheetJ.Cells(TeSpRow, 7).Value = JinchalMyung
-                            SheetJ.Cells(TeSpRow, 8).Value = Format(myVal(Jongbl), "0000-00-00")
+                            SheetJ.Cells(TeSpRow, 7).Value = Age
+                            SheetJ.Cells(TeSpRow, 8).Value = Format(myVal(Birthday), "0000-00-00")
                             SheetJ.Cells(TeSpRow, 9).Value = JaeJinchalMyung
                             SheetJ.Cells(TeSpRow, 11).Value = Jin0112
                             SheetJ.Cells(TeSpRow, 10).Value = Bscode
@@ -363,9 +363,9 @@ sk3:
                             SheetJ.Cells(IBSpRow, 0).Value = ChartNo
                             SheetJ.Cells(IBSpRow, 1).Value = YuhMyung
                             If YuhYung = "05" Then
-                                If Trim(StrJuminno) <> "" Then
+                                If Trim(BohoJong) <> "" Then
                                     SheetJ.Cells(IBSpRow, 2).Value = BohojongName
-                                    Dim bCode As Double = Val(StrJuminno)
+                                    Dim bCode As Double = Val(BohoJong)
 
                                     If bCode = "1" Then
                                         Boho0 += 1
@@ -410,8 +410,8 @@ sk3:
                             End Select
 
                             SheetJ.Cells(IBSpRow, 6).Value = Sex
-                            SheetJ.Cells(IBSpRow, 7).Value = JinchalMyung
-                            SheetJ.Cells(IBSpRow, 8).Value = Format(myVal(Jongbl), "0000-00-00")
+                            SheetJ.Cells(IBSpRow, 7).Value = Age
+                            SheetJ.Cells(IBSpRow, 8).Value = Format(myVal(Birthday), "0000-00-00")
                             SheetJ.Cells(IBSpRow, 9).Value = JaeJinchalMyung
                             SheetJ.Cells(IBSpRow, 11).Value = Jin0112
                             SheetJ.Cells(IBSpRow, 10).Value = Bscode
