@@ -28,7 +28,7 @@ Partial Public Class FrmItTeList
 
         Dim ChartNo As String = "", gubun As String
 
-        Dim BohoJong As String, IBYmd As String, TeYmd As String
+        Dim BohoJong As String, TeYmd As String
         Dim YuhYung As String, Sex As String, Birthday As String
         Dim YuhMyung As String = "", BohojongName As String = ""
         Dim Suname As String, Bscode As String, IbDate As String = ""
@@ -200,7 +200,6 @@ sk3:
                         ChartNo = dr("it_chart") & ""
 
 
-                        IBYmd = dr("it_ibymd") & ""
                         SheetI.Cells(JaeSpRow, 0).Value = ChartNo
                         IbDate = IIf(IsDBNull(dr("it_ibymd")), "", Format(myVal(dr("it_ibymd")), "0000-00-00"))
                         Suname = If(IsDBNull(dr("it_suname")), "", Trim(dr("it_suname")))
