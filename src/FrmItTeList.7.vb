@@ -30,8 +30,8 @@ Partial Public Class FrmItTeList
         Dim TRow As Integer
         Dim CRow As Integer
         Dim mySangTae As String
-        Dim ChartNoTmp As String
-        Dim PrevChartNo As String
+        Dim ReIbYmd As String
+        Dim PrevReIbYmd As String
 
         Dim IpSaup As String
         Dim IpJinryo As String
@@ -45,7 +45,7 @@ Partial Public Class FrmItTeList
         Dim strJinchal As String
         Dim strBscode As String
         Dim strBonin As String
-        Dim strGubun As String
+        Dim strSex As String
         Dim strBirthday As String
         Dim strAge As String
         Dim strJaizinFirst As String
@@ -66,7 +66,7 @@ Partial Public Class FrmItTeList
         Dim ChSaupNo As String
         Dim ChKihoRate As String = ""
         Dim ChKihoName As String = ""
-        Dim strGisul As String
+        Dim strJongbl As String
         Dim SBs As String
         Dim EBs As String
         Dim Sbscode As String
@@ -256,7 +256,7 @@ Partial Public Class FrmItTeList
                         strBscode = tR.Item("it_bscode")
                         strBonin = tR.Item("it_ibtime")
                         strBirthday = tR.Item("it_birthday")
-                        strGubun = tR.Item("it_sex")
+                        strSex = tR.Item("it_sex")
                         ' Age is calculated as of today, not as of the chosen range. Only the
                         ' first three characters of the result are converted to a number.
                         strAge = Val(Strings.Left(modCommon.AgeCalculate(Format(DateTime.Now, "yyyyMMdd"), strBirthday), 3))
@@ -267,11 +267,11 @@ Partial Public Class FrmItTeList
                         strJaizinFifth = tR.Item("wj_juso")
 
                         ' 이전 차트번호 Keep
-                        ChartNoTmp = Trim(strIbYmd)
+                        ReIbYmd = Trim(strIbYmd)
 
                         ' Reset for each patient so that the first qualifying ich row is always
                         ' written.
-                        PrevChartNo = ""
+                        PrevReIbYmd = ""
 
                         Try
                             strChSQL = " SELECT * FROM ich  "
@@ -321,7 +321,7 @@ Partial Public Class FrmItTeList
                                 strBscode = tR.Item("it_bscode")
                                 strBonin = tR.Item("it_ibtime")
                                 strBirthday = tR.Item("it_birthday")
-                                strGubun = tR.Item("it_sex")
+                                strSex = tR.Item("it_sex")
                                 strAge = Val(Strings.Left(modCommon.AgeCalculate(Format(DateTime.Now, "yyyyMMdd"), strBirthday), 3))
 
                                 ChStartYmd = Trim(chR.Item("ch_startymd") & "")
@@ -345,18 +345,18 @@ Partial Public Class FrmItTeList
 
                                 ChYuhyung = Trim(chR.Item("ch_yuhyung") & "")
                                 ChSaupNo = Trim(chR.Item("ch_saup") & "")
-                                strGisul = Val(Trim(chR.Item("ch_etc2") & ""))
+                                strJongbl = Val(Trim(chR.Item("ch_etc2") & ""))
 
                                 PrePegEndYmd = ""
                                 NowPegYmd = "" '이번 입력된 퇴원계를 입력 후에도 퇴원계로 출력하지 않으면 '
                                 ' 이 값을 초기화 함
 
-                                ChartNoTmp = ReIbwonIl(strChart, strIbYmd, ChStartYmd)
+                                ReIbYmd = ReIbwonIl(strChart, strIbYmd, ChStartYmd)
 
                                 ' Only the first ich row for each ReIbwonIl result is written to
                                 ' the grids. Later rows that give the same value are passed over,
-                                ' because PrevChartNo is only updated once a row has been written.
-                                If Trim(PrevChartNo) <> Trim(ChartNoTmp) Then
+                                ' because PrevReIbYmd is only updated once a row has been written.
+                                If Trim(PrevReIbYmd) <> Trim(ReIbYmd) Then
 
                                     Call SaupKihoSeek(strChart, ChYuhyung, ChStartYmd, ChKihoRate, ChKihoName)
                                     ' The clinic is replaced once more, this time by the value
@@ -376,11 +376,11 @@ Partial Public Class FrmItTeList
                                     strInJaPrintYn = modCommon.jinchalMyungSeek(strJinchal, Symd, "")
 
                                     '입/퇴원일수 max값 Check
-                                    Call IlsuGaesan(strChart, strIbYmd, ChartNoTmp, ChEndYmd, PrePegEndYmd, VanwonIl, Symd, Eymd, keep)
+                                    Call IlsuGaesan(strChart, strIbYmd, ReIbYmd, ChEndYmd, PrePegEndYmd, VanwonIl, Symd, Eymd, keep)
                                     ' The second call passes "03" and a zero keep value, and the
                                     ' result goes into Han. The first call fills VanwonIl and
                                     ' keep.
-                                    Call IlsuGaesan(strChart, strIbYmd, ChartNoTmp, ChEndYmd, "03", Han, Symd, Eymd, 0)
+                                    Call IlsuGaesan(strChart, strIbYmd, ReIbYmd, ChEndYmd, "03", Han, Symd, Eymd, 0)
 
                                     With StayingSheet.ActiveSheet
                                         ' The sheet grows ten rows at a time when the write
@@ -401,10 +401,10 @@ Partial Public Class FrmItTeList
                                                 Bohum += 1
                                             Case "05"
                                                 .Cells(nRow, 1).Value = "급 여"
-                                                ' strGisul holds a Val result, and it is compared
+                                                ' strJongbl holds a Val result, and it is compared
                                                 ' numerically against the case labels. Values not
                                                 ' listed leave column 2 blank.
-                                                Select Case Val(strGisul)
+                                                Select Case Val(strJongbl)
                                                     Case "1"
                                                         .Cells(nRow, 2).Value = "1 종"
                                                     Case "2"
@@ -435,7 +435,7 @@ Partial Public Class FrmItTeList
                                         .Cells(nRow, 4).Value = Format(myVal(strIbYmd), "0000-00-00")
                                         .Cells(nRow, 5).Value = ""
                                         If Trim(strTeYmd) <> "" Then .Cells(nRow, 5).Value = Format(myVal(strTeYmd), "0000-00-00")
-                                        .Cells(nRow, 6).Value = strGubun
+                                        .Cells(nRow, 6).Value = strSex
                                         .Cells(nRow, 7).Value = strAge
                                         .Cells(nRow, 8).Value = Format(myVal(strBirthday), "0000-00-00")
 
@@ -491,7 +491,7 @@ Partial Public Class FrmItTeList
                                                     IBBohum += 1
                                                 Case "05"
                                                     .Cells(CRow, 1).Value = "급 여"
-                                                    Select Case Val(strGisul)
+                                                    Select Case Val(strJongbl)
                                                         Case "1"
                                                             .Cells(CRow, 2).Value = "1 종"
                                                         Case "2"
@@ -521,7 +521,7 @@ Partial Public Class FrmItTeList
                                             .Cells(CRow, 4).Value = Format(myVal(strIbYmd), "0000-00-00")
                                             .Cells(CRow, 5).Value = ""
                                             If Trim(strTeYmd) <> "" Then .Cells(CRow, 5).Value = Format(myVal(strTeYmd), "0000-00-00")
-                                            .Cells(CRow, 6).Value = strGubun
+                                            .Cells(CRow, 6).Value = strSex
                                             .Cells(CRow, 7).Value = strAge
                                             .Cells(CRow, 8).Value = Format(myVal(strBirthday), "0000-00-00")
                                             .Cells(CRow, 9).Value = Trim(strInJaPrintYn)
@@ -547,7 +547,7 @@ Partial Public Class FrmItTeList
                                                     TeBohum += 1
                                                 Case "05"
                                                     .Cells(TRow, 1).Value = "급 여"
-                                                    Select Case Val(strGisul)
+                                                    Select Case Val(strJongbl)
                                                         Case "1"
                                                             .Cells(TRow, 2).Value = "1 종"
                                                         Case "2"
@@ -578,7 +578,7 @@ Partial Public Class FrmItTeList
                                             .Cells(TRow, 4).Value = Format(myVal(strIbYmd), "0000-00-00")
                                             .Cells(TRow, 5).Value = ""
                                             If Trim(strTeYmd) <> "" Then .Cells(TRow, 5).Value = Format(myVal(strTeYmd), "0000-00-00")
-                                            .Cells(TRow, 6).Value = strGubun
+                                            .Cells(TRow, 6).Value = strSex
                                             .Cells(TRow, 7).Value = strAge
                                             .Cells(TRow, 8).Value = Format(myVal(strBirthday), "0000-00-00")
                                             .Cells(TRow, 9).Value = Trim(strInJaPrintYn)
@@ -590,7 +590,7 @@ Partial Public Class FrmItTeList
                                     End With
                                     ' Set only after all three sheets have been handled for this
                                     ' row, so the same key is not written twice.
-                                    PrevChartNo = Trim(ChartNoTmp)
+                                    PrevReIbYmd = Trim(ReIbYmd)
                                 End If
                             Next
                         End If
