@@ -15,12 +15,9 @@ Partial Public Class FrmItTeList
 
     Private Function IbwonList() As Boolean
 
-        Dim strWhere As String
 
         Dim strSQL As String = ""
         Dim RecordSet As DataTable = Nothing
-        Dim strTeSQL As String
-        Dim TeRecordSet As DataTable = Nothing
         Dim strChSQL As String = ""
         Dim ChRecordSet As DataTable = Nothing
 
@@ -36,7 +33,6 @@ Partial Public Class FrmItTeList
         Dim IpSaup As String
         Dim IpJinryo As String
 
-        Dim strID As String
         Dim strChart As String
         Dim strIbYmd As String
         Dim strTeYmd As String
@@ -56,12 +52,9 @@ Partial Public Class FrmItTeList
 
         Dim VanwonIl As Single
 
-        Dim FromYmd As String
-        Dim ToYmd As String
 
         Dim ChStartYmd As String
         Dim ChEndYmd As String
-        Dim ChGubun As String
         Dim ChYuhyung As String
         Dim ChSaupNo As String
         Dim ChKihoRate As String = ""
@@ -69,24 +62,12 @@ Partial Public Class FrmItTeList
         Dim strJongbl As String
         Dim SBs As String
         Dim EBs As String
-        Dim Sbscode As String
         Dim PrePegEndYmd As String
         Dim NowPegYmd As String
 
-        Dim Bon As Double
         Dim Han As Single
         Dim keep As Single
 
-        Dim SBonin As String
-        Dim SJaheck As String
-        Dim SSaes As String
-        Dim SJuin As String
-        Dim SBirth As String
-        Dim SJohap As String
-        Dim SAge As String
-        Dim SGuk As String
-        Dim SPaySik As String
-        Dim SDay As Double
 
         Dim SDone As Boolean
         Dim TDone As Boolean
