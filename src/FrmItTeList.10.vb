@@ -189,12 +189,12 @@ Partial Public Class FrmItTeList
     Private Function ibwonCountStart() As Boolean
         Dim Ym As String = Format(dtpYm.Value, "yyyyMMdd")
         ' Holds the selected month itself as yyyyMM.
-        Dim prevYm As String = Strings.Left(Ym, 6)
+        Dim thisYm As String = Strings.Left(Ym, 6)
         ' Holds the month before the selected one as yyyyMM. Val and the "0000-00-00" format turn
         ' yyyyMMdd into a parsable date, and January rolls back to December of the year before.
-        Dim nextMonthDate As String = Format(DateAdd("m", -1, Format(Val(Ym), "0000-00-00")), "yyyyMM")
+        Dim prevMonthYm As String = Format(DateAdd("m", -1, Format(Val(Ym), "0000-00-00")), "yyyyMM")
         ' Holds the same month one year earlier, as yyyyMM.
-        Dim nextYearDate As String = Format(DateAdd("yyyy", -1, Format(Val(Ym), "0000-00-00")), "yyyyMM")
+        Dim prevYearYm As String = Format(DateAdd("yyyy", -1, Format(Val(Ym), "0000-00-00")), "yyyyMM")
 
         Dim jh As New ibwonCountRecord
         jh.Initialize()
@@ -209,13 +209,13 @@ Partial Public Class FrmItTeList
         Dim bshDs As DataSet = bshDataSetSetting()
         ' Only the first three characters of the ward text are used, matching the three-character
         ' ward comparison in bshWardCheck.
-        Dim nowYm As String = Strings.Left(cmbWard.Text, 3)
+        Dim Ward As String = Strings.Left(cmbWard.Text, 3)
 
         Call ibwonCountClear()
 
-        jh = ibwonMonthCount(prevYm, bsDs, bshDs, nowYm)
-        prevIbRec = ibwonMonthCount(nextMonthDate, bsDs, bshDs, nowYm)
-        yearIbRec = ibwonMonthCount(nextYearDate, bsDs, bshDs, nowYm)
+        jh = ibwonMonthCount(thisYm, bsDs, bshDs, Ward)
+        prevIbRec = ibwonMonthCount(prevMonthYm, bsDs, bshDs, Ward)
+        yearIbRec = ibwonMonthCount(prevYearYm, bsDs, bshDs, Ward)
 
         ' Percent change of total patient-days against the compared month, e.g. 1,100 against
         ' 1,000 gives 10. Zero is returned when the compared month has no patient-days, so there
