@@ -27,7 +27,6 @@ Friend Class ItQueryClass
     ''' adds an AND clause only when its criterion is set.
     ''' </summary>
     Sub SetSql()
-        ''#7740 담당의 기간 체크로 수정
         sql = String.Format("
 SELECT DISTINCT it_auto, it_chart, ch_yuhyung, it_fymd, it_ibymd, ch_saup, 
         it_jinchal, it_ibtime, ch_etc2, it_suname, it_bscode, it_teymd, 
@@ -59,7 +58,6 @@ AND it_chart = wj_chart ", FrmRenraTia.bohojaQuery("it_chart", "bohodata"), peln
             sql += String.Format(" 
 AND it_ibymd >= '{0}' AND it_ibymd <= '{1}' ", EscapeSql(symd), EscapeSql(eymd))
         Else
-            ''#7740 담당의 기간 체크로 수정
             sql += String.Format("
 AND (( ch_gubun = '0' AND ch_startymd <= '{0}' ) 
     OR ( ch_gubun = '1' AND ch_startymd <= '{1}' AND ch_endymd >= '{2}' )
