@@ -3,7 +3,7 @@ Imports pelnodexModCommon.modCommon
 Imports pelnodexVarSetup.clsVarSetup
 Imports welvaVik
 
-' The admission/discharge list (issue 13), opened through clsWonmu.ItTeList as the host opens it. Each test
+' The admission/discharge list, opened through clsWonmu.ItTeList as the host opens it. Each test
 ' seeds business and 진료실 97 (doctor 97 내과97), ward 971 with room 0101 of two beds, and three stays in
 ' January 2024: 97000001 insured (04) from the 5th on, 97000002 general (06) from 2023-12-20 to the 10th,
 ' 97000003 aided (05, 1 종) from the 15th to the 20th, who died.
