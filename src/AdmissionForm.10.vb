@@ -138,6 +138,7 @@ Partial Public Class AdmissionForm
         Dim c = New frmChSeparation With {.sepUsr = CurrentUser}
         c.StartPosition = FormStartPosition.CenterParent
         c.ShowDialog()
+        c.Dispose()
     End Sub
 
     Private Sub JinchalAdd(Ymd As String)
