@@ -1233,14 +1233,14 @@ Module modWonmu
                 If Trim(bKey) <> Trim(preIsp) Then
                     If preIsp <> "" Then
                         mLen = Len(mySql)
-                        ' Drops the trailing comma or space before closing the list.
+                        ' Drops the trailing comma before closing the list.
                         mySql = Mid(mySql, 1, mLen - 1) & " )  "
                     End If
 
                     If bKey = "PRIMARY" Then cKey = "  KEY " Else cKey = ""
 
                     If bKey <> "PRIMARY" Then
-                        mySql = mySql & ", KEY " & bKey & " ( " & pKey & ", "
+                        mySql = mySql & ", KEY " & bKey & " ( " & pKey & ","
                     Else
                         mySql = mySql & " (" & bKey & cKey & " ( " & pKey & ","
                     End If
