@@ -129,6 +129,14 @@ Public Class AdmissionTests
     End Sub
 
     <Fact>
+    Public Sub Load_OnADayWithoutAnActiveDoctorOpensTheScreen()
+        db.Execute("UPDATE cs2002.doctor SET doctor_jungji = '20000102' WHERE doctor_code = '81'")
+        Open()
+        Assert.Equal(" ☆ 미 입원중인 환자입니다.!!", C(Of Control)("lblIb").Text)
+        Assert.Equal("2 외  래", C(Of Control)("cmbIB").Text) ' the load ran to its end
+    End Sub
+
+    <Fact>
     Public Sub Save_RegistersTheAdmissionWithItsPeriodBedAndLogs()
         db.Execute("INSERT INTO cs2002.setup (su_kwamok, su_no, su_value) VALUES ('00', '217', '2')") ' the CAPS safety interface
         Open()
@@ -207,6 +215,18 @@ Public Class AdmissionTests
         Open()
         Assert.Equal(" ☆ 퇴원완료된 환자입니다.!!", C(Of Control)("lblIb").Text)
         Assert.Equal($"{D(0)}|2.퇴원|10:30|7", Row("sprChung", 0, "진료마감", "구분", "퇴원시간", "투약일수"))
+    End Sub
+
+    <Fact>
+    Public Sub Discharge_OfAStayWithOnlyAConsultPeriodWritesTheDischargeSlip()
+        Stay(D(3), sets:="ch_jabo = '1'")
+        Open()
+        With Sheet("sprChung")
+            .Cells(0, 2).Value = D(0) : .Cells(0, 3).Value = "2.퇴원" : .Cells(0, 4).Value = "10:30"
+        End With
+        Click("cmdSave")
+        Assert.Equal("", C(Of Control)("txtChart").Text)
+        Assert.Equal("2|0||", Value("SELECT CONCAT_WS('|', jsd_gubun, jsd_chk, jsd_yuhyung, jsd_kwamok) FROM cs2002.jsd WHERE jsd_chart = @p0 AND jsd_ymd = @p1", Chart, D(0)))
     End Sub
 
     <Fact>
@@ -294,6 +314,24 @@ Public Class AdmissionTests
                      Find(Of CheckBox)(dlg, "optBedReason0").Checked = True
                      Find(Of Button)(dlg, "cmdOk").PerformClick()
                      dlg.BeginInvoke(Sub() Find(Of Button)(dlg, "cmdClose").PerformClick())
+                 End Sub)
+        Click("cmdSave")
+        Assert.Equal({"사유를 기재하여야 합니다.!!", "자동차보험환자가 2019년 7월 1일부터 2,3인실에 입원하는 경우 2,3인실 입원 사유를 선택하여야합니다.!!"}, watcher.Messages)
+        Assert.Equal("0", Value("SELECT COUNT(*) FROM cs2002.it WHERE it_chart = @p0", Chart))
+    End Sub
+
+    <Fact>
+    Public Sub BedReason_ClosedAfterARefusedOkKeepsTheAdmissionUnsaved()
+        db.Execute("UPDATE cs2002.bh SET bh_yuhyung = '07' WHERE bh_chart = @p0", Chart)
+        db.Execute("INSERT INTO cs2002.bs (bs_dong, bs_sil, bs_bed, bs_gubun, bs_symd, bs_eymd) VALUES ('081', '0101', '2', '2', '20000101', '')")
+        WKSREC(1).kSetup10 = "M"
+        Open()
+        C(Of Control)("txtLBs").Text = "081" : C(Of Control)("txtMBs").Text = "0101" : C(Of Control)("txtSBs").Text = "01"
+        OnDialog(Sub(dlg)
+                     If Not TypeOf dlg Is frmBedReason Then dlg.Close() : Return
+                     Find(Of CheckBox)(dlg, "optBedReason0").Checked = True
+                     Find(Of Button)(dlg, "cmdOk").PerformClick()
+                     dlg.BeginInvoke(Sub() dlg.Close())
                  End Sub)
         Click("cmdSave")
         Assert.Equal({"사유를 기재하여야 합니다.!!", "자동차보험환자가 2019년 7월 1일부터 2,3인실에 입원하는 경우 2,3인실 입원 사유를 선택하여야합니다.!!"}, watcher.Messages)
