@@ -281,7 +281,7 @@ Partial Public Class AdmissionForm
 
         Dim Combo1 As New FarPoint.Win.Spread.CellType.ComboBoxCellType()
 
-        Dim strChart As String = Trim(CType(txtChart, TextBox).Text)
+        Dim strChart As String = Trim(txtChart.Text)
 
         Dim strSijak As String
         With sprChung.ActiveSheet
@@ -347,7 +347,7 @@ Partial Public Class AdmissionForm
 
         Dim Combo1 As New FarPoint.Win.Spread.CellType.ComboBoxCellType()
 
-        Dim strChart As String = Trim(CType(txtChart, TextBox).Text)
+        Dim strChart As String = Trim(txtChart.Text)
 
         ' Without a chart number there is no history to list.
         If Trim(strChart) = "" Then Exit Sub
@@ -393,39 +393,39 @@ Partial Public Class AdmissionForm
 
     Public Sub Clear()
 
-        With CType(txtChart, TextBox)
+        With txtChart
             .Text = ""
             .ReadOnly = False
         End With
         dtpYmd.Text = Format(Date.Now, "yyyy-MM-dd")
         IbDateInput.Text = Format(Date.Now, "yyyy-MM-dd")
-        CType(txtTime1, TextBox).Text = ""
-        CType(txtTime2, TextBox).Text = ""
-        CType(txtName, TextBox).Text = ""
-        CType(txtName, TextBox).BackColor = Color.White
+        txtTime1.Text = ""
+        txtTime2.Text = ""
+        txtName.Text = ""
+        txtName.BackColor = Color.White
         mskJumin.Text = "       -        "
         cmbJin.Text = ""
-        CType(cmbJin, Control).Enabled = True
-        CType(txtPiboname, TextBox).Text = ""
-        CType(txtTel, TextBox).Text = ""
-        CType(txtJuso, TextBox).Text = ""
+        cmbJin.Enabled = True
+        txtPiboname.Text = ""
+        txtTel.Text = ""
+        txtJuso.Text = ""
         With sprBohoja.Sheets(0)
             ' Dropping to zero rows first discards old content, so the sheet restarts with ten
             ' blank rows.
             .RowCount = 0
             .RowCount = 10
         End With
-        CType(txtChamgo, TextBox).Text = ""
-        CType(txtItChamgo, TextBox).Text = ""
+        txtChamgo.Text = ""
+        txtItChamgo.Text = ""
         cmbSjGubun.Text = ""
-        CType(txtIlsu, TextBox).Text = ""
-        CType(txtJungIlsu, TextBox).Text = ""
-        CType(txtLBs, TextBox).Text = ""
-        CType(txtLBs, TextBox).ReadOnly = False
-        CType(txtMBs, TextBox).Text = ""
-        CType(txtMBs, TextBox).ReadOnly = False
-        CType(txtSBs, TextBox).Text = ""
-        CType(txtSBs, TextBox).ReadOnly = False
+        txtIlsu.Text = ""
+        txtJungIlsu.Text = ""
+        txtLBs.Text = ""
+        txtLBs.ReadOnly = False
+        txtMBs.Text = ""
+        txtMBs.ReadOnly = False
+        txtSBs.Text = ""
+        txtSBs.ReadOnly = False
         cmbChojae.Text = ""
         cmbDo.Text = ""
         cmbIB.Text = ""
@@ -434,14 +434,14 @@ Partial Public Class AdmissionForm
         TeYuhyungComboBox.Text = ""
         cmbAfterPlace.Text = ""
         chkDeath.Checked = False
-        CType(txtCha, TextBox).Text = ""
-        CType(txtSik, TextBox).Text = ""
-        CType(txtSik1, TextBox).Text = ""
-        CType(txtDrg, TextBox).Text = ""
+        txtCha.Text = ""
+        txtSik.Text = ""
+        txtSik1.Text = ""
+        txtDrg.Text = ""
         cmbGongsang.Text = ""
         cmbGroup.Text = ""
         cmbSangGubun.Text = ""
-        CType(txtPrevKumak, TextBox).Text = ""
+        txtPrevKumak.Text = ""
         cmbDayIndex.Text = ""
         cmbTermIndex.Text = ""
         cmbIndex.Text = ""
@@ -452,11 +452,11 @@ Partial Public Class AdmissionForm
         chkSanjae.Checked = False
         LtcDrgCheckBox.Checked = False
         chkDuty.Checked = False
-        CType(cmdSunap, Control).Enabled = True
-        CType(cmdSave, Control).Enabled = True
-        CType(cmdDelete, Control).Enabled = True
-        CType(cmdBsh, Control).Enabled = False
-        CType(cmdBs, Control).Enabled = False
+        cmdSunap.Enabled = True
+        cmdSave.Enabled = True
+        cmdDelete.Enabled = True
+        cmdBsh.Enabled = False
+        cmdBs.Enabled = False
         lblIb.Text = ""
 
         With sprChung.ActiveSheet
@@ -479,14 +479,14 @@ Partial Public Class AdmissionForm
         End With
 
         ' The payment total starts at 0 rather than empty.
-        CType(txtSunap, TextBox).Text = 0
+        txtSunap.Text = 0
 
         dtpWFirstYmd.Text = ""
-        CType(WYoyangkihoTextBox, TextBox).Text = ""
+        WYoyangkihoTextBox.Text = ""
 
-        CType(EtcGroupPanel, Control).Visible = False
+        EtcGroupPanel.Visible = False
         chkHighRisk.Checked = False
-        CType(txtPrevIlsu, TextBox).Text = "0"
+        txtPrevIlsu.Text = "0"
         cmbIntroducer.Text = ""
         cmbResult.EditValue = Nothing
 
