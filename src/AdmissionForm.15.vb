@@ -360,13 +360,11 @@ Partial Public Class AdmissionForm
 
     Private Sub SECOMInterface(titR As pelnodexCalculateStructure.clsCalculateStructure.itRecord, nowStatus As Boolean)
         Dim dongName As String
-        Dim o_name As String
         Dim cardNo As String
         Dim SQL As String
 
         ' orgname is the name looked up for the first three characters of bsCode, the ward part.
         dongName = bsBaseNameSeek("0", Strings.Left(titR.bsCode, 3))
-        o_name = dongName
         ' Chart 12345 gives card number "1000012345".
         cardNo = "10000" & titR.Chart
 
@@ -377,7 +375,7 @@ Partial Public Class AdmissionForm
         SQL = SQL & " VALUES ( "
         SQL = SQL & " '" & EscapeSqlValue(titR.Chart) & "', '" & EscapeSqlValue(titR.Suname) & "', '" & EscapeSqlValue(cardNo) & "', '" & EscapeSqlValue(titR.Tel) & "', '" & EscapeSqlValue(titR.hpTel) & "', "
         ' validdate is empty while nowStatus is True, otherwise it is Teymd.
-        SQL = SQL & " '" & EscapeSqlValue(o_name) & "', '" & If(nowStatus, "", EscapeSqlValue(titR.Teymd)) & "' ) "
+        SQL = SQL & " '" & EscapeSqlValue(dongName) & "', '" & If(nowStatus, "", EscapeSqlValue(titR.Teymd)) & "' ) "
         My_EXECUTE(myCon, SQL, WSREC.DBDir)
     End Sub
 
