@@ -77,7 +77,7 @@ Partial Public Class AdmissionForm
                     ' "2024-02-30", which IsDate rejects.
                     If Not IsDate(Format(myVal(strToym), "0000-00-00")) Then
                         Msg((i + 1) & "번째 줄의 진료시작일 입력이 잘 못되었습니다.!!!")
-                        .SetActiveCell(i, 1)
+                        .SetActiveCell(i, .Columns("진료시작").Index)
                         Me.Focus()
                         Exit Function
                     End If
@@ -188,7 +188,7 @@ Partial Public Class AdmissionForm
                     ' An advance is allowed only for types 04 and 05.
                     If Money > 0 AndAlso (Trim(strJong) <> "05" And Trim(strJong) <> "04") Then
                         Msg((i + 1) & "번째 줄의 대불금은 보험 또는 의료급여인 환자만 입력합니다.!!!")
-                        .SetActiveCell(i, 15)
+                        .SetActiveCell(i, .Columns("대불금").Index)
                         Me.Focus()
                         Exit Function
                     End If
