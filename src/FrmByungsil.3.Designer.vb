@@ -1,4 +1,0 @@
-Partial Class FrmByungsil
-    Inherits DevComponents.DotNetBar.OfficeForm
-
-End Class
