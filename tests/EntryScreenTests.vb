@@ -3,7 +3,7 @@ Imports pelnodexModCommon.modCommon
 Imports pelnodexVarSetup.clsVarSetup
 Imports welvaVik
 
-' The entry screens that hand a choice back to their caller (issue 8), opened through clsWonmu as the host
+' The entry screens that hand a choice back to their caller, opened through clsWonmu as the host
 ' opens them: ward 962 with room 0101 of two beds, where 96200001 lies in bed 01 since yesterday.
 <Collection("Database")>
 Public Class EntryScreenTests

@@ -3,7 +3,7 @@ Imports pelnodexModCommon.modCommon
 Imports pelnodexVarSetup.clsVarSetup
 Imports welvaVik
 
-' The ward statistics and the smaller screens (issue 19), each opened through its clsWonmu entry as the
+' The ward statistics and the smaller screens, each opened through its clsWonmu entry as the
 ' host opens it. Each test seeds ward 961 of station 96, with room 0101 of two beds (2인실) and room 0102
 ' of one (1인실), and two inpatients in room 0101: 96100001 from two days ago until today, and 96100002
 ' from yesterday on.
