@@ -30,9 +30,9 @@ Partial Public Class FrmItTeList
             ' Checked gives the compact layout, in which departments pack tightly and empty ones
             ' are dropped. Unchecked gives a fixed block of four rows per combo item.
             If (chkNotDuplicate.Checked = True) Then
-                ' xx is the next free row of sprSum. It starts at 0 and moves down by exactly the
+                ' sumRow is the next free row of sprSum. It starts at 0 and moves down by exactly the
                 ' number of rows each block used, so the blocks sit back to back.
-                Dim xx As Integer
+                Dim sumRow As Integer
                 ' The loop stops at Count - 2, so the last combo item is never counted, which
                 ' matches the row count set above.
                 For i = 0 To cmbGubun.Items.Count - 2
@@ -123,74 +123,74 @@ Partial Public Class FrmItTeList
                         ' total row. The department name goes on the first row of the block.
                         If Su1 <> 0 And Su2 <> 0 And Su3 <> 0 Then
                             With sprSum.Sheets(0)
-                                .Rows.Get(xx).Height = 29
+                                .Rows.Get(sumRow).Height = 29
                                 ' Department names longer than ten characters get a 9-point gulim
                                 ' font in the row header. Shorter ones keep the sheet's default
                                 ' font.
                                 If Len(cmbGubun.Items(i)) > 10 Then
-                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 Else
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 End If
-                                .Cells(xx, 0).Value = "입원환자"
+                                .Cells(sumRow, 0).Value = "입원환자"
                                 ' Columns 1 to 6 hold 보 험, 급 여, 일 반, 자 보, 산 재 and 보100 in that
                                 ' order, and column 7 holds their sum. Every block in both layouts
                                 ' writes the same column order.
-                                .Cells(xx, 1).Value = c_Bo
-                                .Cells(xx, 2).Value = c_Eup
-                                .Cells(xx, 3).Value = c_Il
-                                .Cells(xx, 4).Value = c_ZaBo
-                                .Cells(xx, 5).Value = c_San
-                                .Cells(xx, 6).Value = c_Bo100
-                                .Cells(xx, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
+                                .Cells(sumRow, 1).Value = c_Bo
+                                .Cells(sumRow, 2).Value = c_Eup
+                                .Cells(sumRow, 3).Value = c_Il
+                                .Cells(sumRow, 4).Value = c_ZaBo
+                                .Cells(sumRow, 5).Value = c_San
+                                .Cells(sumRow, 6).Value = c_Bo100
+                                .Cells(sumRow, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
 
-                                .Rows.Get(xx + 1).Height = 29
+                                .Rows.Get(sumRow + 1).Height = 29
                                 ' Continuation rows get a header of two spaces, so only the first
                                 ' row of a block shows the department name.
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
-                                .Cells(xx + 1, 0).Value = "재원환자"
-                                .Cells(xx + 1, 1).Value = T_Bo
-                                .Cells(xx + 1, 2).Value = T_Eup
-                                .Cells(xx + 1, 3).Value = T_Il
-                                .Cells(xx + 1, 4).Value = T_ZaBo
-                                .Cells(xx + 1, 5).Value = T_San
-                                .Cells(xx + 1, 6).Value = T_Bo100
-                                .Cells(xx + 1, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
+                                .Cells(sumRow + 1, 0).Value = "재원환자"
+                                .Cells(sumRow + 1, 1).Value = T_Bo
+                                .Cells(sumRow + 1, 2).Value = T_Eup
+                                .Cells(sumRow + 1, 3).Value = T_Il
+                                .Cells(sumRow + 1, 4).Value = T_ZaBo
+                                .Cells(sumRow + 1, 5).Value = T_San
+                                .Cells(sumRow + 1, 6).Value = T_Bo100
+                                .Cells(sumRow + 1, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
 
-                                .Rows.Get(xx + 2).Height = 29
-                                .RowHeader.Cells(xx + 2, 0).Value = "  "
-                                .Cells(xx + 2, 0).Value = "퇴원환자"
-                                .Cells(xx + 2, 1).Value = J_Bo
-                                .Cells(xx + 2, 2).Value = J_Eup
-                                .Cells(xx + 2, 3).Value = J_Il
-                                .Cells(xx + 2, 4).Value = J_ZaBo
-                                .Cells(xx + 2, 5).Value = J_San
-                                .Cells(xx + 2, 6).Value = J_Bo100
-                                .Cells(xx + 2, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
+                                .Rows.Get(sumRow + 2).Height = 29
+                                .RowHeader.Cells(sumRow + 2, 0).Value = "  "
+                                .Cells(sumRow + 2, 0).Value = "퇴원환자"
+                                .Cells(sumRow + 2, 1).Value = J_Bo
+                                .Cells(sumRow + 2, 2).Value = J_Eup
+                                .Cells(sumRow + 2, 3).Value = J_Il
+                                .Cells(sumRow + 2, 4).Value = J_ZaBo
+                                .Cells(sumRow + 2, 5).Value = J_San
+                                .Cells(sumRow + 2, 6).Value = J_Bo100
+                                .Cells(sumRow + 2, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
 
-                                .Rows.Get(xx + 3).Height = 29
-                                .RowHeader.Cells(xx + 3, 0).Value = "  "
+                                .Rows.Get(sumRow + 3).Height = 29
+                                .RowHeader.Cells(sumRow + 3, 0).Value = "  "
                                 If chkNotDuplicate.Checked = True Then
-                                    .Cells(xx + 3, 0).Value = "현재원계"
+                                    .Cells(sumRow + 3, 0).Value = "현재원계"
                                 Else
-                                    .Cells(xx + 3, 0).Value = "계"
+                                    .Cells(sumRow + 3, 0).Value = "계"
                                 End If
                                 ' Current stay per insurance type is staying minus discharged,
                                 ' read back from the two rows just written. For example, 5 staying
                                 ' and 2 discharged under 보 험 give 3.
-                                .Cells(xx + 3, 1).Value = Val(.Cells(xx + 1, 1).Value) - Val(.Cells(xx + 2, 1).Value)
-                                .Cells(xx + 3, 2).Value = Val(.Cells(xx + 1, 2).Value) - Val(.Cells(xx + 2, 2).Value)
-                                .Cells(xx + 3, 3).Value = Val(.Cells(xx + 1, 3).Value) - Val(.Cells(xx + 2, 3).Value)
-                                .Cells(xx + 3, 4).Value = Val(.Cells(xx + 1, 4).Value) - Val(.Cells(xx + 2, 4).Value)
-                                .Cells(xx + 3, 5).Value = Val(.Cells(xx + 1, 5).Value) - Val(.Cells(xx + 2, 5).Value)
-                                .Cells(xx + 3, 6).Value = Val(.Cells(xx + 1, 6).Value) - Val(.Cells(xx + 2, 6).Value)
-                                .Cells(xx + 3, 7).Value = Val(.Cells(xx + 1, 7).Value) - Val(.Cells(xx + 2, 7).Value)
+                                .Cells(sumRow + 3, 1).Value = Val(.Cells(sumRow + 1, 1).Value) - Val(.Cells(sumRow + 2, 1).Value)
+                                .Cells(sumRow + 3, 2).Value = Val(.Cells(sumRow + 1, 2).Value) - Val(.Cells(sumRow + 2, 2).Value)
+                                .Cells(sumRow + 3, 3).Value = Val(.Cells(sumRow + 1, 3).Value) - Val(.Cells(sumRow + 2, 3).Value)
+                                .Cells(sumRow + 3, 4).Value = Val(.Cells(sumRow + 1, 4).Value) - Val(.Cells(sumRow + 2, 4).Value)
+                                .Cells(sumRow + 3, 5).Value = Val(.Cells(sumRow + 1, 5).Value) - Val(.Cells(sumRow + 2, 5).Value)
+                                .Cells(sumRow + 3, 6).Value = Val(.Cells(sumRow + 1, 6).Value) - Val(.Cells(sumRow + 2, 6).Value)
+                                .Cells(sumRow + 3, 7).Value = Val(.Cells(sumRow + 1, 7).Value) - Val(.Cells(sumRow + 2, 7).Value)
                                 ' A light orange background from column 1 to the last column marks
                                 ' the total row. Column 0 keeps the label's default colour.
-                                .Cells(xx + 3, 1, xx + 3, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                .Cells(sumRow + 3, 1, sumRow + 3, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
 
-                                xx += 4
+                                sumRow += 4
                                 ' DoEvents processes pending window messages so the sheet repaints
                                 ' between departments. Any queued event handler on this form can
                                 ' also run at this point.
@@ -198,263 +198,263 @@ Partial Public Class FrmItTeList
                             End With
                         ElseIf Su1 <> 0 And Su2 <> 0 And Su3 = 0 Then
                             With sprSum.Sheets(0)
-                                .Rows.Get(xx).Height = 29
+                                .Rows.Get(sumRow).Height = 29
                                 If Len(cmbGubun.Items(i)) > 10 Then
-                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 Else
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 End If
-                                .Cells(xx, 0).Value = "입원환자"
-                                .Cells(xx, 1).Value = c_Bo
-                                .Cells(xx, 2).Value = c_Eup
-                                .Cells(xx, 3).Value = c_Il
-                                .Cells(xx, 4).Value = c_ZaBo
-                                .Cells(xx, 5).Value = c_San
-                                .Cells(xx, 6).Value = c_Bo100
-                                .Cells(xx, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
+                                .Cells(sumRow, 0).Value = "입원환자"
+                                .Cells(sumRow, 1).Value = c_Bo
+                                .Cells(sumRow, 2).Value = c_Eup
+                                .Cells(sumRow, 3).Value = c_Il
+                                .Cells(sumRow, 4).Value = c_ZaBo
+                                .Cells(sumRow, 5).Value = c_San
+                                .Cells(sumRow, 6).Value = c_Bo100
+                                .Cells(sumRow, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
 
-                                .Rows.Get(xx + 1).Height = 29
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
-                                .Cells(xx + 1, 0).Value = "재원환자"
-                                .Cells(xx + 1, 1).Value = T_Bo
-                                .Cells(xx + 1, 2).Value = T_Eup
-                                .Cells(xx + 1, 3).Value = T_Il
-                                .Cells(xx + 1, 4).Value = T_ZaBo
-                                .Cells(xx + 1, 5).Value = T_San
-                                .Cells(xx + 1, 6).Value = T_Bo100
-                                .Cells(xx + 1, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
+                                .Rows.Get(sumRow + 1).Height = 29
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
+                                .Cells(sumRow + 1, 0).Value = "재원환자"
+                                .Cells(sumRow + 1, 1).Value = T_Bo
+                                .Cells(sumRow + 1, 2).Value = T_Eup
+                                .Cells(sumRow + 1, 3).Value = T_Il
+                                .Cells(sumRow + 1, 4).Value = T_ZaBo
+                                .Cells(sumRow + 1, 5).Value = T_San
+                                .Cells(sumRow + 1, 6).Value = T_Bo100
+                                .Cells(sumRow + 1, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
 
 
-                                .Rows.Get(xx + 2).Height = 29
-                                .RowHeader.Cells(xx + 2, 0).Value = "  "
+                                .Rows.Get(sumRow + 2).Height = 29
+                                .RowHeader.Cells(sumRow + 2, 0).Value = "  "
                                 If chkNotDuplicate.Checked = True Then
-                                    .Cells(xx + 2, 0).Value = "현재원계"
+                                    .Cells(sumRow + 2, 0).Value = "현재원계"
                                 Else
-                                    .Cells(xx + 2, 0).Value = "계"
+                                    .Cells(sumRow + 2, 0).Value = "계"
                                 End If
-                                .Cells(xx + 2, 1).Value = Val(.Cells(xx + 1, 1).Value)
-                                .Cells(xx + 2, 2).Value = Val(.Cells(xx + 1, 2).Value)
-                                .Cells(xx + 2, 3).Value = Val(.Cells(xx + 1, 3).Value)
-                                .Cells(xx + 2, 4).Value = Val(.Cells(xx + 1, 4).Value)
-                                .Cells(xx + 2, 5).Value = Val(.Cells(xx + 1, 5).Value)
-                                .Cells(xx + 2, 6).Value = Val(.Cells(xx + 1, 6).Value)
-                                .Cells(xx + 2, 7).Value = Val(.Cells(xx + 1, 7).Value)
-                                .Cells(xx + 2, 1, xx + 2, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                .Cells(sumRow + 2, 1).Value = Val(.Cells(sumRow + 1, 1).Value)
+                                .Cells(sumRow + 2, 2).Value = Val(.Cells(sumRow + 1, 2).Value)
+                                .Cells(sumRow + 2, 3).Value = Val(.Cells(sumRow + 1, 3).Value)
+                                .Cells(sumRow + 2, 4).Value = Val(.Cells(sumRow + 1, 4).Value)
+                                .Cells(sumRow + 2, 5).Value = Val(.Cells(sumRow + 1, 5).Value)
+                                .Cells(sumRow + 2, 6).Value = Val(.Cells(sumRow + 1, 6).Value)
+                                .Cells(sumRow + 2, 7).Value = Val(.Cells(sumRow + 1, 7).Value)
+                                .Cells(sumRow + 2, 1, sumRow + 2, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
 
-                                xx += 3
+                                sumRow += 3
                                 Application.DoEvents()
                             End With
                         ElseIf Su1 <> 0 And Su2 = 0 And Su3 <> 0 Then
                             With sprSum.Sheets(0)
-                                .Rows.Get(xx).Height = 29
+                                .Rows.Get(sumRow).Height = 29
                                 If Len(cmbGubun.Items(i)) > 10 Then
-                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 Else
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 End If
-                                .Cells(xx, 0).Value = "입원환자"
-                                .Cells(xx, 1).Value = c_Bo
-                                .Cells(xx, 2).Value = c_Eup
-                                .Cells(xx, 3).Value = c_Il
-                                .Cells(xx, 4).Value = c_ZaBo
-                                .Cells(xx, 5).Value = c_San
-                                .Cells(xx, 6).Value = c_Bo100
-                                .Cells(xx, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
+                                .Cells(sumRow, 0).Value = "입원환자"
+                                .Cells(sumRow, 1).Value = c_Bo
+                                .Cells(sumRow, 2).Value = c_Eup
+                                .Cells(sumRow, 3).Value = c_Il
+                                .Cells(sumRow, 4).Value = c_ZaBo
+                                .Cells(sumRow, 5).Value = c_San
+                                .Cells(sumRow, 6).Value = c_Bo100
+                                .Cells(sumRow, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
 
-                                .Rows.Get(xx + 1).Height = 29
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
-                                .Cells(xx + 1, 0).Value = "퇴원환자"
-                                .Cells(xx + 1, 1).Value = J_Bo
-                                .Cells(xx + 1, 2).Value = J_Eup
-                                .Cells(xx + 1, 3).Value = J_Il
-                                .Cells(xx + 1, 4).Value = J_ZaBo
-                                .Cells(xx + 1, 5).Value = J_San
-                                .Cells(xx + 1, 6).Value = J_Bo100
-                                .Cells(xx + 1, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
-                                .Rows.Get(xx + 2).Height = 29
-                                .RowHeader.Cells(xx + 2, 0).Value = "  "
+                                .Rows.Get(sumRow + 1).Height = 29
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
+                                .Cells(sumRow + 1, 0).Value = "퇴원환자"
+                                .Cells(sumRow + 1, 1).Value = J_Bo
+                                .Cells(sumRow + 1, 2).Value = J_Eup
+                                .Cells(sumRow + 1, 3).Value = J_Il
+                                .Cells(sumRow + 1, 4).Value = J_ZaBo
+                                .Cells(sumRow + 1, 5).Value = J_San
+                                .Cells(sumRow + 1, 6).Value = J_Bo100
+                                .Cells(sumRow + 1, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
+                                .Rows.Get(sumRow + 2).Height = 29
+                                .RowHeader.Cells(sumRow + 2, 0).Value = "  "
                                 If chkNotDuplicate.Checked = True Then
-                                    .Cells(xx + 2, 0).Value = "현재원계"
+                                    .Cells(sumRow + 2, 0).Value = "현재원계"
                                 Else
-                                    .Cells(xx + 2, 0).Value = "계"
+                                    .Cells(sumRow + 2, 0).Value = "계"
                                 End If
 
-                                .Cells(xx + 2, 1).Value = 0
-                                .Cells(xx + 2, 2).Value = 0
-                                .Cells(xx + 2, 3).Value = 0
-                                .Cells(xx + 2, 4).Value = 0
-                                .Cells(xx + 2, 5).Value = 0
-                                .Cells(xx + 2, 6).Value = 0
-                                .Cells(xx + 2, 7).Value = 0
-                                .Cells(xx + 2, 1, xx + 2, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
-                                xx += 3
+                                .Cells(sumRow + 2, 1).Value = 0
+                                .Cells(sumRow + 2, 2).Value = 0
+                                .Cells(sumRow + 2, 3).Value = 0
+                                .Cells(sumRow + 2, 4).Value = 0
+                                .Cells(sumRow + 2, 5).Value = 0
+                                .Cells(sumRow + 2, 6).Value = 0
+                                .Cells(sumRow + 2, 7).Value = 0
+                                .Cells(sumRow + 2, 1, sumRow + 2, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                sumRow += 3
                                 Application.DoEvents()
                             End With
                         ElseIf Su1 = 0 And Su2 <> 0 And Su3 <> 0 Then
                             With sprSum.Sheets(0)
-                                .Rows.Get(xx).Height = 29
+                                .Rows.Get(sumRow).Height = 29
                                 If Len(cmbGubun.Items(i)) > 10 Then
-                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 Else
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 End If
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
-                                .Cells(xx, 0).Value = "재원환자"
-                                .Cells(xx, 1).Value = T_Bo
-                                .Cells(xx, 2).Value = T_Eup
-                                .Cells(xx, 3).Value = T_Il
-                                .Cells(xx, 4).Value = T_ZaBo
-                                .Cells(xx, 5).Value = T_San
-                                .Cells(xx, 6).Value = T_Bo100
-                                .Cells(xx, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
+                                .Cells(sumRow, 0).Value = "재원환자"
+                                .Cells(sumRow, 1).Value = T_Bo
+                                .Cells(sumRow, 2).Value = T_Eup
+                                .Cells(sumRow, 3).Value = T_Il
+                                .Cells(sumRow, 4).Value = T_ZaBo
+                                .Cells(sumRow, 5).Value = T_San
+                                .Cells(sumRow, 6).Value = T_Bo100
+                                .Cells(sumRow, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
 
-                                .Rows.Get(xx + 1).Height = 29
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
-                                .Cells(xx + 1, 0).Value = "퇴원환자"
-                                .Cells(xx + 1, 1).Value = J_Bo
-                                .Cells(xx + 1, 2).Value = J_Eup
-                                .Cells(xx + 1, 3).Value = J_Il
-                                .Cells(xx + 1, 4).Value = J_ZaBo
-                                .Cells(xx + 1, 5).Value = J_San
-                                .Cells(xx + 1, 6).Value = J_Bo100
-                                .Cells(xx + 1, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
-                                .Rows.Get(xx + 2).Height = 29
-                                .RowHeader.Cells(xx + 2, 0).Value = "  "
+                                .Rows.Get(sumRow + 1).Height = 29
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
+                                .Cells(sumRow + 1, 0).Value = "퇴원환자"
+                                .Cells(sumRow + 1, 1).Value = J_Bo
+                                .Cells(sumRow + 1, 2).Value = J_Eup
+                                .Cells(sumRow + 1, 3).Value = J_Il
+                                .Cells(sumRow + 1, 4).Value = J_ZaBo
+                                .Cells(sumRow + 1, 5).Value = J_San
+                                .Cells(sumRow + 1, 6).Value = J_Bo100
+                                .Cells(sumRow + 1, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
+                                .Rows.Get(sumRow + 2).Height = 29
+                                .RowHeader.Cells(sumRow + 2, 0).Value = "  "
                                 If chkNotDuplicate.Checked = True Then
-                                    .Cells(xx + 2, 0).Value = "현재원계"
+                                    .Cells(sumRow + 2, 0).Value = "현재원계"
                                 Else
-                                    .Cells(xx + 2, 0).Value = "계"
+                                    .Cells(sumRow + 2, 0).Value = "계"
                                 End If
 
 
-                                ' The staying row is at xx here, not xx + 1, because no admission
+                                ' The staying row is at sumRow here, not sumRow + 1, because no admission
                                 ' row comes before it.
-                                .Cells(xx + 2, 1).Value = Val(.Cells(xx, 1).Value) - Val(.Cells(xx + 1, 1).Value)
-                                .Cells(xx + 2, 2).Value = Val(.Cells(xx, 2).Value) - Val(.Cells(xx + 1, 2).Value)
-                                .Cells(xx + 2, 3).Value = Val(.Cells(xx, 3).Value) - Val(.Cells(xx + 1, 3).Value)
-                                .Cells(xx + 2, 4).Value = Val(.Cells(xx, 4).Value) - Val(.Cells(xx + 1, 4).Value)
-                                .Cells(xx + 2, 5).Value = Val(.Cells(xx, 5).Value) - Val(.Cells(xx + 1, 5).Value)
-                                .Cells(xx + 2, 6).Value = Val(.Cells(xx, 6).Value) - Val(.Cells(xx + 1, 6).Value)
-                                .Cells(xx + 2, 7).Value = Val(.Cells(xx, 7).Value) - Val(.Cells(xx + 1, 7).Value)
-                                .Cells(xx + 2, 1, xx + 2, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
-                                xx += 3
+                                .Cells(sumRow + 2, 1).Value = Val(.Cells(sumRow, 1).Value) - Val(.Cells(sumRow + 1, 1).Value)
+                                .Cells(sumRow + 2, 2).Value = Val(.Cells(sumRow, 2).Value) - Val(.Cells(sumRow + 1, 2).Value)
+                                .Cells(sumRow + 2, 3).Value = Val(.Cells(sumRow, 3).Value) - Val(.Cells(sumRow + 1, 3).Value)
+                                .Cells(sumRow + 2, 4).Value = Val(.Cells(sumRow, 4).Value) - Val(.Cells(sumRow + 1, 4).Value)
+                                .Cells(sumRow + 2, 5).Value = Val(.Cells(sumRow, 5).Value) - Val(.Cells(sumRow + 1, 5).Value)
+                                .Cells(sumRow + 2, 6).Value = Val(.Cells(sumRow, 6).Value) - Val(.Cells(sumRow + 1, 6).Value)
+                                .Cells(sumRow + 2, 7).Value = Val(.Cells(sumRow, 7).Value) - Val(.Cells(sumRow + 1, 7).Value)
+                                .Cells(sumRow + 2, 1, sumRow + 2, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                sumRow += 3
                                 Application.DoEvents()
                             End With
                         ElseIf Su1 = 0 And Su2 <> 0 And Su3 = 0 Then
                             With sprSum.Sheets(0)
-                                .Rows.Get(xx).Height = 29
+                                .Rows.Get(sumRow).Height = 29
                                 If Len(cmbGubun.Items(i)) > 10 Then
-                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 Else
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 End If
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
-                                .Cells(xx, 0).Value = "재원환자"
-                                .Cells(xx, 1).Value = T_Bo
-                                .Cells(xx, 2).Value = T_Eup
-                                .Cells(xx, 3).Value = T_Il
-                                .Cells(xx, 4).Value = T_ZaBo
-                                .Cells(xx, 5).Value = T_San
-                                .Cells(xx, 6).Value = T_Bo100
-                                .Cells(xx, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
+                                .Cells(sumRow, 0).Value = "재원환자"
+                                .Cells(sumRow, 1).Value = T_Bo
+                                .Cells(sumRow, 2).Value = T_Eup
+                                .Cells(sumRow, 3).Value = T_Il
+                                .Cells(sumRow, 4).Value = T_ZaBo
+                                .Cells(sumRow, 5).Value = T_San
+                                .Cells(sumRow, 6).Value = T_Bo100
+                                .Cells(sumRow, 7).Value = T_Bo + T_Eup + T_Il + T_ZaBo + T_San + T_Bo100
 
-                                .Rows.Get(xx + 1).Height = 29
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
+                                .Rows.Get(sumRow + 1).Height = 29
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
                                 If chkNotDuplicate.Checked = True Then
-                                    .Cells(xx + 1, 0).Value = "현재원계"
+                                    .Cells(sumRow + 1, 0).Value = "현재원계"
                                 Else
-                                    .Cells(xx + 1, 0).Value = "계"
+                                    .Cells(sumRow + 1, 0).Value = "계"
                                 End If
 
-                                .Cells(xx + 1, 1).Value = Val(.Cells(xx, 1).Value)
-                                .Cells(xx + 1, 2).Value = Val(.Cells(xx, 2).Value)
-                                .Cells(xx + 1, 3).Value = Val(.Cells(xx, 3).Value)
-                                .Cells(xx + 1, 4).Value = Val(.Cells(xx, 4).Value)
-                                .Cells(xx + 1, 5).Value = Val(.Cells(xx, 5).Value)
-                                .Cells(xx + 1, 6).Value = Val(.Cells(xx, 6).Value)
-                                .Cells(xx + 1, 7).Value = Val(.Cells(xx, 7).Value)
-                                .Cells(xx + 1, 1, xx + 1, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
-                                xx += 2
+                                .Cells(sumRow + 1, 1).Value = Val(.Cells(sumRow, 1).Value)
+                                .Cells(sumRow + 1, 2).Value = Val(.Cells(sumRow, 2).Value)
+                                .Cells(sumRow + 1, 3).Value = Val(.Cells(sumRow, 3).Value)
+                                .Cells(sumRow + 1, 4).Value = Val(.Cells(sumRow, 4).Value)
+                                .Cells(sumRow + 1, 5).Value = Val(.Cells(sumRow, 5).Value)
+                                .Cells(sumRow + 1, 6).Value = Val(.Cells(sumRow, 6).Value)
+                                .Cells(sumRow + 1, 7).Value = Val(.Cells(sumRow, 7).Value)
+                                .Cells(sumRow + 1, 1, sumRow + 1, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                sumRow += 2
                                 Application.DoEvents()
                             End With
 
                         ElseIf Su1 = 0 And Su2 = 0 And Su3 <> 0 Then
                             With sprSum.Sheets(0)
-                                .Rows.Get(xx).Height = 29
+                                .Rows.Get(sumRow).Height = 29
                                 If Len(cmbGubun.Items(i)) > 10 Then
-                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 Else
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 End If
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
-                                .Cells(xx, 0).Value = "퇴원환자"
-                                .Cells(xx, 1).Value = J_Bo
-                                .Cells(xx, 2).Value = J_Eup
-                                .Cells(xx, 3).Value = J_Il
-                                .Cells(xx, 4).Value = J_ZaBo
-                                .Cells(xx, 5).Value = J_San
-                                .Cells(xx, 6).Value = J_Bo100
-                                .Cells(xx, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
+                                .Cells(sumRow, 0).Value = "퇴원환자"
+                                .Cells(sumRow, 1).Value = J_Bo
+                                .Cells(sumRow, 2).Value = J_Eup
+                                .Cells(sumRow, 3).Value = J_Il
+                                .Cells(sumRow, 4).Value = J_ZaBo
+                                .Cells(sumRow, 5).Value = J_San
+                                .Cells(sumRow, 6).Value = J_Bo100
+                                .Cells(sumRow, 7).Value = J_Bo + J_Eup + J_Il + J_ZaBo + J_San + J_Bo100
 
-                                .Rows.Get(xx + 1).Height = 29
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
+                                .Rows.Get(sumRow + 1).Height = 29
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
                                 If chkNotDuplicate.Checked = True Then
-                                    .Cells(xx + 1, 0).Value = "현재원계"
+                                    .Cells(sumRow + 1, 0).Value = "현재원계"
                                 Else
-                                    .Cells(xx + 1, 0).Value = "계"
+                                    .Cells(sumRow + 1, 0).Value = "계"
                                 End If
 
-                                .Cells(xx + 1, 1).Value = 0
-                                .Cells(xx + 1, 2).Value = 0
-                                .Cells(xx + 1, 3).Value = 0
-                                .Cells(xx + 1, 4).Value = 0
-                                .Cells(xx + 1, 5).Value = 0
-                                .Cells(xx + 1, 6).Value = 0
-                                .Cells(xx + 1, 7).Value = 0
-                                .Cells(xx + 1, 1, xx + 1, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
-                                xx += 2
+                                .Cells(sumRow + 1, 1).Value = 0
+                                .Cells(sumRow + 1, 2).Value = 0
+                                .Cells(sumRow + 1, 3).Value = 0
+                                .Cells(sumRow + 1, 4).Value = 0
+                                .Cells(sumRow + 1, 5).Value = 0
+                                .Cells(sumRow + 1, 6).Value = 0
+                                .Cells(sumRow + 1, 7).Value = 0
+                                .Cells(sumRow + 1, 1, sumRow + 1, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                sumRow += 2
                                 Application.DoEvents()
                             End With
                         ElseIf Su1 <> 0 And Su2 = 0 And Su3 = 0 Then
                             With sprSum.Sheets(0)
-                                .Rows.Get(xx).Height = 29
+                                .Rows.Get(sumRow).Height = 29
                                 If Len(cmbGubun.Items(i)) > 10 Then
-                                    .RowHeader.Cells(xx, 0).Font = New System.Drawing.Font("gulim", 9)
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Font = New System.Drawing.Font("gulim", 9)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 Else
-                                    .RowHeader.Cells(xx, 0).Value = cmbGubun.Items(i)
+                                    .RowHeader.Cells(sumRow, 0).Value = cmbGubun.Items(i)
                                 End If
-                                .Cells(xx, 0).Value = "입원환자"
-                                .Cells(xx, 1).Value = c_Bo
-                                .Cells(xx, 2).Value = c_Eup
-                                .Cells(xx, 3).Value = c_Il
-                                .Cells(xx, 4).Value = c_ZaBo
-                                .Cells(xx, 5).Value = c_San
-                                .Cells(xx, 6).Value = c_Bo100
-                                .Cells(xx, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
+                                .Cells(sumRow, 0).Value = "입원환자"
+                                .Cells(sumRow, 1).Value = c_Bo
+                                .Cells(sumRow, 2).Value = c_Eup
+                                .Cells(sumRow, 3).Value = c_Il
+                                .Cells(sumRow, 4).Value = c_ZaBo
+                                .Cells(sumRow, 5).Value = c_San
+                                .Cells(sumRow, 6).Value = c_Bo100
+                                .Cells(sumRow, 7).Value = c_Bo + c_Eup + c_Il + c_ZaBo + c_San + c_Bo100
 
-                                .Rows.Get(xx + 1).Height = 29
-                                .RowHeader.Cells(xx + 1, 0).Value = "  "
+                                .Rows.Get(sumRow + 1).Height = 29
+                                .RowHeader.Cells(sumRow + 1, 0).Value = "  "
                                 If chkNotDuplicate.Checked = True Then
-                                    .Cells(xx + 1, 0).Value = "현재원계"
+                                    .Cells(sumRow + 1, 0).Value = "현재원계"
                                 Else
-                                    .Cells(xx + 1, 0).Value = "계"
+                                    .Cells(sumRow + 1, 0).Value = "계"
                                 End If
 
-                                .Cells(xx + 1, 1).Value = 0
-                                .Cells(xx + 1, 2).Value = 0
-                                .Cells(xx + 1, 3).Value = 0
-                                .Cells(xx + 1, 4).Value = 0
-                                .Cells(xx + 1, 5).Value = 0
-                                .Cells(xx + 1, 6).Value = 0
-                                .Cells(xx + 1, 7).Value = 0
-                                .Cells(xx + 1, 1, xx + 1, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
-                                xx += 2
+                                .Cells(sumRow + 1, 1).Value = 0
+                                .Cells(sumRow + 1, 2).Value = 0
+                                .Cells(sumRow + 1, 3).Value = 0
+                                .Cells(sumRow + 1, 4).Value = 0
+                                .Cells(sumRow + 1, 5).Value = 0
+                                .Cells(sumRow + 1, 6).Value = 0
+                                .Cells(sumRow + 1, 7).Value = 0
+                                .Cells(sumRow + 1, 1, sumRow + 1, .ColumnCount - 1).BackColor = Color.FromArgb(255, 224, 192)
+                                sumRow += 2
                                 Application.DoEvents()
                             End With
                         End If
