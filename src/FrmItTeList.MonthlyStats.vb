@@ -220,10 +220,10 @@ Partial Public Class FrmItTeList
         ' Percent change of total patient-days against the compared month, e.g. 1,100 against
         ' 1,000 gives 10. Zero is returned when the compared month has no patient-days, so there
         ' is no division by zero.
-        Dim xx = Function(ibRec As ibwonCountRecord) If(ibRec.ticsR.inCount = 0, 0D, CDec((jh.ticsR.inCount - ibRec.ticsR.inCount) / ibRec.ticsR.inCount * 100))
+        Dim changePercent = Function(ibRec As ibwonCountRecord) If(ibRec.ticsR.inCount = 0, 0D, CDec((jh.ticsR.inCount - ibRec.ticsR.inCount) / ibRec.ticsR.inCount * 100))
 
-        prevIbRec.plusMinusPer = RoundD(CDbl(xx(prevIbRec)), 2, False, "")
-        yearIbRec.plusMinusPer = RoundD(CDbl(xx(yearIbRec)), 2, False, "")
+        prevIbRec.plusMinusPer = RoundD(CDbl(changePercent(prevIbRec)), 2, False, "")
+        yearIbRec.plusMinusPer = RoundD(CDbl(changePercent(yearIbRec)), 2, False, "")
 
         Call countDisplay(sprCust, jh, 0)
         Call countDisplay(sprPrev, prevIbRec, 1)
