@@ -50,7 +50,7 @@ Partial Public Class frmPaySubmit
 
     Private Sub comJo_Click(sender As Object, e As EventArgs) Handles comJo.Click
 
-        Dim xx = DllReflection("cspSeek.dll", "clsSeek")
+        Dim seekForm = DllReflection("cspSeek.dll", "clsSeek")
         Dim tmpChart As String = ""
         Dim tmpSuname As String = ""
 
@@ -60,7 +60,7 @@ Partial Public Class frmPaySubmit
         hei = (System.Windows.Forms.Screen.AllScreens(0).WorkingArea.Height - Me.Height) / 3
         wid = (System.Windows.Forms.Screen.AllScreens(0).WorkingArea.Width - Me.Width) / 2
 
-        xx.InjukSearch2(WSREC, myCon, "차트번호", tmpChart, "", New System.Drawing.Point(wid + 40, hei + 60))
+        seekForm.InjukSearch2(WSREC, myCon, "차트번호", tmpChart, "", New System.Drawing.Point(wid + 40, hei + 60))
 
         If Trim(tmpChart) <> "" Then
             ' Eight characters is the padded chart length used by the Enter key path.
