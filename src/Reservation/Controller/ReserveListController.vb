@@ -269,7 +269,7 @@ Friend Class ReserveListController
     Sub Print(Optional LengthPrint As Boolean = False)
         Dim fstyleTitle As String = "/fn""돋움""/fz""18""/fb1/fi0/fu1/fk0/fs1"
         Dim fstyleContent As String = "/fn""돋움""/fz""10""/fb0/fi0/fu0/fk0/fs2"
-        Dim aaa As String = String.Format("/f1/c{0}{1}/n /n",
+        Dim titleHeader As String = String.Format("/f1/c{0}{1}/n /n",
                                           fstyleTitle,
                                           view.pnlTitle.Text
         )
@@ -307,7 +307,7 @@ Friend Class ReserveListController
             Dim r1 As New ScaleRule(ResetOption.Current, 1.0F, 0.3F, 0.01F)
             rule.Add(r1)
             .PrintInfo = New PrintInfo() With {
-                .Header = aaa & "/l" & fstyleContent & "출력일자 " & Format(DateTime.Now, "yyyy-MM-dd") & "/r" & fstyleContent & "#Page :/p/n ",
+                .Header = titleHeader & "/l" & fstyleContent & "출력일자 " & Format(DateTime.Now, "yyyy-MM-dd") & "/r" & fstyleContent & "#Page :/p/n ",
                 .UseMax = False,
                 .SmartPrintRules = rule,
                 .SmartPrintPagesWide = 1,
