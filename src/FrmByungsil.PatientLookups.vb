@@ -230,15 +230,15 @@ Partial Public Class FrmByungsil
   Private Function RowSeek(bList() As BsList, bsCode As String, Optional bsShort As Boolean = False) As Integer
 
     Dim i As Integer
-    Dim aa = bsCode
+    Dim wantedCode = bsCode
     ' In short mode only the first seven characters are compared. The first match wins, and -1
     ' means none.
-    If bsShort Then aa = Strings.Left(bsCode, 7)
+    If bsShort Then wantedCode = Strings.Left(bsCode, 7)
 
     For i = 0 To UBound(bList)
 
       With bList(i)
-        If Trim(aa) = Trim(.bsCode) Then
+        If Trim(wantedCode) = Trim(.bsCode) Then
           RowSeek = .Row
           Exit Function
         End If
