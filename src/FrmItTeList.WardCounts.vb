@@ -13,8 +13,6 @@ Imports MySql.Data.MySqlClient
 Partial Public Class FrmItTeList
     Inherits DevComponents.DotNetBar.OfficeForm
 
-    Private bsitSaved As Boolean
-
     ''' <summary>
     ''' Checking rebuilds the ward counts from the rows currently shown in the three lists, not from
     ''' a fresh query, so the lists must be loaded first. Unchecking only hides the panel.
@@ -28,8 +26,7 @@ Partial Public Class FrmItTeList
             ' Order matters: the table is dropped and recreated empty, filled from the sheets,
             ' then counted per ward.
             BsitCreate(testTbl)
-            BsitSave(testTbl)
-            If bsitSaved Then
+            If BsitSave(testTbl) Then
                 BsJipgae(testTbl)
             ElseIf sprBs.ActiveSheet.RowCount > 0 Then
                 sprBs.ActiveSheet.RemoveRows(0, sprBs.ActiveSheet.RowCount)
@@ -75,8 +72,7 @@ Partial Public Class FrmItTeList
     ''' Copies the three lists into the scratch table. Kind '2' is discharged, '0' is staying and
     ''' '1' is admitted, matching the codes counted in BsJipgae.
     ''' </summary>
-    Private Sub BsitSave(testTbl As String)
-        bsitSaved = True
+    Private Function BsitSave(testTbl As String) As Boolean
         Dim sql As String = ""
 
         Dim I As Integer, lastRow As Integer, chart As String, sCS As String, eCS As String, tDate As String
@@ -118,8 +114,7 @@ Partial Public Class FrmItTeList
                             ' A failed insert ends the whole save, so sheets after this one
                             ' (staying, then admission) are not copied and the ward counts are
                             ' not built.
-                            bsitSaved = False
-                            Exit Sub
+                            Return False
                         End Try
                     End If
                 Next
@@ -152,8 +147,7 @@ Partial Public Class FrmItTeList
 
                         Catch ex As Exception
                             ErrLog2(sql, False)
-                            bsitSaved = False
-                            Exit Sub
+                            Return False
                         End Try
                     End If
                 Next
@@ -184,8 +178,7 @@ Partial Public Class FrmItTeList
 
                         Catch ex As Exception
                             ErrLog2(sql, False)
-                            bsitSaved = False
-                            Exit Sub
+                            Return False
                         End Try
                     End If
 
@@ -194,7 +187,9 @@ Partial Public Class FrmItTeList
 
         End With
 
-    End Sub
+        Return True
+
+    End Function
 
     ''' <summary>
     ''' Fills sprBs with one row per ward: column 1 admitted, 2 staying, 3 discharged, 4 staying
