@@ -361,15 +361,14 @@ Partial Public Class AdmissionForm
         ' The ByRef values are copied back even when the dialog was cancelled.
         bedReason = f.bedReason
         bedReasonText = f.bedReasonText
+        f.Dispose()
 
         ' Returning False tells the caller the required 2- or 3-bed room reason was not confirmed.
         If f.okClicked = False Then
-            f.Dispose()
             MsgBox("자동차보험환자가 2019년 7월 1일부터 2,3인실에 입원하는 경우 2,3인실 입원 사유를 선택하여야합니다.!!", vbInformation, "한 빛 시 스 템 (주)")
             Return False
         End If
 
-        f.Dispose()
         f = Nothing
 
         Return True

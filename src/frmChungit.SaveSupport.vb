@@ -80,15 +80,14 @@ Partial Public Class frmChungit
         ' The values are copied back even when the dialog is cancelled or never shown.
         bedReason = frm.bedReason
         bedReasonText = frm.bedReasonText
+        frm.Dispose()
 
         ' If firstSetting is False, the dialog is skipped, okClicked stays False and the result is
         ' False.
         If frm.okClicked = False Then
             MsgBox("자동차보험환자가 2019년 7월 1일부터 2,3인실에 입원하는 경우 2,3인실 입원 사유를 선택하여야합니다.!!", MsgBoxStyle.Information, "예 시 회 사 (주)")
-            frm.Dispose()
             bedReasonShow = False
         Else
-            frm.Dispose()
             frm = Nothing
             bedReasonShow = True
             Exit Function
