@@ -78,14 +78,6 @@ Partial Public Class AdmissionForm
         ' An Auto of 0 marks an admission that has not been saved yet.
         If it.Auto = 0 Then nInsert = True
         Dim nWonInfo As Double
-        If nInsert = True Then
-            nWonInfo = 0
-            ' New admissions are refused when the chart already has an admission on that date.
-            If ibwonExist(it.Chart, it.Ibymd, nWonInfo) = True Then
-                Msg("해당환자는 이미 입원등록 되어있습니다.!!" & vbCrLf & "확인후 입원등록하시기 바랍니다.!!", MessageBoxButtons.OK, 1, "")
-                Exit Sub
-            End If
-        End If
 
         Dim okFatal As Boolean
         Dim kzTeYmd As String = ""
@@ -124,6 +116,15 @@ Partial Public Class AdmissionForm
             it.Auto = 0
             okFatal = True
             nInsert = True
+        End If
+        If nInsert = True Then
+            nWonInfo = 0
+            ' New admissions, a changed admission date among them, are refused when the chart already
+            ' has an admission on the date entered.
+            If ibwonExist(it.Chart, it.Ibymd, nWonInfo) = True Then
+                Msg("해당환자는 이미 입원등록 되어있습니다.!!" & vbCrLf & "확인후 입원등록하시기 바랍니다.!!", MessageBoxButtons.OK, 1, "")
+                Exit Sub
+            End If
         End If
 
         'Fatal Error Check

@@ -193,6 +193,22 @@ Public Class AdmissionTests
     End Sub
 
     <Fact>
+    Public Sub Save_OnADateThatAlreadyHasAnAdmissionIsRefused()
+        Dim earlier = Stay(D(5), D(2))
+        Open() ' a new admission, its date typed over today's
+        C(Of Control)("dtpYmd").Text = Format(Today.AddDays(-5), "yyyy-MM-dd") : C(Of Control)("IbDateInput").Text = Format(Today.AddDays(-5), "yyyy-MM-dd")
+        Click("cmdSave")
+        Stay(D(1))
+        Open() ' the stay of yesterday, its date changed to the earlier stay's
+        C(Of Control)("dtpYmd").Text = Format(Today.AddDays(-5), "yyyy-MM-dd") : C(Of Control)("IbDateInput").Text = Format(Today.AddDays(-5), "yyyy-MM-dd")
+        Click("cmdSave")
+        Dim refused = "해당환자는 이미 입원등록 되어있습니다.!!" & vbCrLf & "확인후 입원등록하시기 바랍니다.!!"
+        Assert.Equal({refused, "입원환자님의 저장된 입원일자와 수정된 입원일자가 다릅니다.!!" & vbCrLf & vbCrLf & " 새로운 입원으로 등록하시겠습니까?", refused}, watcher.Messages)
+        Assert.Equal($"1|2|{D(2)}", Value("SELECT CONCAT_WS('|', COUNT(*), MAX(it_gubun), MAX(it_teymd)) FROM cs2002.it WHERE it_chart = @p0 AND it_ibymd = @p1", Chart, D(5)))
+        Assert.Equal("1", Value("SELECT COUNT(*) FROM cs2002.ich WHERE ch_itauto = @p0", earlier))
+    End Sub
+
+    <Fact>
     Public Sub ItLoad_RefusesAUserWithoutTheRightWhenRightsAreChecked()
         BaseListR.공통항목.프로그램권한체크 = True
         db.Execute("DELETE FROM cs2002.authnew WHERE auth_user = @p0", user.ID)
