@@ -134,7 +134,7 @@ Partial Public Class frmChungit
         dt.Dispose()
         dt = Nothing
 
-        Return False
+        Return True
     End Function
 
     Private Function ddTableName(Chart As String, Optional Hanbang As Boolean = False)

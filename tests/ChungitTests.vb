@@ -289,6 +289,14 @@ Public Class ChungitTests
     End Sub
 
     <Fact>
+    Public Sub ChungIt_ReadingThePatientsDetailsReportsWhetherTheyWereFound()
+        Load()
+        Dim read = form.GetType().GetMethod("InjukRead", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Assert.True(CBool(read.Invoke(form, {"08200001", "04", today})))
+        Assert.False(CBool(read.Invoke(form, {"08209999", "04", today})))
+    End Sub
+
+    <Fact>
     Public Sub ChungIt_SavingALoadedStayKeepsItsDetails()
         SeedStay(today, "", "0", {"04", today, "", "0"})
         Dim details = "20240101|12345678|101210|1|5|2|01"
