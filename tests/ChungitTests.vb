@@ -218,6 +218,21 @@ Public Class ChungitTests
     End Sub
 
     <Fact>
+    Public Sub ChungIt_TheLineCheckHandsBackTheStartOfALineWithCode3StartingToday()
+        Dim setup104 = WSREC.Setup104
+        WSREC.Setup104 = "Y"
+        Try
+            Load()
+            SetLine(0, 9, "3")
+            Dim args = {form.GetType().GetField("CurrentInpatient", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), today, "", ""}
+            Assert.True(CBool(form.GetType().GetMethod("chungListCheck", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)))
+            Assert.Equal(today, args(2))
+        Finally
+            WSREC.Setup104 = setup104
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ChungIt_SaveRefusesWithoutChartDoctorOrLinesOrWithTheFirstAdmissionAfterTheAdmission()
         Load()
         Click("btnCancel")
