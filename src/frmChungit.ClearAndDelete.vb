@@ -276,7 +276,7 @@ Partial Public Class frmChungit
     ''' Checks every visible row of sprChung before saving. It stops at the first bad row, selects
     ''' that cell and returns False.
     ''' </summary>
-    Private Function chungListCheck(ByVal titR As itRecord, ByVal nDate As String, ByRef sDate As String, ByRef sYuhyung As String) As Boolean
+    Private Function chungListCheck(ByRef titR As itRecord, ByVal nDate As String, ByRef sDate As String, ByRef sYuhyung As String) As Boolean
         Dim sCode As String
         Dim sFromDate As String
         Dim sToDate As String

@@ -233,6 +233,20 @@ Public Class ChungitTests
     End Sub
 
     <Fact>
+    Public Sub ChungIt_SavesTheStartOfTheFirstLineWithCode1AsTheStaysEtc12()
+        Dim setup238 = WSREC.Setup238
+        WSREC.Setup238 = "Y"
+        Try
+            Load()
+            SetLine(0, 9, "1")
+            Click("btnSave")
+            Assert.Equal(today, Value("SELECT it_etc12 FROM it WHERE it_chart = '08200001'"))
+        Finally
+            WSREC.Setup238 = setup238
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ChungIt_SaveRefusesWithoutChartDoctorOrLinesOrWithTheFirstAdmissionAfterTheAdmission()
         Load()
         Click("btnCancel")
