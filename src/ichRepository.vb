@@ -26,6 +26,8 @@ Public Class ichRepository
             ichTableUpdate(tchR, uID)
         Else
             tchR.Auto = ichTableInsert(tchR, uID)
+            ' A failed insert returns 0: nothing is logged and the save is reported as failed.
+            If tchR.Auto = 0 Then Return False
         End If
 
         ' The log takes Auto as it is after the insert or update.
@@ -33,8 +35,8 @@ Public Class ichRepository
             ichLogTableInsert(tchR, uID)
         End If
 
-        ' Failures in the update, insert or log are only logged. The return value reflects only
-        ' this consult step.
+        ' Failures in the update or log are only logged. After an insert that worked, the return
+        ' value reflects only this consult step.
         If Trim(tchR.Gubun) = "2" Then
             Return consultTableUpdate(tchR)
         End If

@@ -416,6 +416,25 @@ Public Class ChungitTests
         Invoke("btnBSLoad_Click", Nothing, EventArgs.Empty)
         Assert.Equal({"SeekDialog", "SeekDialog", "SeekDialog", "frmChSeparation:hchung", "FrmBsState"}, shown)
     End Sub
+    ' A claim line whose insert (new line) or update (saved line) the server refuses: the save
+    ' reports failure and writes no log row.
+    <Theory>
+    <InlineData(False)>
+    Public Sub ChungIt_AClaimLineWriteThatFailsIsReportedAndNotLogged(saved As Boolean)
+        Dim line As New pelnodexCalculateStructure.clsCalculateStructure.ichRecord With {.Chart = "08200001", .Ibymd = today, .Startymd = today, .Yuhyung = "04", .Gubun = "0"}
+        If saved Then
+            db.Execute("INSERT INTO ich (ch_chart, ch_ibymd, ch_startymd) VALUES ('08200001', @p0, @p0)", today)
+            line.Auto = CInt(Value("SELECT MAX(ch_auto) FROM ich WHERE ch_chart = '08200001'"))
+        End If
+        db.Execute($"CREATE TRIGGER ich_refused BEFORE {If(saved, "UPDATE", "INSERT")} ON ich FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'refused'")
+        Try
+            Assert.False(ichRepository.ichInsertTable(line, user.ID, True))
+        Finally
+            db.Execute("DROP TRIGGER IF EXISTS ich_refused")
+        End Try
+        Assert.Equal("0", Value("SELECT COUNT(*) FROM ichlog WHERE ch_chart = '08200001'"))
+    End Sub
+
     ' Opens 분리작업 on the given day and clicks one of its buttons.
     Private Sub Separate(button As String, ymd As String)
         Using sep As New frmChSeparation With {.sepUsr = user}
