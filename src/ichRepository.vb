@@ -23,7 +23,8 @@ Public Class ichRepository
 
         ' A nonzero Auto means the row already exists and is updated in place.
         If tchR.Auto <> 0 Then
-            ichTableUpdate(tchR, uID)
+            ' A failed update is reported as failed, and nothing is logged.
+            If Not ichTableUpdate(tchR, uID) Then Return False
         Else
             tchR.Auto = ichTableInsert(tchR, uID)
             ' A failed insert returns 0: nothing is logged and the save is reported as failed.
@@ -35,7 +36,7 @@ Public Class ichRepository
             ichLogTableInsert(tchR, uID)
         End If
 
-        ' Failures in the update or log are only logged. After an insert that worked, the return
+        ' Failures in the log are only logged. After an insert or update that worked, the return
         ' value reflects only this consult step.
         If Trim(tchR.Gubun) = "2" Then
             Return consultTableUpdate(tchR)
@@ -100,9 +101,9 @@ Public Class ichRepository
 
     ''' <summary>
     ''' Chart, admission date, simChk, Etc6, Etc10, Etc12, Etc14, Etc15 and the creation fields keep
-    ''' their inserted values.
+    ''' their inserted values. It returns False only when the statement throws.
     ''' </summary>
-    Private Shared Sub ichTableUpdate(tchR As ichRecord, uID As String)
+    Private Shared Function ichTableUpdate(tchR As ichRecord, uID As String) As Boolean
         Dim strSql As String = ""
         Try
 
@@ -136,11 +137,13 @@ Public Class ichRepository
             strSql &= vbLf & " WHERE ch_auto = " & tchR.Auto & " "
 
             My_EXECUTE(myCon, strSql, WSREC.DBDir)
+            ichTableUpdate = True
         Catch ex As Exception
             Dim sqlEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & strSql)
             Ref.PelnodexLogs.LoggingErrorAsync(sqlEx)
+            ichTableUpdate = False
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Every call adds a new row with its own key, so the log keeps each saved state.

@@ -420,6 +420,7 @@ Public Class ChungitTests
     ' reports failure and writes no log row.
     <Theory>
     <InlineData(False)>
+    <InlineData(True)>
     Public Sub ChungIt_AClaimLineWriteThatFailsIsReportedAndNotLogged(saved As Boolean)
         Dim line As New pelnodexCalculateStructure.clsCalculateStructure.ichRecord With {.Chart = "08200001", .Ibymd = today, .Startymd = today, .Yuhyung = "04", .Gubun = "0"}
         If saved Then
