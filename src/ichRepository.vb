@@ -10,8 +10,8 @@ Public Class ichRepository
     End Function
 
     Public Shared Sub ichInsertTable(tchR As ichRecord, uID As String)
-        ' The count reported through My_EXECUTE becomes Auto. Later updates and log rows use it as
-        ' ch_auto.
+        ' The key that My_EXECUTE reports for the inserted row (its lastInsertedId) becomes Auto.
+        ' Later updates and log rows use it as ch_auto.
         tchR.Auto = ichTableInsert(tchR, uID)
         ' A failed insert returns 0, and no log row is written.
         If tchR.Auto <> 0 Then
@@ -167,7 +167,7 @@ Public Class ichRepository
 
             My_EXECUTE(myCon, strSql, WSREC.DBDir)
         Catch ex As Exception
-            ' The full query text is logged with the error, and the caller only sees the result.
+            ' The full query text is logged with the error; the caller is not told.
             Dim sqlEx = New Exception("에러내용 : " & ex.Message & vbCrLf & "쿼리 : " & strSql)
             Ref.PelnodexLogs.LoggingErrorAsync(sqlEx)
         End Try
