@@ -451,7 +451,7 @@ NextRow:
     ''' Reads the most recent bh_jongbl for the chart on or before Ymd. An empty Ymd puts no date
     ''' limit on the search.
     ''' </summary>
-    Private Sub JongQuery(ByVal Chart As String, ByVal Ymd As String, ByVal Jongbl As String)
+    Private Sub JongQuery(ByVal Chart As String, ByVal Ymd As String, ByRef Jongbl As String)
         Dim RsJong As DataTable
         Dim SQL As String = ""
 
