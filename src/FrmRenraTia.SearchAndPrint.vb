@@ -349,7 +349,7 @@ Partial Public Class FrmRenraTia
     End Sub
 
     '사업자 가져온다
-    Private Sub SaupQuery(ByVal Chart As String, ByVal Ymd As String, ByVal SaupKiho As String, ByVal SaupMyung As String)
+    Private Sub SaupQuery(ByVal Chart As String, ByVal Ymd As String, ByRef SaupKiho As String, ByRef SaupMyung As String)
         Dim READSQL As String = ""
         Dim WDS As DataSet = Nothing
         Dim WDT As DataTable = Nothing
