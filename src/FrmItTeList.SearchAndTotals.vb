@@ -437,7 +437,7 @@ Partial Public Class FrmItTeList
         StayingSheet.AllowCellOverflow = True
         sView.Cells(sView.RowCount - 1, 0).Font = New Font("돋움", 10.5, FontStyle.Bold)
         sView.Cells(sView.RowCount - 1, 0).ForeColor = Color.FromArgb(128, 0, 0)
-        sView.Cells(sView.RowCount - 1, 0).Value = "#보험:" & Bohum & "  #보호:" & Boho & "  #일반:" & ILban & "  #자보:" & Jabo & "  #산재:" & JaeChulJabo & "  #100%:" & FullyCoveredTotal
+        sView.Cells(sView.RowCount - 1, 0).Value = "#보험:" & Bohum & "  #보호:" & Boho & "  #일반:" & ILban & "  #자보:" & Jabo & "  #산재:" & Sanjae & "  #100%:" & FullyCoveredTotal
         sView.Cells(sView.RowCount - 1, 0).HorizontalAlignment = CellHorizontalAlignment.Left
         sView = Nothing
 

@@ -56,8 +56,8 @@ Public Class ItTeListTests
         Return Enumerable.Range(0, sheet.RowCount).Select(Function(r) String.Join("|", columns.Select(Function(c) sheet.GetText(r, c)))).ToArray()
     End Function
 
-    ' Opens the screen as the host does, sets January 2024, the business or 진료실 97 and the given check, and searches.
-    Private Function Search(Optional byDepartment As Boolean = False, Optional check As String = "", Optional usr As userRecord? = Nothing) As Form
+    ' Opens the screen as the host does, sets January 2024, the business or 진료실 code (97) and the given check, and searches.
+    Private Function Search(Optional byDepartment As Boolean = False, Optional check As String = "", Optional usr As userRecord? = Nothing, Optional code As String = "97") As Form
         wonmu.ItTeList(db.Connection, WSREC, If(usr, user))
         Application.DoEvents()
         Dim form = Application.OpenForms.Cast(Of Form)().First(Function(f) f.Name = "FrmItTeList")
@@ -66,7 +66,7 @@ Public Class ItTeListTests
         If byDepartment Then Find(Of CheckBox)(form, "optJinchal").Checked = True
         If check <> "" Then Find(Of CheckBox)(form, check).Checked = True
         Dim gubun = Find(Of ComboBox)(form, "cmbGubun")
-        gubun.SelectedItem = gubun.Items.Cast(Of Object)().First(Function(i) Strings.Left(CStr(i), 3) = "97 ")
+        gubun.SelectedItem = gubun.Items.Cast(Of Object)().First(Function(i) Strings.Left(CStr(i), 3) = code & " ")
         Click(form, "cmdStart")
         Return form
     End Function
@@ -85,6 +85,14 @@ Public Class ItTeListTests
         Dim sum = Sheet(form, "sprSum")
         Assert.Equal(Summed, Rows(sum, 0, 1, 2, 3, 4, 5, 6, 7))
         Assert.Equal("97 사업자", sum.RowHeader.Cells(0, 0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ItTeList_StayingFooterCountsThe산재StaysOfEvery진료실()
+        ' 97000001 is 산재 (08) and its ward history names 진료실 98, which has no doctor on the list.
+        db.Execute("UPDATE ich SET ch_yuhyung = '08' WHERE ch_chart = '97000001'")
+        db.Execute("UPDATE bsh SET bsh_jinchal = '98' WHERE bsh_chart = '97000001'")
+        Assert.Equal("#보험:0  #보호:1  #일반:1  #자보:0  #산재:1  #100%:0", Rows(Sheet(Search(byDepartment:=True, code:="00"), "sprJae"), 0).Last())
     End Sub
 
     <Fact>
