@@ -119,12 +119,12 @@ Public Class TeQueryClass
                 If s_jinchal <> "00" And s_jinchal <> ibRecord.Jinchal Then
                     Continue For
                 End If
-                ' Time bounds apply only on the edge days. An admission on symd before stime is
-                ' dropped, and so is one on eymd after etime.
-                If ibRecord.Ibymd = symd AndAlso ibRecord.IbTime < stime Then
+                ' Time bounds apply only on the edge days. A discharge on symd before stime is
+                ' dropped, and so is one on eymd after etime. A discharge with no time is kept.
+                If ibRecord.Teymd = symd AndAlso ibRecord.Tetime <> "" AndAlso ibRecord.Tetime < stime Then
                     Continue For
                 End If
-                If ibRecord.Ibymd = eymd AndAlso ibRecord.IbTime > etime Then
+                If ibRecord.Teymd = eymd AndAlso ibRecord.Tetime > etime Then
                     Continue For
                 End If
                 SaupKihoSeek(ibRecord.Chart, ibRecord.Yuhyung, rowEymd, ibRecord.SaupKiho, ibRecord.SaupMyung)

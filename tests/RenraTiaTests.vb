@@ -157,6 +157,17 @@ Public Class RenraTiaTests
     End Sub
 
     <Fact>
+    Public Sub DischargedListCutsTheFirstDayByTheDischargeTime()
+        ' 92100004 comes in 3 days ago at 10:00 and leaves yesterday; 92100003 leaves 3 days ago at 11:00.
+        Stay("92100004", "명부환자사", "M", "04", "", D(3), D(1), "921010101")
+        Dim form = Open(True)
+        C(Of Control)(form, "txtSi1").Text = "12"
+        Assert.Equal("", Search(form, 0, 3))
+        Dim list = Sheet(form, "sprList")
+        Assert.Equal({"92100004", "     합 계 ==============>"}, {list.GetText(0, 0), list.GetText(1, 9)})
+    End Sub
+
+    <Fact>
     Public Sub ListIsPrintedToThePrinterAndSavedAsExcel()
         Dim form = Open(False)
         Search(form, 0)
