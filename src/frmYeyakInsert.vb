@@ -121,7 +121,7 @@ Public Class frmYeyakInsert
 
             If mRs.Rows.Count > 0 Then
                 With mRs.Rows(0)
-                    ykR.RtfNote = CType(.Item("yk_rtf"), String)
+                    ykR.RtfNote = .Item("yk_rtf") & ""
                     ykR.Sayu = Trim(.Item("yk_sayu") & "")
                     If ykR.RtfNote <> "" Then
                         Me.txtSayu.Rtf = ykR.RtfNote

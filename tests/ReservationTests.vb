@@ -155,6 +155,17 @@ Public Class ReservationTests
         Assert.Equal("100000", db.Scalar("SELECT yk_yktime FROM cs2002log.yklog WHERE yk_auto = @p0", auto))
     End Sub
 
+    ' A booking whose note column is NULL (the column allows it) opens for the change like any other.
+    <Fact>
+    Public Sub YeyakInsert_WithAJobChangesABookingWhoseNoteIsNull()
+        Dim auto = Booking(sayu:="처음 사유"), changed As String = ""
+        db.Execute("UPDATE yk SET yk_rtf = NULL WHERE yk_auto = @p0", auto)
+        Using New DialogWatcher(Answer("1330"))
+            wonmu.YeyakInsert(WSREC, WKSREC, myCon, Chart, "00", ymd, "예약환자", "", "97", "99", "", tUser:=user, JobGubun:=auto.ToString(), chgYK:=changed)
+        End Using
+        Assert.Equal($"{auto}|{auto}|133000|처음 사유", changed & "|" & Yk("yk_auto, yk_yktime, yk_sayu"))
+    End Sub
+
     <Fact>
     Public Sub YeyakInsertChoJin_BooksAFirstVisit()
         Using watcher As New DialogWatcher(Sub(dlg) dlg.BeginInvoke(Sub()
