@@ -230,10 +230,10 @@ Partial Public Class frmYuhyungConv
                                 End If
 
                                 If CDbl(_beforeRecord.convIndex) = 2 Then
+                                    jr2.Chojae = "1"
                                     '입원초재체크
                                     ibwonChojaeUpdate(jr2.Ymd, jr2.Chojae, jr2.Time)
 
-                                    jr2.Chojae = "1"
                                 End If
 
                                 'jr 초재

@@ -45,6 +45,7 @@ Public Class ConversionTests
         db.Execute("DELETE FROM cs2002.doctor WHERE doctor_code IN ('71', '72') AND doctor_myung LIKE '변환%'")
         db.Execute("DELETE FROM cs2002.wj WHERE wj_chart IN (@p0, @p1)", Chart, NewChart)
         db.Execute("DELETE FROM cs2002.bh WHERE bh_chart = @p0", Chart)
+        db.Execute("DELETE FROM cs2002.it WHERE it_chart = @p0", Chart)
         db.Execute("DELETE FROM cs2002.nmessage4 WHERE msg4_chart = @p0", Chart)
         db.Execute("DELETE FROM cs2002.authnew WHERE auth_user = @p0", user.ID)
         db.Execute("DELETE FROM cs2002log.chartmovinglog WHERE cml_ochart = @p0", Chart)
@@ -149,6 +150,14 @@ Public Class ConversionTests
     Public Sub IbwonExchange_AdmitsTheOutpatientVisitAsAFirstVisit()
         Assert.True(wonmu.ibwonExchange("2", "01", "1", Chart, "04", "71", Name, Ymd))
         Assert.Equal("1|04|71|1|" & Chart, db.Scalar(Visit))
+    End Sub
+
+    ' The admission of that day is marked a first visit as the visit is.
+    <Fact>
+    Public Sub IbwonExchange_MarksTheAdmissionOfTheDayAFirstVisitToo()
+        db.Execute("INSERT INTO cs2002.it (it_chart, it_ibymd, it_chojae) VALUES (@p0, @p1, '2')", Chart, Ymd)
+        Assert.True(wonmu.ibwonExchange("2", "01", "1", Chart, "04", "71", Name, Ymd))
+        Assert.Equal("1", db.Scalar("SELECT it_chojae FROM cs2002.it WHERE it_chart = @p0", Chart))
     End Sub
 
     ' Admitting a type 05 outpatient visit keeps its sent care messages (gubun 1) as gubun 3 and drops the others.
