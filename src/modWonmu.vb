@@ -974,7 +974,7 @@ Module modWonmu
     ''' </summary>
     Public Sub JungiLsuGaesan(ByVal Chart As String, ByVal Ibymd As String, ByVal Teymd As String _
                                    , ByVal Kwamok As String, ByRef JungiLsu As Single, Optional ByVal Symd As String = "" _
-                                   , Optional ByVal Eymd As String = "", Optional ByVal YIlsu As Single = 0)
+                                   , Optional ByVal Eymd As String = "", Optional ByRef YIlsu As Single = 0)
         Dim mySql As String = ""
         Dim mRic As DataTable
         Dim mFymd As String
