@@ -250,6 +250,8 @@ Public Class ReservationTests
     <Fact>
     Public Sub ReverselistLoad_BooksANewVisitBesideACompletedOneAndFromAnEmptySlot()
         Dim done = Booking(check:="1")
+        ' Its note column is NULL (the column allows it); the new visit takes it over as empty.
+        db.Execute("UPDATE yk SET yk_rtf = NULL WHERE yk_auto = @p0", done)
         Dim menu As String = Nothing
         Using watcher = List(Sub(dlg)
                                  Dim rows = Sheet(dlg, "sprList")

@@ -235,7 +235,7 @@ Friend Class ReserveListController
   SELECT yk_rtf FROM yk where yk_auto = {0}", pAuto)
         Dim dt As DataTable = My_SELECT(myCon, strSql, WSREC.DBDir)
         ' An unknown id gives an empty string.
-        If dt.Rows.Count <> 0 Then Return dt.Rows(0)("yk_rtf") Else Return ""
+        If dt.Rows.Count <> 0 Then Return dt.Rows(0)("yk_rtf") & "" Else Return ""
     End Function
 
     Sub ShowYeyakFormWithSpreadCombo()
