@@ -58,7 +58,10 @@ Partial Public Class PaymentForm
 
         ' Criteria must be filled before the table checks, which take each year from the first
         ' four characters of the yyyyMMdd dates.
-        Call PrintSetup()
+        If Not PrintSetup() Then
+            버튼초기화.Invoke("시작")
+            Exit Sub
+        End If
         Call TableExist(myCon, "sunap", WSREC.DBDir, "sn" + Strings.Left(Criteria.StartYmd, 4), True)
         ' Only the start and end year tables are checked here; YearGaesan skips any year in
         ' between whose table is missing.
@@ -278,11 +281,11 @@ Partial Public Class PaymentForm
     ''' <summary>
     ''' Fills only the filter of the chosen option: Saup for business, JinArr for exam room.
     ''' </summary>
-    Private Sub PrintSetup()
+    Private Function PrintSetup() As Boolean
         If Not IsDate(EndDate.Value) Then
             Msg("마지막일자를 확인하세요.!!!", MessageBoxButtons.OK, 1, "")
             EndDate.Focus()
-            Exit Sub
+            Return False
         End If
 
         If optSaup.Checked Then
@@ -290,14 +293,14 @@ Partial Public Class PaymentForm
             If Trim(Criteria.Saup) = "" Then
                 Msg("사업자를 확인하세요.", MessageBoxButtons.OK, 1, "")
                 cmbGubun.Focus()
-                Exit Sub
+                Return False
             End If
         ElseIf optJinchal.Checked Then
             Criteria.JinArr = cmbJinchal.SelectedArr(0, False)
             If Criteria.JinArr Is Nothing OrElse Criteria.JinArr.Length = 0 Then
                 Msg("진찰실을 확인하세요.", MessageBoxButtons.OK, 1, "")
                 cmbGubun.Focus()
-                Exit Sub
+                Return False
             End If
         End If
 
@@ -310,8 +313,9 @@ Partial Public Class PaymentForm
         ' depend on.
         Criteria.StartYmd = Format(dtiSymd.Value, "yyyyMMdd")
         Criteria.EndYmd = Format(EndDate.Value, "yyyyMMdd")
+        Return True
 
-    End Sub
+    End Function
 
     Private Function SunameSeek(Chart As String) As String
         Dim s As String

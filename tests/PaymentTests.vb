@@ -168,6 +168,17 @@ Public Class PaymentTests
     End Sub
 
     <Fact>
+    Public Sub Ledger_WithNoBusinessChosenWarnsAndRunsNoSearch()
+        Receipt("93000001", 1, 10000, 0)
+        Search(0)
+        C("cmbGubun").SelectedIndex = -1
+        C("cmdOK").PerformClick()
+        Assert.Equal({"사업자를 확인하세요."}, watcher.Messages)
+        Assert.Equal({"93000001-04", "10,000/ 1"}, {Column(C("ResultSheet").ActiveSheet, "차트번호")(0), C("lblChongCash").Text})
+        Assert.Equal("93000001-04", Column(Search(0), "차트번호")(0))
+    End Sub
+
+    <Fact>
     Public Sub TypeSummary_ShowsEachRoomOfEachTypeWithItsSums()
         Receipt("93000001", 1, 10000, 0)
         Receipt("93000002", 2, 0, 5000)
