@@ -280,10 +280,10 @@ Partial Public Class frmPayList
             End If
             If cmbSaup.Text = "전체" Then
             Else
-                ' The two-digit code after " / " must be numeric and between 1 and the item count.
+                ' The two-digit code after " / " must be numeric and between 1 and the last item's index.
                 SaupCode = Strings.Left(Temp(1), 2)
                 If IsNumeric(SaupCode) Then
-                    If CInt(SaupCode) <= 0 Or CInt(SaupCode) > cmbSaup.Items.Count Then
+                    If CInt(SaupCode) <= 0 Or CInt(SaupCode) >= cmbSaup.Items.Count Then
                         Msg("사업자코드를 잘못 입력하셨습니다.!!", MessageBoxButtons.OK, 1, "")
                         cmbSaup.Text = ""
                         cmbSaup.Focus()

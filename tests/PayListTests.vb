@@ -112,6 +112,18 @@ Public Class PayListTests
     End Sub
 
     <Fact>
+    Public Sub SaupLeave_TakesTheBusinessOfTheCodeAndRefusesACodePastTheList()
+        Open()
+        Dim saup As ComboBox = C("cmbSaup")
+        For Each code In {"01", Format(saup.Items.Count, "00")}
+            saup.Text = "양방 / " & code
+            saup.GetType().GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(saup, {EventArgs.Empty})
+            Assert.Equal(If(code = "01", "양방 / 01 사업자", ""), saup.Text)
+        Next
+        Assert.Equal({"사업자코드를 잘못 입력하셨습니다.!!"}, watcher.Messages)
+    End Sub
+
+    <Fact>
     Public Sub Start_KeepsToTheKindChosenAndToThePeriodAcrossYears()
         Receipt("95000001", "20241205", 300000, 100000, 100000, 0, "1", fymd:="20241201")
         Receipt("95000001", "20241210", 50000, 20000, 20000, 0)
