@@ -207,9 +207,9 @@ Partial Public Class frmPayList
         If cmbSaup.Text = "전체" Then
             strSaupName = "01"
         ElseIf Me.chkSaupCode.Checked = True Then
-            ' The combo text is expected as "... / NN...", and the two characters after " / "
-            ' select the business code used for the logo.
-            strSaupName = Microsoft.VisualBasic.Strings.Left((Split(Me.cmbSaup.Text, " / "))(1), 2)
+            ' The combo text is expected as "... / NN...", and the two characters after " / " (or the
+            ' first two, without one) select the business code used for the logo.
+            strSaupName = Microsoft.VisualBasic.Strings.Left((Split(Me.cmbSaup.Text, " / ")).Last(), 2)
         Else
             strSaupName = "01"
         End If

@@ -265,8 +265,8 @@ Partial Public Class frmPayList
     End Sub
 
     ''' <summary>
-    ''' Only applies when chkSaupCode is checked; the text is expected as "name / NN...", and "전체"
-    ''' is accepted as is.
+    ''' Only applies when chkSaupCode is checked; the text is expected as "name / NN..." or the code
+    ''' alone, and "전체" is accepted as is.
     ''' </summary>
     Private Sub cmbSaup_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSaup.Leave
         Dim SaupCode As String
@@ -280,8 +280,9 @@ Partial Public Class frmPayList
             End If
             If cmbSaup.Text = "전체" Then
             Else
-                ' The two-digit code after " / " must be numeric and between 1 and the last item's index.
-                SaupCode = Strings.Left(Temp(1), 2)
+                ' The two-digit code after " / " (or at the start, without one) must be numeric and
+                ' between 1 and the last item's index.
+                SaupCode = Strings.Left(Temp(UBound(Temp)), 2)
                 If IsNumeric(SaupCode) Then
                     If CInt(SaupCode) <= 0 Or CInt(SaupCode) >= cmbSaup.Items.Count Then
                         Msg("사업자코드를 잘못 입력하셨습니다.!!", MessageBoxButtons.OK, 1, "")
@@ -347,7 +348,7 @@ Partial Public Class frmPayList
             SaupCode = "01"
         Else
             If chkSaupCode.Checked = True Then
-                SaupCode = Strings.Left(Split(cmbSaup.Text, " / ")(1), 2)
+                SaupCode = Strings.Left(Split(cmbSaup.Text, " / ").Last(), 2)
             Else
                 SaupCode = "01" '기본 첫번째 사업자
             End If

@@ -112,15 +112,17 @@ Public Class PayListTests
     End Sub
 
     <Fact>
-    Public Sub SaupLeave_TakesTheBusinessOfTheCodeAndRefusesACodePastTheList()
+    Public Sub SaupLeave_TakesTheBusinessOfTheCodeTypedWithOrWithoutItsNameAndRefusesACodePastTheList()
         Open()
         Dim saup As ComboBox = C("cmbSaup")
-        For Each code In {"01", Format(saup.Items.Count, "00")}
-            saup.Text = "양방 / " & code
+        For Each typed In {"양방 / 01", "01", "양방 / " & Format(saup.Items.Count, "00")}
+            saup.Text = typed
             saup.GetType().GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(saup, {EventArgs.Empty})
-            Assert.Equal(If(code = "01", "양방 / 01 사업자", ""), saup.Text)
+            Assert.Equal(If(typed.EndsWith("01"), "양방 / 01 사업자", ""), saup.Text)
         Next
-        Assert.Equal({"사업자코드를 잘못 입력하셨습니다.!!"}, watcher.Messages)
+        saup.Text = "양방"
+        C("cmdStart").PerformClick()
+        Assert.Equal({"사업자코드를 잘못 입력하셨습니다.!!", "사업자를 잘못 입력하였습니다.!!"}, watcher.Messages)
     End Sub
 
     <Fact>
