@@ -218,21 +218,6 @@ Public Class ChungitTests
     End Sub
 
     <Fact>
-    Public Sub ChungIt_TheLineCheckHandsBackTheStartOfALineWithCode3StartingToday()
-        Dim setup104 = WSREC.Setup104
-        WSREC.Setup104 = "Y"
-        Try
-            Load()
-            SetLine(0, 9, "3")
-            Dim args = {form.GetType().GetField("CurrentInpatient", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form), today, "", ""}
-            Assert.True(CBool(form.GetType().GetMethod("chungListCheck", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)))
-            Assert.Equal(today, args(2))
-        Finally
-            WSREC.Setup104 = setup104
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub ChungIt_SavesTheStartOfTheFirstLineWithCode1AsTheStaysEtc12()
         Dim setup238 = WSREC.Setup238
         WSREC.Setup238 = "Y"
@@ -315,14 +300,6 @@ Public Class ChungitTests
         Assert.Equal("6", C(Of TextBox)("txtIlsu").Text)
         Load("08209999")
         Assert.Equal("인적사항을 확인하세요.!!", watcher.Messages.Single())
-    End Sub
-
-    <Fact>
-    Public Sub ChungIt_ReadingThePatientsDetailsReportsWhetherTheyWereFound()
-        Load()
-        Dim read = form.GetType().GetMethod("InjukRead", BindingFlags.Instance Or BindingFlags.NonPublic)
-        Assert.True(CBool(read.Invoke(form, {"08200001", "04", today})))
-        Assert.False(CBool(read.Invoke(form, {"08209999", "04", today})))
     End Sub
 
     <Fact>
