@@ -282,7 +282,7 @@ Partial Public Class frmPayList
             Else
                 ' The two-digit code after " / " (or at the start, without one) must be numeric and
                 ' between 1 and the last item's index.
-                SaupCode = Strings.Left(Temp(UBound(Temp)), 2)
+                SaupCode = Strings.Left(Temp.Last(), 2)
                 If IsNumeric(SaupCode) Then
                     If CInt(SaupCode) <= 0 Or CInt(SaupCode) >= cmbSaup.Items.Count Then
                         Msg("사업자코드를 잘못 입력하셨습니다.!!", MessageBoxButtons.OK, 1, "")
