@@ -194,13 +194,13 @@ Public Class AdmissionTests
 
     <Fact>
     Public Sub Save_OnADateThatAlreadyHasAnAdmissionIsRefused()
-        Dim earlier = Stay(D(5), D(2))
+        Dim earlier = Stay(D(5), D(2)), typed = Format(Today.AddDays(-5), "yyyy-MM-dd")
         Open() ' a new admission, its date typed over today's
-        C(Of Control)("dtpYmd").Text = Format(Today.AddDays(-5), "yyyy-MM-dd") : C(Of Control)("IbDateInput").Text = Format(Today.AddDays(-5), "yyyy-MM-dd")
+        C(Of Control)("dtpYmd").Text = typed : C(Of Control)("IbDateInput").Text = typed
         Click("cmdSave")
         Stay(D(1))
         Open() ' the stay of yesterday, its date changed to the earlier stay's
-        C(Of Control)("dtpYmd").Text = Format(Today.AddDays(-5), "yyyy-MM-dd") : C(Of Control)("IbDateInput").Text = Format(Today.AddDays(-5), "yyyy-MM-dd")
+        C(Of Control)("dtpYmd").Text = typed : C(Of Control)("IbDateInput").Text = typed
         Click("cmdSave")
         Dim refused = "해당환자는 이미 입원등록 되어있습니다.!!" & vbCrLf & "확인후 입원등록하시기 바랍니다.!!"
         Assert.Equal({refused, "입원환자님의 저장된 입원일자와 수정된 입원일자가 다릅니다.!!" & vbCrLf & vbCrLf & " 새로운 입원으로 등록하시겠습니까?", refused}, watcher.Messages)

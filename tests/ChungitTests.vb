@@ -393,6 +393,7 @@ Public Class ChungitTests
         Invoke("btnBSLoad_Click", Nothing, EventArgs.Empty)
         Assert.Equal({"SeekDialog", "SeekDialog", "SeekDialog", "frmChSeparation:hchung", "FrmBsState"}, shown)
     End Sub
+
     ' A claim line whose insert (new line) or update (saved line) the server refuses: the save
     ' reports failure and writes no log row.
     <Theory>
